@@ -1,0 +1,42 @@
+using System;
+using System.Reflection;
+using System.Runtime.CompilerServices;
+using System.Runtime.InteropServices;
+
+namespace MapObjectsLT
+{
+    /// <summary>
+    /// The default member _Item is at dispatch id 0.
+    /// </summary>
+    [TypeLibType((short) 2), Guid("DD0277BF-D0EF-11CF-989B-00805F7CED21"), DefaultMember("_Item"), InterfaceType((short) 2)]
+    public interface _Strings
+    {
+        /// <summary>
+        /// Count is read and written through dispatch id 1.
+        /// </summary>
+        [DispId(1), MethodImpl(MethodImplOptions.InternalCall), SpecialName]
+        int get_Count();
+
+        [DispId(1), MethodImpl(MethodImplOptions.InternalCall), SpecialName]
+        void set_Count(int pnewValue);
+
+        /// <summary>
+        /// Item and _Item both take a VARIANT index and return a BSTR.
+        /// </summary>
+        [DispId(2), MethodImpl(MethodImplOptions.InternalCall)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        string Item([MarshalAs(UnmanagedType.Struct)] object Item);
+
+        [DispId(3), MethodImpl(MethodImplOptions.InternalCall)]
+        bool Add([MarshalAs(UnmanagedType.BStr)] string @string);
+
+        [DispId(4), MethodImpl(MethodImplOptions.InternalCall)]
+        void Clear();
+        /// <summary>
+        /// Hidden from type browsers, but it is still the default indexer.
+        /// </summary>
+        [TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.InternalCall), DispId(0)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        string _Item([MarshalAs(UnmanagedType.Struct)] object Item);
+    }
+}
