@@ -27,5 +27,42 @@ namespace MapObjectsLT
         /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5)]
         public virtual extern void SizeSymbols(short startSize, short endSize);
+
+        [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [return: ComAliasName("MapObjectsLT.SymbolTypeConstants")]
+        public virtual extern SymbolTypeConstants get_SymbolType(short index);
+
+        [DispId(1), SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern void set_SymbolType(short index, [ComAliasName("MapObjectsLT.SymbolTypeConstants")] SymbolTypeConstants pnewValue);
+
+        [DispId(2), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern int get_Count();
+
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), SpecialName, DispId(3)]
+        public virtual extern void set_Count(int pnewValue);
+
+        [DispId(6), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern bool Import([MarshalAs(UnmanagedType.BStr)] string clrFile);
+
+        [DispId(7), TypeLibFunc((short) 0x40), SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern void set_Symbol(short index, [MarshalAs(UnmanagedType.IDispatch)] object pobjOLE);
+
+        [DispId(8), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [return: ComAliasName("StdType.OLE_COLOR")]
+        public virtual extern uint get_LowerValue(short index);
+
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), SpecialName, DispId(8)]
+        public virtual extern void set_LowerValue(short index, [ComAliasName("StdType.OLE_COLOR")] uint pnewValue);
+
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(9)]
+        [return: ComAliasName("StdType.OLE_COLOR")]
+        public virtual extern uint get_UpperValue(short index);
+
+        [DispId(9), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), SpecialName]
+        public virtual extern void set_UpperValue(short index, [ComAliasName("StdType.OLE_COLOR")] uint pnewValue);
+
+        [DispId(-4), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        public virtual extern string _Item(int index);
     }
 }

@@ -35,6 +35,7 @@ namespace MapObjectsLT
     [global::System.Runtime.InteropServices.ComVisibleAttribute(false)]
     public delegate void _DMapEvents_AfterLayerDrawEventHandler(short index, [global::System.Runtime.InteropServices.ComAliasNameAttribute("StdType.OLE_HANDLE")] int hdc);
 
+#if false // _ClassBreaksRenderer and _DMap are declared in full in their own files.
     /// <summary>
     /// This is an IDispatch interface, so each call is made late-bound through Invoke using the
     /// DispId. Member order does not matter, but every DispId must match the component's type
@@ -158,6 +159,7 @@ namespace MapObjectsLT
         [global::System.Runtime.CompilerServices.MethodImplAttribute(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         void AboutBox();
     }
+#endif
 
     /// <summary>
     /// Button and Shift are 16-bit values. x and y are pixel positions, as their ComAlias names
@@ -174,7 +176,6 @@ namespace MapObjectsLT
 
     [global::System.Runtime.InteropServices.ComImportAttribute()]
     [global::System.Runtime.InteropServices.ClassInterfaceAttribute(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [global::System.Reflection.DefaultMemberAttribute("_Item")]
     [global::System.Runtime.InteropServices.GuidAttribute("DD0277B9-D0EF-11CF-989B-00805F7CED21")]
     [global::System.Runtime.InteropServices.TypeLibTypeAttribute(global::System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public partial class _LayersClass : global::MapObjectsLT.Layers, global::MapObjectsLT._Layers
@@ -219,16 +220,20 @@ namespace MapObjectsLT
         public virtual extern void MoveToBottom(short index);
 
         /// <summary>
-        /// DispId 0 is the COM default member (DISPID_VALUE), which is why DefaultMember names
-        /// _Item. It is hidden, so Item is the visible route to the same lookup.
+        /// DispId 0 is the COM default member (DISPID_VALUE); as the indexer named _Item it is also
+        /// the default property, so Layers(0) works. Item is the visible route to the same lookup.
         /// </summary>
         [global::System.Runtime.InteropServices.DispId(0)]
-        [global::System.Runtime.CompilerServices.MethodImplAttribute(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        [global::System.Runtime.InteropServices.TypeLibFuncAttribute(global::System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
-        [return: global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.IDispatch)]
-        public virtual extern object _Item([global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.Struct)] object Item);
+        [global::System.Runtime.CompilerServices.IndexerName("_Item")]
+        public virtual extern object this[[global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.Struct)] object Item]
+        {
+            [global::System.Runtime.CompilerServices.MethodImplAttribute(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.IDispatch)]
+            get;
+        }
     }
 
+#if false // _DMapEvents, _Strings and _MapLayer are declared in full in their own files.
     [global::System.Runtime.InteropServices.ComImportAttribute()]
     [global::System.Runtime.InteropServices.GuidAttribute("64925802-D0EE-11CF-989B-00805F7CED21")]
     [global::System.Runtime.InteropServices.InterfaceTypeAttribute(global::System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
@@ -331,6 +336,7 @@ namespace MapObjectsLT
         [return: global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.IDispatch)]
         object FindNext();
     }
+#endif
 
     [global::System.Runtime.InteropServices.GuidAttribute("DD0277B3-D0EF-11CF-989B-00805F7CED21")]
     [global::System.Runtime.InteropServices.ComImportAttribute()]

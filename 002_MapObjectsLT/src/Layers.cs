@@ -7,7 +7,7 @@ namespace MapObjectsLT
     /// <summary>
     /// The default member is _Item at dispatch id 0, so late-bound indexing goes there.
     /// </summary>
-    [Guid("DD0277B8-D0EF-11CF-989B-00805F7CED21"), InterfaceType((short) 2), DefaultMember("_Item")]
+    [Guid("DD0277B8-D0EF-11CF-989B-00805F7CED21"), InterfaceType((short) 2)]
     [ComImport]
     public interface Layers
     {
@@ -39,10 +39,9 @@ namespace MapObjectsLT
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(8)]
         void MoveToBottom(short index);
         /// <summary>
-        /// This hidden member is the default indexer used for late-bound collection access.
+        /// This indexer, named _Item, is the default property used for collection access.
         /// </summary>
-        [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), TypeLibFunc((short) 0x40)]
-        [return: MarshalAs(UnmanagedType.IDispatch)]
-        object _Item([MarshalAs(UnmanagedType.Struct)] object Item);
+        [DispId(0), IndexerName("_Item")]
+        object this[[MarshalAs(UnmanagedType.Struct)] object Item] { [return: MarshalAs(UnmanagedType.IDispatch)] get; }
     }
 }

@@ -67,5 +67,46 @@ namespace MapObjectsLT
         /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(-552)]
         public virtual extern void AboutBox();
+
+        [DispId(503), SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [return: ComAliasName("MapObjectsLT.MousePointerConstants")]
+        public virtual extern MousePointerConstants get_MousePointer();
+
+        [SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(503)]
+        public virtual extern void set_MousePointer([ComAliasName("MapObjectsLT.MousePointerConstants")] MousePointerConstants pnewValue);
+
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5)]
+        public virtual extern Layers get_Layers();
+
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5), SpecialName]
+        public virtual extern void set_Layers([MarshalAs(UnmanagedType.Interface)] Layers pLayers);
+
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(6)]
+        public virtual extern Rectangle get_TrackingRectangle();
+
+        [DispId(6), SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern void set_TrackingRectangle([MarshalAs(UnmanagedType.Interface)] Rectangle pRect);
+
+        [DispId(1), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern Rectangle get_Extent();
+
+        [DispId(1), SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern void set_Extent([MarshalAs(UnmanagedType.Interface)] Rectangle pRect);
+
+        [DispId(2), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern Rectangle get_FullExtent();
+
+        /// <summary>
+        /// The five events of _DMapEvents_Event, raised by the component through _DMapEvents.
+        /// </summary>
+        public virtual extern event _DMapEvents_MouseDownEventHandler MouseDown;
+
+        public virtual extern event _DMapEvents_MouseMoveEventHandler MouseMove;
+
+        public virtual extern event _DMapEvents_MouseUpEventHandler MouseUp;
+
+        public virtual extern event _DMapEvents_BeforeLayerDrawEventHandler BeforeLayerDraw;
+
+        public virtual extern event _DMapEvents_AfterLayerDrawEventHandler AfterLayerDraw;
     }
 }

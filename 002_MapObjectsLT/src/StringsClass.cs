@@ -8,7 +8,7 @@ namespace MapObjectsLT
     /// <summary>
     /// _Item has dispatch id 0, so indexing a Strings instance calls _Item.
     /// </summary>
-    [Guid("DD0277BD-D0EF-11CF-989B-00805F7CED21"), DefaultMember("_Item"), TypeLibType((short) 2), ClassInterface(ClassInterfaceType.None)]
+    [Guid("DD0277BD-D0EF-11CF-989B-00805F7CED21"), TypeLibType((short) 2), ClassInterface(ClassInterfaceType.None)]
     [ComImport]
     public class StringsClass : _Strings, Strings
     {
@@ -29,10 +29,20 @@ namespace MapObjectsLT
         public virtual extern void Clear();
 
         /// <summary>
-        /// TypeLibFunc 0x40 hides this member from type browsers, but it stays callable.
+        /// The indexer named _Item is the default property, so indexing a Strings instance calls it.
         /// </summary>
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), TypeLibFunc((short) 0x40), DispId(0)]
-        [return: MarshalAs(UnmanagedType.BStr)]
-        public virtual extern string _Item([MarshalAs(UnmanagedType.Struct)] object Item);
+        [DispId(0), IndexerName("_Item")]
+        public virtual extern string this[[MarshalAs(UnmanagedType.Struct)] object Item]
+        {
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)]
+            get;
+        }
+
+        [DispId(1), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), SpecialName]
+        public virtual extern int get_Count();
+
+        [DispId(1), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), SpecialName]
+        public virtual extern void set_Count(int pnewValue);
     }
 }

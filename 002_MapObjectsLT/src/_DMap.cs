@@ -38,6 +38,18 @@ namespace MapObjectsLT
         [DispId(6), SpecialName, MethodImpl(MethodImplOptions.InternalCall)]
         void set_TrackingRectangle([MarshalAs(UnmanagedType.Interface)] Rectangle pRect);
 
+        /// <summary>
+        /// Extent is the map area shown; FullExtent is the area that holds every layer.
+        /// </summary>
+        [DispId(1), MethodImpl(MethodImplOptions.InternalCall)]
+        Rectangle get_Extent();
+
+        [DispId(1), SpecialName, MethodImpl(MethodImplOptions.InternalCall)]
+        void set_Extent([MarshalAs(UnmanagedType.Interface)] Rectangle pRect);
+
+        [DispId(2), MethodImpl(MethodImplOptions.InternalCall)]
+        Rectangle get_FullExtent();
+
         [DispId(7), MethodImpl(MethodImplOptions.InternalCall)]
         void CenterAt(double x, double y);
 

@@ -8,7 +8,7 @@ namespace MapObjectsLT
     /// <summary>
     /// The default member _Item is at dispatch id 0.
     /// </summary>
-    [TypeLibType((short) 2), Guid("DD0277BF-D0EF-11CF-989B-00805F7CED21"), DefaultMember("_Item"), InterfaceType((short) 2)]
+    [TypeLibType((short) 2), Guid("DD0277BF-D0EF-11CF-989B-00805F7CED21"), InterfaceType((short) 2)]
     public interface _Strings
     {
         /// <summary>
@@ -33,10 +33,9 @@ namespace MapObjectsLT
         [DispId(4), MethodImpl(MethodImplOptions.InternalCall)]
         void Clear();
         /// <summary>
-        /// Hidden from type browsers, but it is still the default indexer.
+        /// The indexer named _Item is the default property.
         /// </summary>
-        [TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.InternalCall), DispId(0)]
-        [return: MarshalAs(UnmanagedType.BStr)]
-        string _Item([MarshalAs(UnmanagedType.Struct)] object Item);
+        [DispId(0), IndexerName("_Item")]
+        string this[[MarshalAs(UnmanagedType.Struct)] object Item] { [return: MarshalAs(UnmanagedType.BStr)] get; }
     }
 }

@@ -242,6 +242,8 @@ Friend Class frmClimControl
             With fraTabclim(i)
                 .SetBounds(20, 89, 528, 212)
             End With
+            ' The strip's tabs take their captions from the panels they switch.
+            TabStripclim.TabPages.Add(fraTabclim(i).Text)
         Next i
 
         fraTabclim(0).BringToFront()

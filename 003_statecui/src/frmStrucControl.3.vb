@@ -48,6 +48,8 @@ Partial Friend Class frmStrucControl
             With fraTab(i)
                 .SetBounds(12, 80, 535, 250)
             End With
+            ' The strip's tabs take their captions from the frames they switch.
+            TabStrip1.TabPages.Add(fraTab(i).Text)
 		Next 
 		fraTab(0).BringToFront()
 		

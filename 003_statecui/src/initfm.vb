@@ -19,11 +19,11 @@ Friend Class initfm
     ''' <summary>
     ''' These layer objects are created once and reused each time mapload runs.
     ''' </summary>
-    Dim dlayer As MapLayer = New MapLayerClass
-    Dim slayer As MapLayer = New MapLayerClass
-    Dim rlayer As MapLayer = New MapLayerClass
-    Dim ELAYER As MapLayer = New MapLayerClass
-    Dim layer As MapLayer = New MapLayerClass
+    Dim dlayer As MapLayer = CreateObject("MapObjectsLT.MapLayer")
+    Dim slayer As MapLayer = CreateObject("MapObjectsLT.MapLayer")
+    Dim rlayer As MapLayer = CreateObject("MapObjectsLT.MapLayer")
+    Dim ELAYER As MapLayer = CreateObject("MapObjectsLT.MapLayer")
+    Dim layer As MapLayer = CreateObject("MapObjectsLT.MapLayer")
     ''' <summary>
     ''' ilists 0 means the climate list is active, and 1 means the structure list is active.
     ''' Right-click identify works on the active list's layer.
@@ -162,8 +162,8 @@ Friend Class initfm
     ''' </summary>
     Sub mnuInputFileList_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuInputFileList.Click
         dim bStatus as boolean
-        bStatus = LoadRCUDataIntoSourceDataSet()
-        bStatus = CheckRCUDataInSourceDataSet()
+        LoadRCUDataIntoSourceDataSet()
+        CheckRCUDataInSourceDataSet()
         new_data_saved = False
         frmRCU2.ShowDialog() ' modal form
         If new_data_saved Then
@@ -181,9 +181,9 @@ Friend Class initfm
         Dim datapath_string As String = Mid$(System.Windows.Forms.Application.ExecutablePath, 2, 1)
         Dim bInitializeOK As Boolean
 
-        If datapath_string = ":" Then
-            'valid installation path (on a local drive)
-            installation_drive_letter = Mid$(System.Windows.Forms.Application.ExecutablePath, 1, 2)
+        If datapath_string = ":" Or Mid$(System.Windows.Forms.Application.ExecutablePath, 1, 1) = "/" Then
+            'valid installation path (on a local drive; where paths have no drive letter, the CDSS folders are in the home folder)
+            installation_drive_letter = If(datapath_string = ":", Mid$(System.Windows.Forms.Application.ExecutablePath, 1, 2), Environment.GetFolderPath(Environment.SpecialFolder.UserProfile))
             WizardDefaultScenarioFolder = installation_drive_letter & "\CDSS\Data\StateCUWizard\"
             CDSSDataFolder = installation_drive_letter & "\CDSS\DATA"
             CDSSBINFolder = installation_drive_letter & "\CDSS\STATECU\BIN"
@@ -377,7 +377,7 @@ Friend Class initfm
         Dim sid, scid As Short
         Dim ptClick As MapObjectsLT.Point
         ' This placeholder layer is used when no branch below picks a map layer.
-        Dim lyr As MapLayer = New MapLayerClass
+        Dim lyr As MapLayer = CreateObject("MapObjectsLT.MapLayer")
 
         If isel = 0 Then
             Exit Sub
@@ -479,7 +479,7 @@ Friend Class initfm
     Private Sub Map1_AfterLayerDraw(ByVal eventSender As System.Object, ByVal eventArgs As AxMapObjectsLT._DMapEvents_AfterLayerDrawEvent) Handles Map1.AfterLayerDraw
         'after map,layer redraw make glyph symbol for selected feature
         'need updated selected item to draw
-        Dim sym As Symbol = New SymbolClass
+        Dim sym As Symbol = CreateObject("MapObjectsLT.Symbol")
         ' As an OLE colour, 255 has only the red byte set.
         sym.Color = Convert.ToUInt32(255) 'red
         ' This runs after every layer draw, so the selected shape stays above all layers.
@@ -979,7 +979,7 @@ Friend Class initfm
         InitializeScenarioFileNames()
 
         'Initialize the database and the table
-        bStatus = LoadEmptyRCUDataIntoSourceDataSet()
+        LoadEmptyRCUDataIntoSourceDataSet()
 
         ' An empty scenfull marks a file that has no path yet.
         scenfull = "" ' fully qualified path to scenario file

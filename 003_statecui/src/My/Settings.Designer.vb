@@ -73,6 +73,24 @@ Namespace My
                 Return CType(Me("statecui_us_co_state_zalmenex_www_old_StateCU"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public ReadOnly Property hbws_username() As String
+            Get
+                Return CType(Me("hbws_username"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public ReadOnly Property hbws_password() As String
+            Get
+                Return CType(Me("hbws_password"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -8,7 +8,7 @@ Imports System.Web.Services
 Imports System.Web.Services.Protocols
 Imports System.Xml.Serialization
 
-Namespace us.co.state.zalmenex.www.hbwebservice.statecu
+Namespace us.co.state.zalmenex.www
     
     ''' <summary>
     ''' Proxy for the StateCU SOAP service. Each remote operation appears three ways: a blocking
@@ -123,7 +123,7 @@ Namespace us.co.state.zalmenex.www.hbwebservice.statecu
         ''' </summary>
         Public Sub New()
             MyBase.New
-            Me.Url = My.MySettings.Default.StateCUI_us_co_state_zalmenex_www_hbwebservice_statecu_StateCU
+            Me.Url = My.MySettings.Default.statecui_us_co_state_zalmenex_www_StateCU
             ' A localhost endpoint on port 1024 or above gets the current Windows credentials
             ' automatically. The flag stays False so that this automatic choice is undone if Url
             ' later moves to another host. A configured value that is not an absolute URI makes
@@ -1287,5 +1287,101 @@ Namespace us.co.state.zalmenex.www.hbwebservice.statecu
             Return false
         End Function
     End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetCropsAllCompletedEventHandler(ByVal sender As Object, ByVal e As GetCropsAllCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetWaterDistrictsCompletedEventHandler(ByVal sender As Object, ByVal e As GetWaterDistrictsCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetColoradoCountiesCompletedEventHandler(ByVal sender As Object, ByVal e As GetColoradoCountiesCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetCropsAllFreeCompletedEventHandler(ByVal sender As Object, ByVal e As GetCropsAllFreeCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetCropBcCoeffsCompletedEventHandler(ByVal sender As Object, ByVal e As GetCropBcCoeffsCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStructureList_WDCompletedEventHandler(ByVal sender As Object, ByVal e As GetStructureList_WDCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStructureList_StructNameCompletedEventHandler(ByVal sender As Object, ByVal e As GetStructureList_StructNameCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStructureList_WDIDCompletedEventHandler(ByVal sender As Object, ByVal e As GetStructureList_WDIDCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStructureList_WDID_rangeCompletedEventHandler(ByVal sender As Object, ByVal e As GetStructureList_WDID_rangeCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStructureList_CountyCompletedEventHandler(ByVal sender As Object, ByVal e As GetStructureList_CountyCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStationList_WDCompletedEventHandler(ByVal sender As Object, ByVal e As GetStationList_WDCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStationList_DivCompletedEventHandler(ByVal sender As Object, ByVal e As GetStationList_DivCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStation_IDCompletedEventHandler(ByVal sender As Object, ByVal e As GetStation_IDCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStationList_LikeIDCompletedEventHandler(ByVal sender As Object, ByVal e As GetStationList_LikeIDCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStationList_HUCCompletedEventHandler(ByVal sender As Object, ByVal e As GetStationList_HUCCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStationList_CountyCompletedEventHandler(ByVal sender As Object, ByVal e As GetStationList_CountyCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStationList_StationNameCompletedEventHandler(ByVal sender As Object, ByVal e As GetStationList_StationNameCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStationPrecipCompletedEventHandler(ByVal sender As Object, ByVal e As GetStationPrecipCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStationTempCompletedEventHandler(ByVal sender As Object, ByVal e As GetStationTempCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStationFrostDatesCompletedEventHandler(ByVal sender As Object, ByVal e As GetStationFrostDatesCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetCropIrrigationSummary_WDIDCompletedEventHandler(ByVal sender As Object, ByVal e As GetCropIrrigationSummary_WDIDCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetCropIrrigationSummary_WDIDYearCompletedEventHandler(ByVal sender As Object, ByVal e As GetCropIrrigationSummary_WDIDYearCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetCropIrrigationSummary_WDIDRangeCompletedEventHandler(ByVal sender As Object, ByVal e As GetCropIrrigationSummary_WDIDRangeCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetCropIrrigationSummary_WDIDYearRangeCompletedEventHandler(ByVal sender As Object, ByVal e As GetCropIrrigationSummary_WDIDYearRangeCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStructureDiversionsCompletedEventHandler(ByVal sender As Object, ByVal e As GetStructureDiversionsCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStructureMeasTypeDiversionsCompletedEventHandler(ByVal sender As Object, ByVal e As GetStructureMeasTypeDiversionsCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetStructureMeasurementTypesCompletedEventHandler(ByVal sender As Object, ByVal e As GetStructureMeasurementTypesCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetErrorCodesCompletedEventHandler(ByVal sender As Object, ByVal e As GetErrorCodesCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetErrorDescriptionCompletedEventHandler(ByVal sender As Object, ByVal e As GetErrorDescriptionCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetErrorTypeDescriptionCompletedEventHandler(ByVal sender As Object, ByVal e As GetErrorTypeDescriptionCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub GetDbVersionCompletedEventHandler(ByVal sender As Object, ByVal e As GetDbVersionCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+    Public Delegate Sub StateCuLoginCompletedEventHandler(ByVal sender As Object, ByVal e As StateCuLoginCompletedEventArgs)
     
 End Namespace

@@ -1,0 +1,12 @@
+using System.Runtime.InteropServices;
+
+namespace MapObjectsLT
+{
+    /// <summary>
+    /// _LayersClass implements the layer collection through this interface as well as Layers.
+    /// </summary>
+    [InterfaceType((short) 2)]
+    public interface _Layers : Layers
+    {
+    }
+}

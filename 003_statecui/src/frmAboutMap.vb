@@ -1,0 +1,40 @@
+Option Strict Off
+Option Explicit On
+''' <summary>
+''' Explains the map and the marks of the two lists in the main window (Help > About Map
+''' Features). Callers may put their own texts into Label1 to Label7 before ShowDialog, as
+''' frmClimInfo_Alternative does; the map texts come back once the window closes, since the
+''' default instance of a modal dialog is reused.
+''' </summary>
+Friend Class frmAboutMap
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        ShowMapFeatureText()
+    End Sub
+
+    ''' <summary>
+    ''' The marks are those openscen gives the list entries; the layers and colours are those
+    ''' initfm.mapload draws.
+    ''' </summary>
+    Private Sub ShowMapFeatureText()
+        Label1.Text = "The map shows the scenario's GIS layers as the scenario file names them: state boundary (light gray), division boundaries (white), rivers (blue), structures (black) and climate stations (green). " & _
+            "Drag with the left mouse button to zoom to a rectangle; click with another button to identify the climate station or structure under the pointer in the active list ('Climate Stations' or 'CU Structures' button). " & _
+            "'Reset Map' shows the full extent and 'Show Map Layers' turns layers on or off. Selecting an entry in a list marks it in red on the map."
+        Label2.Text = "Entries marked with a '+' symbol:"
+        Label3.Text = "In data, on map. The climate station or structure is in the scenario's data file and was found in the map's shape file."
+        Label4.Text = "Entries marked with a '-' symbol:"
+        Label5.Text = "In data, not on map. The climate station or structure is in the scenario's data file but not in the shape file, so it cannot be shown on the map."
+        Label6.Text = "Entries marked with a '*' symbol:"
+        Label7.Text = "Not in data, on map. The feature is in the shape file but not in the scenario's data file; the list shows the ID and name from the shape file."
+    End Sub
+
+    Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
+        Me.Close()
+    End Sub
+
+    Private Sub frmAboutMap_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ShowMapFeatureText()
+    End Sub
+End Class
