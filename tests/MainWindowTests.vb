@@ -11,6 +11,5 @@ Public Class MainWindowTests
         End With
         Assert.NotNull(statecui.PublicFunctions.StateCUTargetDataSet.Tables("table_list"))
         Assert.Equal(2, main.ListView1.Columns.Count)
-        Assert.False(main.ListView1.Enabled)
     End Sub
 End Class

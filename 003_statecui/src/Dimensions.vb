@@ -4,7 +4,8 @@ Option Explicit On
 ''' The program's global variables and constants, shared by the forms and modules as in a VB6
 ''' declarations module. The list arrays are indexed from 1: climate stations and structures hold
 ''' 800 entries (openscen clears 1 To 800), each structure up to 5 weighting stations, crop lists
-''' 100 crops with up to 33 coefficient pairs, and the year-indexed arrays 200 years.
+''' 50 crops with up to 50 coefficient pairs (GetCropListFromKBCfile clears 50 by 50), and the
+''' year-indexed arrays 200 years.
 ''' </summary>
 Module Dimensions
     Public addfile As String
@@ -42,10 +43,10 @@ Module Dimensions
     Public cn(3) As Double
     Public ComingFromCropDist As Boolean
     Public CreateAWASFile As Boolean
-    Public cropdata(100) As String
+    Public cropdata(50) As String
     Public cropname As String
-    Public croptyp(100) As Integer
-    Public CUtyp(100) As Integer
+    Public croptyp(50) As Integer
+    Public CUtyp(50) As Integer
     Public dailydata(200, 12, 31) As String
     Public datapath As String
     Public dddcalyr As Boolean
@@ -324,8 +325,8 @@ Module Dimensions
     Public tmxye As Double
     Public totwr As Integer
     Public tyrs As Integer
-    Public UserData1(100, 33) As Object
-    Public userdata2(100, 33) As Integer
+    Public UserData1(50, 50) As Object
+    Public userdata2(50, 50) As Single
     Public vapcalyr As Boolean
     Public vapcom As String
     Public vapfile As String

@@ -45,13 +45,14 @@ Module Module2
 	End Sub
 	
 	''' <summary>
-	''' A ':' as the second character marks a drive path, which is left alone. Any other name gets
+	''' A ':' as the second character marks a drive path, and a leading '/' a full path where there
+	''' are no drive letters; either is left alone. Any other name gets
 	''' datapath prepended with exactly one backslash between. The argument is changed in place.
 	''' </summary>
 	Public Function addpath(ByRef filenam3 As String) As Boolean
 		'Function to check if NewFileName has the complete path.
 		
-		If Mid(filenam3, 2, 1) = ":" Then
+		If Mid(filenam3, 2, 1) = ":" Or Mid(filenam3, 1, 1) = "/" Then
 			filenam3 = filenam3
 		ElseIf Mid(datapath, Len(datapath), 1) = "\" Then 
 			filenam3 = datapath & filenam3
@@ -66,7 +67,7 @@ Module Module2
 	Public Function addgispath(ByRef filenam3 As String) As Boolean
 		'Function to check if NewFileName has the complete path.
 		
-		If Mid(filenam3, 2, 1) = ":" Then
+		If Mid(filenam3, 2, 1) = ":" Or Mid(filenam3, 1, 1) = "/" Then
 			filenam3 = filenam3
 		ElseIf Mid(gispath, Len(gispath), 1) = "\" Then 
 			filenam3 = gispath & filenam3
@@ -129,7 +130,7 @@ Module Module2
 				'   store your input file as tfile
 				'check if ex file has complete path. If not, add path from .pthout file
 				
-				If Mid(ExistingFile, 2, 1) = ":" Then
+				If Mid(ExistingFile, 2, 1) = ":" Or Mid(ExistingFile, 1, 1) = "/" Then
 					tfile = ExistingFile
 				ElseIf Mid(datapath, Len(datapath), 1) = "\" Then 
 					tfile = datapath & ExistingFile
@@ -209,7 +210,7 @@ Module Module2
 		'''''''''if output is input, then read from output file (if it exists)
 		If isame = 0 Then
 			'do the copy from input to output
-			If Mid(ExistingFile, 2, 1) = ":" Then
+			If Mid(ExistingFile, 2, 1) = ":" Or Mid(ExistingFile, 1, 1) = "/" Then
 				FileOpen(2, ExistingFile, OpenMode.Input)
 			ElseIf Mid(datapath, Len(datapath), 1) = "\" Then 
 				FileOpen(2, datapath & ExistingFile, OpenMode.Input)
@@ -255,7 +256,7 @@ Err_Section:
 		'
 		'   store your input file as tfile
 		'check if ex file has complete path. If not, add path from .pthout file
-		If Mid(ExistingFile, 2, 1) = ":" Then
+		If Mid(ExistingFile, 2, 1) = ":" Or Mid(ExistingFile, 1, 1) = "/" Then
 			tfile = ExistingFile
 		ElseIf Mid(datapath, Len(datapath), 1) = "\" Then 
 			tfile = datapath & ExistingFile
@@ -640,7 +641,7 @@ Err_Section:
 		'########################################################
 		crop = ""
 		'
-		If Mid(kbcfile, 2, 1) = ":" Then
+		If Mid(kbcfile, 2, 1) = ":" Or Mid(kbcfile, 1, 1) = "/" Then
 			FileOpen(1, kbcfile, OpenMode.Input)
 		ElseIf Mid(datapath, Len(datapath), 1) = "\" Then 
 			FileOpen(1, datapath & kbcfile, OpenMode.Input)
@@ -749,7 +750,7 @@ Err_Section:
 		'########################################################
 		crop = ""
 		'
-		If Mid(kpmfile, 2, 1) = ":" Then
+		If Mid(kpmfile, 2, 1) = ":" Or Mid(kpmfile, 1, 1) = "/" Then
 			FileOpen(1, kpmfile, OpenMode.Input)
 		ElseIf Mid(datapath, Len(datapath), 1) = "\" Then 
 			FileOpen(1, datapath & kpmfile, OpenMode.Input)

@@ -67,10 +67,10 @@ Partial Module OpenScenario
         RGIS = 0
         NGIS = 0
 
-        ' RGIS ends up at the last ':' or '\' in the name, so datapath keeps the drive and
+        ' RGIS ends up at the last ':', '\' or '/' in the name, so datapath keeps the drive and
         ' folders, trailing separator included.
         For iic = 1 To Len(filename)
-            If Mid(filename, iic, 1) = ":" Or Mid(filename, iic, 1) = "\" Then RGIS = iic
+            If Mid(filename, iic, 1) = ":" Or Mid(filename, iic, 1) = "\" Or Mid(filename, iic, 1) = "/" Then RGIS = iic
         Next iic
 
         ' CompareMethod.Text makes '.RCU' match as well as '.rcu'. A name without the extension
@@ -257,7 +257,7 @@ Partial Module OpenScenario
         ' A name whose second character is ':' carries a drive letter and is opened as given. Any
         ' other name is taken relative to datapath, and a '\' is added only when datapath does not
         ' already end in one. Every input file below is resolved the same way.
-        If Mid(ccufile, 2, 1) = ":" Then
+        If Mid(ccufile, 2, 1) = ":" Or Mid(ccufile, 1, 1) = "/" Then
             FileOpen(4, ccufile, OpenMode.Input)
         Else
             If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -747,7 +747,7 @@ Partial Module OpenScenario
         openf = clifile
         filename2 = filename2 & "|" & openf
         'Load the climate file without geographic data
-        If Mid(clifile, 2, 1) = ":" Then
+        If Mid(clifile, 2, 1) = ":" Or Mid(clifile, 1, 1) = "/" Then
             FileOpen(4, clifile, OpenMode.Input)
         Else
             If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -788,7 +788,7 @@ Partial Module OpenScenario
         'Load the structure file without geographic data
         openf = strFile
         filename2 = filename2 & "|" & openf
-        If Mid(strFile, 2, 1) = ":" Then
+        If Mid(strFile, 2, 1) = ":" Or Mid(strFile, 1, 1) = "/" Then
             FileOpen(5, strFile, OpenMode.Input)
         Else
             If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -861,7 +861,7 @@ Partial Module OpenScenario
             strFileTemp = ""
             ' The shape-file name carries no extension; ".dbf" is added. Names without a drive
             ' letter are taken relative to gispath.
-            If Mid(strucgis, 2, 1) = ":" Then
+            If Mid(strucgis, 2, 1) = ":" Or Mid(strucgis, 1, 1) = "/" Then
                 strFileTemp = strucgis & ".dbf"
             Else
                 If Mid(gispath, Len(gispath), 1) = "\" Then
@@ -1046,7 +1046,7 @@ Partial Module OpenScenario
         Else
             openf = tmpfile
             filename2 = filename2 & "|" & openf
-            If Mid(tmpfile, 2, 1) = ":" Then
+            If Mid(tmpfile, 2, 1) = ":" Or Mid(tmpfile, 1, 1) = "/" Then
                 FileOpen(1, tmpfile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -1132,7 +1132,7 @@ Partial Module OpenScenario
         Else
             openf = pptfile
             filename2 = filename2 & "|" & openf
-            If Mid(pptfile, 2, 1) = ":" Then
+            If Mid(pptfile, 2, 1) = ":" Or Mid(pptfile, 1, 1) = "/" Then
                 FileOpen(1, pptfile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -1208,7 +1208,7 @@ Partial Module OpenScenario
         'NOTE:: Begin reading in fdfile
         openf = fdfile
         filename2 = filename2 & "|" & openf
-        If Mid(fdfile, 2, 1) = ":" Then
+        If Mid(fdfile, 2, 1) = ":" Or Mid(fdfile, 1, 1) = "/" Then
             FileOpen(1, fdfile, OpenMode.Input)
         Else
             If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -1308,7 +1308,7 @@ Partial Module OpenScenario
             ' It is switched on before this block for the case without a climate shape file.
             initfm.ListView1.Sorted = False
 
-            If Mid(climgis, 2, 1) = ":" Then
+            If Mid(climgis, 2, 1) = ":" Or Mid(climgis, 1, 1) = "/" Then
                 strFileTemp = climgis & ".dbf"
             Else
                 If Mid(gispath, Len(gispath), 1) = "\" Then
@@ -1468,7 +1468,7 @@ Partial Module OpenScenario
         ' The CDS file is read whenever the scenario opens; no empty-name test guards it.
         openf = cdsfile
         filename2 = filename2 & "|" & openf
-        If Mid(cdsfile, 2, 1) = ":" Then
+        If Mid(cdsfile, 2, 1) = ":" Or Mid(cdsfile, 1, 1) = "/" Then
             FileOpen(1, cdsfile, OpenMode.Input)
         Else
             If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -1586,7 +1586,7 @@ Partial Module OpenScenario
         Else
             openf = tmxfile
             filename2 = filename2 & "|" & openf
-            If Mid(tmxfile, 2, 1) = ":" Then
+            If Mid(tmxfile, 2, 1) = ":" Or Mid(tmxfile, 1, 1) = "/" Then
                 FileOpen(2, tmxfile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -1723,7 +1723,7 @@ Partial Module OpenScenario
         Else
             openf = tmnfile
             filename2 = filename2 & "|" & openf
-            If Mid(tmnfile, 2, 1) = ":" Then
+            If Mid(tmnfile, 2, 1) = ":" Or Mid(tmnfile, 1, 1) = "/" Then
                 FileOpen(2, tmnfile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -1845,7 +1845,7 @@ Partial Module OpenScenario
         Else
             openf = pdyfile
             filename2 = filename2 & "|" & openf
-            If Mid(pdyfile, 2, 1) = ":" Then
+            If Mid(pdyfile, 2, 1) = ":" Or Mid(pdyfile, 1, 1) = "/" Then
                 FileOpen(2, pdyfile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -1966,7 +1966,7 @@ Partial Module OpenScenario
         Else
             openf = wndfile
             filename2 = filename2 & "|" & openf
-            If Mid(wndfile, 2, 1) = ":" Then
+            If Mid(wndfile, 2, 1) = ":" Or Mid(wndfile, 1, 1) = "/" Then
                 FileOpen(2, wndfile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -2087,7 +2087,7 @@ Partial Module OpenScenario
         Else
             openf = solfile
             filename2 = filename2 & "|" & openf
-            If Mid(solfile, 2, 1) = ":" Then
+            If Mid(solfile, 2, 1) = ":" Or Mid(solfile, 1, 1) = "/" Then
                 FileOpen(2, solfile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -2208,7 +2208,7 @@ Partial Module OpenScenario
         Else
             openf = vapfile
             filename2 = filename2 & "|" & openf
-            If Mid(vapfile, 2, 1) = ":" Then
+            If Mid(vapfile, 2, 1) = ":" Or Mid(vapfile, 1, 1) = "/" Then
                 FileOpen(2, vapfile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -2338,7 +2338,7 @@ Partial Module OpenScenario
                 End If
                 openf = pvhfile
                 filename2 = filename2 & "|" & openf
-                If Mid(pvhfile, 2, 1) = ":" Then
+                If Mid(pvhfile, 2, 1) = ":" Or Mid(pvhfile, 1, 1) = "/" Then
                     FileOpen(2, pvhfile, OpenMode.Input)
                 Else
                     If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -2436,7 +2436,7 @@ Partial Module OpenScenario
                 ' it.
                 openf = ipyfile
                 filename2 = filename2 & "|" & openf
-                If Mid(ipyfile, 2, 1) = ":" Then
+                If Mid(ipyfile, 2, 1) = ":" Or Mid(ipyfile, 1, 1) = "/" Then
                     FileOpen(2, ipyfile, OpenMode.Input)
                 Else
                     If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -2509,7 +2509,7 @@ Partial Module OpenScenario
 
                 openf = ddhfile
                 filename2 = filename2 & "|" & openf
-                If Mid(ddhfile, 2, 1) = ":" Then
+                If Mid(ddhfile, 2, 1) = ":" Or Mid(ddhfile, 1, 1) = "/" Then
                     FileOpen(2, ddhfile, OpenMode.Input)
                 Else
                     If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -2739,7 +2739,7 @@ Partial Module OpenScenario
                 If dddfile <> "" Then
                     openf = dddfile
                     filename2 = filename2 & "|" & openf
-                    If Mid(dddfile, 2, 1) = ":" Then
+                    If Mid(dddfile, 2, 1) = ":" Or Mid(dddfile, 1, 1) = "/" Then
                         FileOpen(2, dddfile, OpenMode.Input)
                     Else
                         If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -2839,7 +2839,7 @@ Partial Module OpenScenario
 
                     openf = ddrfile
                     filename2 = filename2 & "|" & openf
-                    If Mid(ddrfile, 2, 1) = ":" Then
+                    If Mid(ddrfile, 2, 1) = ":" Or Mid(ddrfile, 1, 1) = "/" Then
                         FileOpen(1, ddrfile, OpenMode.Input)
                     Else
                         If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -2889,7 +2889,7 @@ Partial Module OpenScenario
                 'Open the adm file
                 openf = admfile
                 filename2 = filename2 & "|" & openf
-                If Mid(admfile, 2, 1) = ":" Then
+                If Mid(admfile, 2, 1) = ":" Or Mid(admfile, 1, 1) = "/" Then
                     FileOpen(1, admfile, OpenMode.Input)
                 Else
                     If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -2959,7 +2959,7 @@ Partial Module OpenScenario
                 'Open the add file
                 openf = addfile
                 filename2 = filename2 & "|" & openf
-                If Mid(addfile, 2, 1) = ":" Then
+                If Mid(addfile, 2, 1) = ":" Or Mid(addfile, 1, 1) = "/" Then
                     FileOpen(1, addfile, OpenMode.Input)
                 Else
                     If Mid(datapath, Len(datapath), 1) = "\" Then

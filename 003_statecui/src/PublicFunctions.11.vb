@@ -294,7 +294,7 @@ Partial Module PublicFunctions
 		'***************************************************************************************************************************************************
 		'Purpose: Append datapath or workingdirectry if the input parameter "myFileName" is not a completely qualified filename
 		'***************************************************************************************************************************************************
-		If Mid(myFileName, 2, 1) = ":" Or Mid(myFileName, 1, 1) = "\" Then
+		If Mid(myFileName, 2, 1) = ":" Or Mid(myFileName, 1, 1) = "\" Or Mid(myFileName, 1, 1) = "/" Then
 			'The user has passed in a complete filename
 		ElseIf VB.Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then 
 			' When datapath already ends in a backslash, it is joined directly so the path does

@@ -19,9 +19,9 @@ Friend Class frmAboutMap
     ''' initfm.mapload draws.
     ''' </summary>
     Private Sub ShowMapFeatureText()
-        Label1.Text = "The map shows the scenario's GIS layers as the scenario file names them: state boundary (light gray), division boundaries (white), rivers (blue), structures (black) and climate stations (green). " & _
-            "Drag with the left mouse button to zoom to a rectangle; click with another button to identify the climate station or structure under the pointer in the active list ('Climate Stations' or 'CU Structures' button). " & _
-            "'Reset Map' shows the full extent and 'Show Map Layers' turns layers on or off. Selecting an entry in a list marks it in red on the map."
+        Label1.Text = "The map shows the scenario's layers: state boundary (light gray), division boundaries (white), rivers (blue), structures (black) and climate stations (green). " & _
+            "Drag with the left mouse button to zoom; click with another button to identify the feature under the pointer in the active list. " & _
+            "'Reset Map' shows the full extent; a list entry you select is marked in red."
         Label2.Text = "Entries marked with a '+' symbol:"
         Label3.Text = "In data, on map. The climate station or structure is in the scenario's data file and was found in the map's shape file."
         Label4.Text = "Entries marked with a '-' symbol:"

@@ -13,7 +13,7 @@ Friend Class frmFortranLog
 
         ' A second character of ":" marks a drive-qualified path, which is used as is; otherwise
         ' the name is joined to datapath, adding a backslash only when datapath lacks one.
-        If Mid(logfile, 2, 1) = ":" Then
+        If Mid(logfile, 2, 1) = ":" Or Mid(logfile, 1, 1) = "/" Then
             FileOpen(2, logfile, OpenMode.Input)
         ElseIf Mid(datapath, Len(datapath), 1) = "\" Then
             FileOpen(2, datapath & logfile, OpenMode.Input)

@@ -13,7 +13,7 @@ Friend Class frmOutputFileInfo
         ' The name is completed against datapath by the same rule as frmInputFileInfo.
         If InpFile1 = "" Then
             Label2.Text = InpFile1
-        ElseIf Mid(InpFile1, 2, 1) = ":" Or Mid(InpFile1, 2, 1) = "\" Then
+        ElseIf Mid(InpFile1, 2, 1) = ":" Or Mid(InpFile1, 2, 1) = "\" Or Mid(InpFile1, 1, 1) = "/" Then
             Label2.Text = InpFile1
         ElseIf Mid(datapath, Len(datapath), 1) = "\" Then
             Label2.Text = datapath & InpFile1

@@ -253,7 +253,7 @@ Friend Class initfm
             irun = 0
             ' An absolute log path is used as given. A relative one is joined to datapath, adding
             ' "\" only when needed.
-            If Mid$(logfile, 2, 1) = ":" Then
+            If Mid$(logfile, 2, 1) = ":" Or Mid$(logfile, 1, 1) = "/" Then
                 ' File number 2 must not already be open when the form repaints after a run.
                 FileOpen(2, logfile, OpenMode.Input)
             ElseIf Mid$(datapath, Len(datapath), 1) = "\" Then
@@ -873,7 +873,7 @@ Friend Class initfm
             'load gis files
             If stategis <> "" Then
                 'need to open gis row 1st (background)
-                If Mid$(stategis, 2, 1) = ":" Then
+                If Mid$(stategis, 2, 1) = ":" Or Mid$(stategis, 1, 1) = "/" Then
                     slayer.File = stategis
                 ElseIf Mid$(gispath, Len(gispath), 1) = "\" Then
                     slayer.File = gispath & stategis
@@ -884,7 +884,7 @@ Friend Class initfm
                 Map1.Layers.Add(slayer)
             End If
             If divgis <> "" Then
-                If Mid$(divgis, 2, 1) = ":" Then
+                If Mid$(divgis, 2, 1) = ":" Or Mid$(divgis, 1, 1) = "/" Then
                     ELAYER.File = divgis
                 ElseIf Mid$(gispath, Len(gispath), 1) = "\" Then
                     ELAYER.File = gispath & divgis
@@ -895,7 +895,7 @@ Friend Class initfm
                 Map1.Layers.Add(ELAYER)
             End If
             If hydrogis <> "" Then
-                If Mid$(hydrogis, 2, 1) = ":" Then
+                If Mid$(hydrogis, 2, 1) = ":" Or Mid$(hydrogis, 1, 1) = "/" Then
                     rlayer.File = hydrogis
                 ElseIf Mid$(gispath, Len(gispath), 1) = "\" Then
                     rlayer.File = gispath & hydrogis
@@ -906,7 +906,7 @@ Friend Class initfm
                 Map1.Layers.Add(rlayer)
             End If
             If strucgis <> "" Then
-                If Mid$(strucgis, 2, 1) = ":" Then
+                If Mid$(strucgis, 2, 1) = ":" Or Mid$(strucgis, 1, 1) = "/" Then
                     dlayer.File = strucgis
                 ElseIf Mid$(gispath, Len(gispath), 1) = "\" Then
                     dlayer.File = gispath & strucgis
@@ -920,7 +920,7 @@ Friend Class initfm
             If climgis <> "" Then
                 'climggis = climate stations (one data layer result for each climate station)
 
-                If Mid$(climgis, 2, 1) = ":" Then
+                If Mid$(climgis, 2, 1) = ":" Or Mid$(climgis, 1, 1) = "/" Then
                     layer.File = climgis
                 ElseIf Mid$(gispath, Len(gispath), 1) = "\" Then
                     layer.File = gispath & climgis

@@ -166,6 +166,16 @@ Namespace AxComctlLib
             RaiseEvent ColumnClick(Me, New ListViewEvents_ColumnClickEvent(New ComctlLib.ColumnHeader(Columns(e.Column))))
         End Sub
 
+        Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            ' Mono lays out the column headings only while the list is shown: a list whose
+            ' columns were added while hidden gets them laid out again here.
+            If Visible AndAlso MyBase.View = System.Windows.Forms.View.Details Then
+                HeaderStyle = ColumnHeaderStyle.Nonclickable
+                HeaderStyle = ColumnHeaderStyle.Clickable
+            End If
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 

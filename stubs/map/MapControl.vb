@@ -106,7 +106,8 @@ Namespace MapStandIn
         Private Sub Fit()
             Dim r = DirectCast(If(shown, GetFullExtent()), MapRectangle)
             Dim w = Math.Max(ClientSize.Width, 1), h = Math.Max(ClientSize.Height, 1)
-            pixelsPerUnit = Math.Min(w / Math.Max(r.Right - r.Left, 1.0E-300), h / Math.Max(r.Top - r.Bottom, 1.0E-300))
+            ' A margin of a marker's size keeps the points on the extent's edges whole.
+            pixelsPerUnit = Math.Min(Math.Max(w - 16, 1) / Math.Max(r.Right - r.Left, 1.0E-300), Math.Max(h - 16, 1) / Math.Max(r.Top - r.Bottom, 1.0E-300))
             originX = (r.Left + r.Right) / 2 - w / 2 / pixelsPerUnit
             originY = (r.Bottom + r.Top) / 2 + h / 2 / pixelsPerUnit
         End Sub
