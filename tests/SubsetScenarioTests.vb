@@ -1,0 +1,48 @@
+Public Class SubsetScenarioTests
+
+    Private Shared Function DataIds(fileName As String) As List(Of String)
+        Return File.ReadAllLines(fileName).Where(Function(line) Not line.StartsWith("#") AndAlso line.Length > 17 AndAlso IsNumeric(Mid(line, 1, 4))).Select(Function(line) Trim(Mid(line, 6, 12))).Distinct().ToList()
+    End Function
+
+    <Fact>
+    Public Sub ASubsetOfTwoStationsWritesFilesHoldingOnlyThoseTwo()
+        Dim folder As String = CopyOfSample("climate")
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, "climsample.rcu"))
+        End Using
+        Dim dialog As New statecui.frmCreateNew
+        dialog.Show()
+        dialog.txtName.Text = "twostations"
+        dialog.lstEntries.SetItemChecked(0, True)
+        dialog.lstEntries.SetItemChecked(1, True)
+
+        Using New MessageBoxAnswerer(DialogResult.No)
+            dialog.cmdCreate.PerformClick()
+        End Using
+
+        Dim subset As String = Path.Combine(Path.GetDirectoryName(folder), "twostations")
+        Assert.Equal({"3005", "3553"}, File.ReadAllLines(Path.Combine(subset, "twostations.cli")).Where(Function(line) Not line.StartsWith("#")).Select(Function(line) Trim(Mid(line, 1, 12))))
+        Assert.Equal({"3005", "3553"}, DataIds(Path.Combine(subset, "twostations.tmp")))
+        Assert.Equal({"3005", "3553"}, DataIds(Path.Combine(subset, "twostations.fd")))
+        Assert.Contains("ClimateStation = twostations.cli", File.ReadAllLines(Path.Combine(subset, "twostations.rcu")))
+    End Sub
+
+    <Fact>
+    Public Sub ASubsetWithNothingChosenIsRefused()
+        Dim folder As String = CopyOfSample("climate")
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, "climsample.rcu"))
+        End Using
+        Dim dialog As New statecui.frmCreateNew
+        dialog.Show()
+        dialog.txtName.Text = "nothing"
+
+        Using answers As New MessageBoxAnswerer()
+            dialog.cmdCreate.PerformClick()
+            Assert.StartsWith("Nothing is selected.", answers.Texts.Single())
+        End Using
+        dialog.Close()
+
+        Assert.False(Directory.Exists(Path.Combine(Path.GetDirectoryName(folder), "nothing")))
+    End Sub
+End Class
