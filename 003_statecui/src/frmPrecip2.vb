@@ -243,7 +243,7 @@ Friend Class frmPrecip2
         charttitle = Me.Label1.Text
         line_graph_template = "MonthlyClimChart.xlt"
 
-        If tmpcalyr = True Then
+        If pptcalyr = True Then
             Call ExcelCharting.CreateExcelChartFromMonthlyDataGridView(Me.dgv_monthly_values, False, line_graph_template, categorylabel, valuelabel, charttitle)
         Else
             Call ExcelCharting.CreateExcelChartFromMonthlyDataGridView(Me.dgv_monthly_values, True, line_graph_template, categorylabel, valuelabel, charttitle)

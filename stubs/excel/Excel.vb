@@ -1,9 +1,10 @@
 ' Stands in for Microsoft Excel as the program drives it (Microsoft.Office.Interop.Excel: the
 ' application reached by CreateObject("Excel.Application"), its workbooks, sheets, cells, ranges
-' and charts), which is not to be had here. Workbooks, sheets, cells and charts are held in memory.
-' The chart templates (*.xlt) do not exist, so a workbook's worksheets and charts are made the
-' first time they are asked for by name, and a new chart holds empty series as a template would.
-' Only the members the program uses.
+' and charts), a host program which is not to be had here. Workbooks, sheets, cells and charts are
+' held in memory; Visible = True opens a window that draws each chart from its series (with
+' ZedGraph, in WorkbookWindow.vb) and shows each worksheet's cells. The chart templates (*.xlt) do
+' not exist, so a workbook's worksheets and charts are made the first time they are asked for by
+' name, and a new chart holds empty series as a template would. Only the members the program uses.
 Option Strict Off
 Option Explicit On
 
@@ -24,7 +25,7 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Application
 
         Private ReadOnly mWorkbooks As Workbooks
-        Private mVisible As Boolean
+        Private mWindow As WorkbookWindow
 
         Public Sub New()
             mWorkbooks = New Workbooks(Me)
@@ -36,12 +37,18 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        ''' <summary>Whether the window of the workbooks shows; showing it draws them as they are now.</summary>
         Public Property Visible() As Boolean
             Get
-                Return mVisible
+                Return mWindow IsNot Nothing AndAlso Not mWindow.IsDisposed AndAlso mWindow.Visible
             End Get
             Set(ByVal value As Boolean)
-                mVisible = value
+                If mWindow IsNot Nothing AndAlso Not mWindow.IsDisposed Then mWindow.Close()
+                mWindow = Nothing
+                If value Then
+                    mWindow = New WorkbookWindow(Me)
+                    mWindow.Show()
+                End If
             End Set
         End Property
 
@@ -93,7 +100,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' empty and makes its sheets and charts when they are first asked for.
         ''' </summary>
         Public Function Add(Optional ByVal Template As Object = Nothing) As Workbook
-            Dim book As New Workbook(mApplication)
+            Dim book As New Workbook(mApplication, If(Template Is Nothing, "", CStr(Template)))
             mItems.Add(book)
             Return book
         End Function
@@ -116,11 +123,69 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Workbook
 
         Private ReadOnly mApplication As Application
+        Private ReadOnly mTemplate As String
         Private ReadOnly mWorksheets As New Sheets(Function(name As String) New Worksheet(name))
         Private ReadOnly mCharts As New Sheets(Function(name As String) New Chart(name))
 
-        Friend Sub New(ByVal application As Application)
+        Friend Sub New(ByVal application As Application, ByVal template As String)
             mApplication = application
+            mTemplate = template.Substring(template.LastIndexOfAny(New Char() {"\"c, "/"c}) + 1)
+        End Sub
+
+        ''' <summary>The name of the template it was made from, without its extension ("Book" without one).</summary>
+        Public ReadOnly Property Name() As String
+            Get
+                Return If(mTemplate = "", "Book", IO.Path.GetFileNameWithoutExtension(mTemplate))
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Binds what the template's chart took from its sheet and the program leaves unset: a series
+        ''' the program leaves unnamed is named by the header cells the program writes above its
+        ''' values (series n one column after series n - 1; in the time series report, the rows of
+        ''' the name, the data type and the units, not that of the source file). The daily climate
+        ''' template's chart, which the program never binds, plots its "Processed Data" sheet: the
+        ''' dates in column 1 against the values in column 2 from row 27 on, under the title in row
+        ''' 25 and the axis titles in row 26.
+        ''' </summary>
+        Friend Sub BindTemplateCharts()
+            Dim chartName As String = "Chart", sheetName As String = "Data"
+            Dim firstRow As Integer = 2, lastRow As Integer = 2, firstColumn As Integer = 2
+            Select Case mTemplate.ToLowerInvariant()
+                Case "monthlyclimchart.xlt", "monthlydiversionchart.xlt", "dailycropcoefficientchart.xlt", "pmcropcoefficientchart.xlt"
+                Case "annualcropacreagechart.xlt"
+                    chartName = "CropDistChart"
+                    firstColumn = 3
+                Case "statecumonthlytimeserieschart.xlt"
+                    chartName = "Graph"
+                    lastRow = 4
+                Case "dailyclimatedatachart.xlt"
+                    sheetName = "Processed Data"
+                    firstRow = 26
+                    lastRow = 26
+                Case Else
+                    Return
+            End Select
+            Dim data As Worksheet = CType(mWorksheets.Item(sheetName), Worksheet)
+            Dim graph As Chart = CType(mCharts.Item(chartName), Chart)
+            If sheetName = "Processed Data" Then
+                Dim last As Integer = Math.Max(data.UsedRange.LastRow, 27)
+                graph.SeriesCollection(1).XValues = data.Range(data.Cells(27, 1), data.Cells(last, 1))
+                graph.SeriesCollection(1).Values = data.Range(data.Cells(27, 2), data.Cells(last, 2))
+                graph.ChartTitle.Text = CStr(data.Cells(25, 1).Value)
+                graph.Axes(XlAxisType.xlCategory).AxisTitle.Text = CStr(data.Cells(26, 1).Value)
+                graph.Axes(XlAxisType.xlValue).AxisTitle.Text = CStr(data.Cells(26, 2).Value)
+            End If
+            For n As Integer = 1 To graph.SeriesCollection.Count
+                Dim line As Series = graph.SeriesCollection(n)
+                If line.Values Is Nothing OrElse CStr(line.Name) <> "" Then Continue For
+                Dim header As New List(Of String)
+                For r As Integer = firstRow To lastRow
+                    Dim text As String = Trim(CStr(data.GetValue(r, firstColumn + n - 1)))
+                    If text <> "" Then header.Add(text)
+                Next
+                line.Name = String.Join(" ", header)
+            Next
         End Sub
 
         Public ReadOnly Property Application() As Application
@@ -160,6 +225,13 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Count() As Integer
             Get
                 Return mItems.Count
+            End Get
+        End Property
+
+        ''' <summary>The sheets, in the order they were made.</summary>
+        Friend ReadOnly Property All() As List(Of Object)
+            Get
+                Return mItems
             End Get
         End Property
 
@@ -373,7 +445,7 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>
     ''' A chart sheet: title, axis titles, legend and series. A new chart holds empty series, as
-    ''' the templates did; only series given values are plotted.
+    ''' the templates did, and a legend, as a new chart does; only series given values are plotted.
     ''' </summary>
     Public Class Chart
 
@@ -384,7 +456,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly mLegend As Legend
         Private ReadOnly mSeries As SeriesCollection
         Private ReadOnly mAxes As New Dictionary(Of Integer, Axis)
-        Private mHasLegend As Boolean
+        Private mHasLegend As Boolean = True
 
         Friend Sub New(ByVal name As String)
             mName = name
