@@ -492,10 +492,10 @@ Partial Friend Class frmWBSum_New
         Dim DataSourceFileName As String
         If scenfull = "" Then
         Else
-            ' Swaps the last four characters of scenfull for ".BD1"; for example, run1.ccu becomes
-            ' run1.BD1. A scenfull shorter than four characters makes Left throw
+            ' Swaps the last four characters of scenfull for ".bd1"; for example, run1.ccu becomes
+            ' run1.bd1. A scenfull shorter than four characters makes Left throw
             ' ArgumentException.
-            DataSourceFileName = VB.Left(scenfull, Len(scenfull) - 4) & ".BD1"
+            DataSourceFileName = VB.Left(scenfull, Len(scenfull) - 4) & ".bd1"
             If My.Computer.FileSystem.FileExists(DataSourceFileName) Then
                 Text1.Text = DataSourceFileName
             End If
