@@ -196,6 +196,7 @@ Module PublicFunctions
         'EMPTY THE CONTENTS OF THE DATASETTABLE OBJECTS
         'CLEAR THE CONTENTS IN THE DATASETS
         StateCUDataSet.Clear()
+        bpopulatedatatables() ' the report generator's token table, filled only at start-up, is refilled
         StateCUSourceDataSet.Clear()
         StateCUTargetDataSet.Clear()
         ' This always returns True. Callers cannot detect a failure from the result.

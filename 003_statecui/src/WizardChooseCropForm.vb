@@ -14,6 +14,8 @@ Public Class WizardChooseCropForm
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Dim num_crops_selected As Int16 = 0
         Dim total_crop_percent As Single = 0.0
+        ' Commits the grid's current row, whose pending ticks and acres the CDS writer's Select misses.
+        Me.BindingContext(StateCUDataSet.Tables("wizard_crop_list")).EndCurrentEdit()
         For Each row As System.Data.DataRow In StateCUDataSet.Tables("wizard_crop_list").Rows
             If row("select_crop") Then
                 num_crops_selected += 1
