@@ -34,6 +34,9 @@ Partial Module PublicFunctions
         ' This only drops the local reference; the table stays in the data set.
         Table1 = Nothing
 
+        ' A new file keeps no comment records from a file loaded earlier.
+        StateCUSourceDataSet.Tables("rcu_copied_records").Clear()
+
         'Add blank rows to the scenario_files table in the StateCUSourceDataSet database for each token, one row per token
         Table1 = StateCUSourceDataSet.Tables("scenario_files")
         ' Clear removes rows outright instead of marking them Deleted, so the table afterwards

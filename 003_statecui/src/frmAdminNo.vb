@@ -445,7 +445,9 @@ SaveAs_Error:
 
             End With
 
-        ElseIf frmDailyProcessing.Option2.Enabled = True Or frmDailyProcessing.Option4.Enabled = True Then
+        ' Options 2 and 4 are enabled exactly when the monthly administration file is named (see
+        ' frmDailyProcessing_Load); their Enabled reads False here while that dialog waits on this one.
+        ElseIf admfile <> "" Then
 
             Label1.Text = "Monthly Administration Data:"
 

@@ -237,7 +237,8 @@ Friend Class frmClimControl
         Me.TabStripclim.Height = TABCtlHeight
         ' All panels get the same bounds and sit on top of each other, so the visible one is
         ' chosen by z-order. This moves the second panel from its designer position onto the
-        ' first.
+        ' first. The form is loaded again each time it is shown, so its tabs are laid anew.
+        TabStripclim.TabPages.Clear()
         For i = 0 To Me.fraTabclim.Count - 1
             With fraTabclim(i)
                 .SetBounds(20, 89, 528, 212)

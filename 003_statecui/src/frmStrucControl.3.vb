@@ -44,6 +44,8 @@ Partial Friend Class frmStrucControl
 		'*** initialize frames ***
 		Dim i As Short
 		' All tab frames share one position. Bringing frame 0 to the front shows the first tab.
+		' The form is loaded again each time it is shown, so its tabs are laid anew.
+		TabStrip1.TabPages.Clear()
 		For i = 0 To fraTab.Count() - 1
             With fraTab(i)
                 .SetBounds(12, 80, 535, 250)
@@ -241,6 +243,7 @@ Partial Friend Class frmStrucControl
 		End Select
 		
 		'*** get structure/well balance ID numbers ***
+		FourWBCombo.Items.Clear()
 		For i = 1 To NumStr
 			' Structure IDs are added in order from index 1. The combo index is one less than the
 			' structure number.

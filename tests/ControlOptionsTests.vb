@@ -1,0 +1,269 @@
+Imports System.Text
+
+''' <summary>
+''' The scenario file list (.rcu, frmRCU2) and the model control options (.ccu: frmClimControl,
+''' frmStrucControl with frmDailyProcessing, frmAdminNo and frmDDD2), driven from the main window
+''' as a user opens them. The program shows these forms modally, so each test queues what the user
+''' would do in a form for when that form is on screen.
+''' </summary>
+Public Class ControlOptionsTests
+
+    ''' <summary>Runs an action once, as soon as a condition holds (checked on the UI thread).</summary>
+    Private Shared Sub WhenTrue(condition As Func(Of Boolean), action As Action)
+        Dim watch As New Timer With {.Interval = 100}
+        AddHandler watch.Tick, Sub()
+                                   If Not condition() Then Return
+                                   watch.Stop()
+                                   action()
+                               End Sub
+        watch.Start()
+    End Sub
+
+    ''' <summary>Runs an action on a form of type T once it is on screen.</summary>
+    Private Shared Sub WhenShown(Of T As Form)(action As Action(Of T))
+        WhenTrue(Function() Shown(Of T)() IsNot Nothing, Sub() action(Shown(Of T)()))
+    End Sub
+
+    Private Shared Function Shown(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+    End Function
+
+    ''' <summary>
+    ''' Adds water rights, monthly administration numbers and daily diversions for two of the
+    ''' structure sample's structures to a copy of it, named in its .rcu as a user adds them with
+    ''' Edit › Input File List.
+    ''' </summary>
+    Private Shared Function StructureSampleWithAdministrationData() As String
+        Dim folder As String = CopyOfSample("structure")
+        Dim ids() As String = {"0300905", "0301011"}
+        Dim ddy As New StringBuilder("# Daily historical diversions (cfs)" & vbLf & "    1/1990  -     12/1992  CFS  CYR" & vbLf)
+        Dim adm As New StringBuilder("# Monthly administration numbers" & vbLf & "    1/1990  -     12/1992 ACFT  CYR" & vbLf)
+        Dim ddr As New StringBuilder("# Direct diversion rights" & vbLf)
+        For year As Integer = 1990 To 1992
+            For month As Integer = 1 To 12
+                For Each id As String In ids
+                    ddy.Append(year.ToString().PadLeft(4) & month.ToString().PadLeft(4) & " " & id.PadRight(12))
+                    For day As Integer = 1 To 31
+                        ddy.Append(If(day <= Date.DaysInMonth(year, month), "5.00", "-999.00").PadLeft(8))
+                    Next
+                    ddy.Append(vbLf)
+                Next
+            Next
+            adm.Append(year.ToString().PadRight(8) & String.Concat(Enumerable.Repeat("99999.00000".PadLeft(14), 12)) & vbLf)
+        Next
+        For Each id As String In ids
+            ddr.Append((id & ".01").PadRight(12) & ("RIGHT " & id).PadRight(24) & id.PadRight(12) & "12345.00000".PadLeft(16) & "50.00".PadLeft(8) & "1".PadLeft(8) & vbLf)
+        Next
+        File.WriteAllText(Path.Combine(folder, "strsample.ddy"), ddy.ToString())
+        File.WriteAllText(Path.Combine(folder, "strsample.adm"), adm.ToString())
+        File.WriteAllText(Path.Combine(folder, "strsample.ddr"), ddr.ToString())
+        File.AppendAllText(Path.Combine(folder, "strsample.rcu"), "Diversion_Right = strsample.ddr" & vbLf & "AdministrationDate_Monthly = strsample.adm" & vbLf & "Diversion_Historic_Daily = strsample.ddy" & vbLf)
+        Return folder
+    End Function
+
+    <Fact>
+    Public Sub InputFileListSaveWritesTheChangedRowsAndReopensTheScenario()
+        Dim main As statecui.initfm = MainForm()
+        Dim folder As String = CopyOfSample("climate")
+        Dim rcu As String = Path.Combine(folder, "climsample.rcu")
+        Using New MessageBoxAnswerer()
+            main.scenario_open(rcu)
+        End Using
+        ' A file that has gone since the open is blanked when the list is loaded.
+        File.Delete(Path.Combine(folder, "climsample.vap"))
+
+        WhenShown(Of statecui.frmRCU2)(
+            Sub(form)
+                Dim wind As DataGridViewRow = form.dgv_data.Rows.Cast(Of DataGridViewRow)().First(Function(row) CStr(row.Cells("token").Value) = "Wind_Daily")
+                form.dgv_data.CurrentCell = wind.Cells("file_name")
+                form.DeleteToolStripMenuItem.PerformClick()
+                form.SaveToolStripMenuItem_Click(Nothing, EventArgs.Empty)
+                form.mnuExit_Click(Nothing, EventArgs.Empty)
+            End Sub)
+        Using New MessageBoxAnswerer()
+            main.mnuInputFileList_Click(Nothing, EventArgs.Empty)
+        End Using
+
+        Dim written As String = File.ReadAllText(rcu)
+        Assert.Contains("MaxTemperature_Daily = ", written)
+        Assert.DoesNotContain("Wind_Daily", written)
+        Assert.DoesNotContain("VaporPressure_Daily", written)
+        Assert.True(File.Exists(rcu & ".backup"))
+        ' The scenario was opened again from the new list.
+        Assert.Equal("", statecui.Dimensions.wndfile)
+        Assert.EndsWith("climsample.tmx", statecui.Dimensions.tmxfile)
+        Assert.True(main.mnuRun.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ClimateControlSaveWritesTheChangedOptionsToTheCcu()
+        Dim main As statecui.initfm = MainForm()
+        Dim folder As String = CopyOfSample("climate")
+        Dim rcu As String = Path.Combine(folder, "climsample.rcu")
+        Using New MessageBoxAnswerer()
+            main.scenario_open(rcu)
+        End Using
+        Dim rcuBefore As String = File.ReadAllText(rcu)
+        Dim tabs As New List(Of Integer)
+
+        WhenShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdNo.PerformClick())
+        WhenShown(Of statecui.frmClimControl)(
+            Sub(form)
+                tabs.Add(form.TabStripclim.TabPages.Count)
+                form.TabStripclim.SelectedIndex = 1
+                form.EffPrecOption2.Checked = True
+                form.txtInpBegYr.Text = "1991"
+                form.mnuSave_Click(Nothing, EventArgs.Empty)
+            End Sub)
+        main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+        ' Shown again, the form has its two tabs once more, not four.
+        WhenShown(Of statecui.frmClimControl)(
+            Sub(form)
+                tabs.Add(form.TabStripclim.TabPages.Count)
+                form.mnuExit_Click(Nothing, EventArgs.Empty)
+            End Sub)
+        main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+
+        Assert.Equal({2, 2}, tabs)
+        Dim ccu() As String = File.ReadAllLines(Path.Combine(folder, "climsample.ccu"))
+        Assert.Contains(ccu, Function(line) line.StartsWith(" 1991  1992"))
+        Assert.Contains(ccu, Function(line) line.StartsWith("2 ") AndAlso line.Contains("rn_xco"))
+        Assert.Equal(rcuBefore, File.ReadAllText(rcu))
+        Using New MessageBoxAnswerer()
+            main.scenario_open(rcu)
+        End Using
+        Assert.Equal(2, statecui.Dimensions.iprec)
+        Assert.Equal(1991, statecui.Dimensions.intInpBegYr)
+    End Sub
+
+    <Fact>
+    Public Sub StructureControlSaveWritesTheCcuAndRecordsItInTheScenario()
+        Dim main As statecui.initfm = MainForm()
+        Dim folder As String = CopyOfSample("structure")
+        Dim rcu As String = Path.Combine(folder, "strsample.rcu")
+        Using New MessageBoxAnswerer()
+            main.scenario_open(rcu)
+        End Using
+
+        WhenShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdYes.PerformClick())
+        WhenShown(Of statecui.frmStrucControl)(
+            Sub(form)
+                form.Option2.Checked = True
+                form.mnuSave_Click(Nothing, EventArgs.Empty)
+            End Sub)
+        Using New MessageBoxAnswerer()
+            main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+        End Using
+
+        Assert.Contains(File.ReadAllLines(Path.Combine(folder, "strsample.ccu")), Function(line) line.StartsWith("2 ") AndAlso line.Contains("typout"))
+        Dim list As String = File.ReadAllText(rcu)
+        Assert.StartsWith("# Modified (updated ccu file name)", list)
+        Assert.Contains("CUControl = ", list)
+        Using New MessageBoxAnswerer()
+            main.scenario_open(rcu)
+        End Using
+        Assert.Equal(2, statecui.Dimensions.iout1)
+        Assert.Equal(1, statecui.Dimensions.iclim)
+    End Sub
+
+    <Fact>
+    Public Sub AStartYearOutsideTheRecordIsRefusedAndNothingIsWritten()
+        Dim main As statecui.initfm = MainForm()
+        Dim folder As String = CopyOfSample("structure")
+        Using New MessageBoxAnswerer()
+            main.scenario_open(Path.Combine(folder, "strsample.rcu"))
+        End Using
+        Dim ccu As String = Path.Combine(folder, "strsample.ccu")
+        Dim before As String = File.ReadAllText(ccu)
+
+        WhenShown(Of statecui.frmStrucControl)(
+            Sub(form)
+                form.txtInpBegYr.Text = "1985"
+                form.mnuSave_Click(Nothing, EventArgs.Empty)
+                form.txtInpBegYr.Text = "1990"
+                form.mnuExit_Click(Nothing, EventArgs.Empty)
+            End Sub)
+        Using answers As New MessageBoxAnswerer()
+            main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+            Assert.Contains("Analysis period start year must be within the available record years.", answers.Texts)
+        End Using
+
+        Assert.Equal(before, File.ReadAllText(ccu))
+        Assert.False(File.Exists(Path.Combine(folder, "temporar")))
+    End Sub
+
+    <Fact>
+    Public Sub MonthlyAdministrationNumbersAreSavedFromTheDailyProcessingDialog()
+        Dim main As statecui.initfm = MainForm()
+        Dim folder As String = StructureSampleWithAdministrationData()
+        Using New MessageBoxAnswerer()
+            main.scenario_open(Path.Combine(folder, "strsample.rcu"))
+        End Using
+        Dim gridTitle As String = ""
+
+        WhenShown(Of statecui.frmStrucControl)(
+            Sub(form)
+                form.optionWatRtYes.Checked = True
+                form.cmdDailyProcessingSwitch.PerformClick()
+            End Sub)
+        WhenShown(Of statecui.frmDailyProcessing)(
+            Sub(form)
+                form.Option4.Checked = True
+                form.cmdAdminNo.PerformClick()
+            End Sub)
+        WhenShown(Of statecui.frmAdminNo)(
+            Sub(form)
+                gridTitle = form.Label1.Text
+                form.dgv1(1, 0).Value = 12345.5
+                form.mnuSave_Click(Nothing, EventArgs.Empty)
+            End Sub)
+        WhenShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdNo.PerformClick())
+        ' The control options stay open once the administration dialogs have closed.
+        WhenTrue(Function() Shown(Of statecui.frmDailyProcessing)() Is Nothing AndAlso Shown(Of statecui.frmAdminNo)() Is Nothing AndAlso Shown(Of statecui.frmStrucControl)() IsNot Nothing,
+                 Sub() Shown(Of statecui.frmStrucControl)().mnuExit_Click(Nothing, EventArgs.Empty))
+        Using New MessageBoxAnswerer()
+            main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+        End Using
+
+        Assert.Equal("Monthly Administration Data:", gridTitle)
+        Dim adm() As String = File.ReadAllLines(Path.Combine(folder, "strsample.adm"))
+        Assert.Contains(adm, Function(line) line.StartsWith("1990") AndAlso line.Substring(8, 14) = "   12345.50000")
+    End Sub
+
+    <Fact>
+    Public Sub DailyDiversionsAreSavedFromTheDailyProcessingDialog()
+        Dim main As statecui.initfm = MainForm()
+        Dim folder As String = StructureSampleWithAdministrationData()
+        Using New MessageBoxAnswerer()
+            main.scenario_open(Path.Combine(folder, "strsample.rcu"))
+        End Using
+
+        WhenShown(Of statecui.frmStrucControl)(
+            Sub(form)
+                form.optionWatRtYes.Checked = True
+                form.cmdDailyProcessingSwitch.PerformClick()
+                form.mnuExit_Click(Nothing, EventArgs.Empty)
+            End Sub)
+        WhenShown(Of statecui.frmDailyProcessing)(
+            Sub(form)
+                form.Option2.Checked = True
+                form.cmdViewDailyDiversions.PerformClick()
+                form.cmdCancel.PerformClick()
+            End Sub)
+        WhenShown(Of statecui.frmDDD2)(
+            Sub(form)
+                form.cboStructure.SelectedItem = "0301011"
+                form.dgv_daily_values(2, 0).Value = 7.5F
+                form.mnuSave_Click(Nothing, EventArgs.Empty)
+                form.mnuExit_Click(Nothing, EventArgs.Empty)
+            End Sub)
+        Using New MessageBoxAnswerer()
+            main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+        End Using
+
+        Dim ddy() As String = File.ReadAllLines(Path.Combine(folder, "strsample.ddy"))
+        Assert.Contains(ddy, Function(line) line.StartsWith("1990   1 0301011         7.50    5.00"))
+        Assert.Contains(ddy, Function(line) line.StartsWith("1990   1 0300905         5.00    5.00"))
+        Assert.Contains("    1/1990  -     12/1992  CFS  CYR", ddy)
+    End Sub
+End Class
