@@ -57,11 +57,14 @@ Partial Friend Class frmClimWts
 		End Select
 		' The local Cancel is only a copy; the close is stopped only by writing it back here.
 		eventArgs.Cancel = Cancel
+		If Cancel Then ok_to_validate = True
 	End Sub
 	
 	Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click
 		' 99 sends the closing handler to the save prompt.
 		ExitFlagfrmClimWts = 99
+		' Mono's Close validates every box, the empty ones of unused rows too; the data are checked on saving.
+		ok_to_validate = False
 		Me.Close()
 	End Sub
 	
@@ -77,6 +80,7 @@ Partial Friend Class frmClimWts
 	Public Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
 		If GetClimateWtsFormData = True Then
 			ExitFlagfrmClimWts = 1
+			ok_to_validate = False
 			Me.Close()
 		End If
 	End Sub
@@ -84,6 +88,7 @@ Partial Friend Class frmClimWts
 	Public Sub mnuSaveAs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSaveAs.Click
 		If GetClimateWtsFormData = True Then
 			ExitFlagfrmClimWts = 2
+			ok_to_validate = False
 			Me.Close()
 		End If
 	End Sub

@@ -87,17 +87,17 @@ Friend Class frmStrucInfo
 		Next ii
 		'inactive until list click
 		txtCounty.Enabled = False
-		' &H8000000F is the OLE button-face system colour, used while the fields are inactive; the
-		' list click restores the window colour &H80000005.
-		txtCounty.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+		' The button-face system colour is used while the fields are inactive; the list click
+		' restores the window colour.
+		txtCounty.BackColor = System.Drawing.SystemColors.Control
 		txtHuc.Enabled = False
-		txtHuc.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+		txtHuc.BackColor = System.Drawing.SystemColors.Control
 		txtLatitude.Enabled = False
-		txtLatitude.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+		txtLatitude.BackColor = System.Drawing.SystemColors.Control
 		txtElevation.Enabled = False
-		txtElevation.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+		txtElevation.BackColor = System.Drawing.SystemColors.Control
 		txtSMCap.Enabled = False
-		txtSMCap.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+		txtSMCap.BackColor = System.Drawing.SystemColors.Control
 		Command8.Enabled = False
 		Command3.Enabled = False
         Button1.Enabled = False
@@ -129,15 +129,15 @@ Friend Class frmStrucInfo
         Next
 		Me.Label1.Text = Me.ListView2.SelectedItems.Item(0).Text
 		ClimStaExists = 1
-		txtCounty.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtCounty.BackColor = System.Drawing.SystemColors.Window
 		txtCounty.Enabled = True
 		' When the text changes, these assignments fire the TextChanged handlers, which write the
 		' trimmed text straight back into the arrays for selid.
 		txtCounty.Text = Trim(StrLoc1(selid))
-		txtHuc.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtHuc.BackColor = System.Drawing.SystemColors.Window
 		txtHuc.Enabled = True
 		txtHuc.Text = Trim(StrLoc2(selid))
-		txtLatitude.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtLatitude.BackColor = System.Drawing.SystemColors.Window
 		txtLatitude.Enabled = True
 		' -999 marks a missing value and is shown as blanks rather than as a number.
 		If StrLat(selid) = "-999" Then
@@ -145,7 +145,7 @@ Friend Class frmStrucInfo
 		Else
 			txtLatitude.Text = Trim(StrLat(selid))
 		End If
-		txtElevation.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtElevation.BackColor = System.Drawing.SystemColors.Window
 		txtElevation.Enabled = True
 		If StrElev(selid) = "-999" Then
 			txtElevation.Text = "     "
@@ -153,7 +153,7 @@ Friend Class frmStrucInfo
 			txtElevation.Text = Trim(StrElev(selid))
 		End If
 		
-		txtSMCap.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtSMCap.BackColor = System.Drawing.SystemColors.Window
 		txtSMCap.Enabled = True
         ' Four decimals, so 0.15 shows as "0.1500".
         txtSMCap.Text = VB6.Format(StrSoil(selid), "0.0000")
@@ -178,7 +178,7 @@ Friend Class frmStrucInfo
                 Button1.Enabled = False
 				Command6.Enabled = True
 				Command7.Enabled = True
-			Case 5 'XCU
+			Case 4, 5 'Ground water, XCU
 				Command3.Enabled = True
 				Button1.Enabled = True
 				Command6.Enabled = True

@@ -1,0 +1,323 @@
+Imports System.Reflection
+
+''' <summary>
+''' Edit › Structure Information (frmStrucInfo) on copies of the structure sample: the structure
+''' values it saves to .str, and the editors its buttons open (historic diversions and pumping,
+''' crop acreage, efficiencies, irrigation method and pumping, climate weights), each driven as the
+''' program shows it (modal, from the menu) and read back from the file it writes.
+''' </summary>
+Public Class StructureEditorTests
+
+    ''' <summary>Opens a copy of the structure sample and returns its folder.</summary>
+    Private Shared Function OpenStructureSample() As String
+        Dim folder As String = CopyOfSample("structure")
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
+        End Using
+        Return folder
+    End Function
+
+    ''' <summary>
+    ''' Opens Edit › Structure Information, selects the structure's row as a click does and runs the
+    ''' action on the form while it is shown; message boxes are answered No. Returns their texts.
+    ''' </summary>
+    Private Shared Function OnStructureForm(id As String, act As Action(Of statecui.frmStrucInfo)) As List(Of String)
+        Using answers As New MessageBoxAnswerer(DialogResult.No), shown As New OnShown(Of statecui.frmStrucInfo)(
+                Sub(structures)
+                    structures.ListView2.SelectedItems.Clear()
+                    structures.ListView2.Items.Cast(Of ListViewItem)().First(Function(row) row.SubItems(1).Text.Trim() = id).Selected = True
+                    GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(structures.ListView2, {EventArgs.Empty})
+                    act(structures)
+                    If structures.Visible Then structures.mnuExit.PerformClick()
+                End Sub)
+            MainForm().mnuStrucInfo.PerformClick()
+            shown.Check()
+            Return answers.Texts
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Clicks one of the structure form's buttons for the given structure and runs the action on
+    ''' the editor it opens; the editor is then saved with File › Save and closed with File › Exit.
+    ''' </summary>
+    Private Shared Sub EditAndSave(Of T As Form)(id As String, button As Func(Of statecui.frmStrucInfo, Button), edit As Action(Of T))
+        Using editor As New OnShown(Of T)(Sub(form)
+                                              edit(form)
+                                              MenuItem(form, "mnuSave").PerformClick()
+                                              MenuItem(form, "mnuExit").PerformClick()
+                                          End Sub)
+            OnStructureForm(id, Sub(structures) button(structures).PerformClick())
+        End Using
+    End Sub
+
+    Private Shared Function MenuItem(form As Form, name As String) As ToolStripMenuItem
+        Return form.Controls.OfType(Of MenuStrip)().SelectMany(Function(strip) AllItems(strip.Items)).First(Function(item) item.Name = name)
+    End Function
+
+    Private Shared Function AllItems(items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
+        Dim menuItems As IEnumerable(Of ToolStripMenuItem) = items.OfType(Of ToolStripMenuItem)()
+        Return menuItems.Concat(menuItems.SelectMany(Function(item) AllItems(item.DropDownItems)))
+    End Function
+
+    ''' <summary>The data table an editor shows in its grid of the given name.</summary>
+    Private Shared Function GridTable(form As Form, name As String) As DataTable
+        Return CType(CType(form.Controls.Find(name, True).Single(), DataGridView).DataSource, DataTable)
+    End Function
+
+    ''' <summary>The record of a written file that starts with the given text.</summary>
+    Private Shared Function Record(file As String, start As String) As String
+        Return IO.File.ReadAllLines(file).Single(Function(line) line.StartsWith(start))
+    End Function
+
+    ''' <summary>The climate station lines that follow a structure's record in a .str file.</summary>
+    Private Shared Function WeightLines(str As String, id As String) As String()()
+        Dim lines As String() = File.ReadAllLines(str)
+        Dim at As Integer = Array.FindIndex(lines, Function(line) line.StartsWith(id))
+        Dim count As Integer = CInt(Mid(lines(at), 84, 4))
+        Return lines.Skip(at + 1).Take(count).Select(Function(line) line.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub AStructuresValuesSavedRewriteTheStrFile()
+        Dim folder As String = OpenStructureSample()
+        Dim str As String = Path.Combine(folder, "strsample.str")
+        Dim header As String() = File.ReadAllLines(str).TakeWhile(Function(line) line.StartsWith("#")).ToArray()
+
+        OnStructureForm("0301011", Sub(structures)
+                                       structures.txtElevation.Text = "4950"
+                                       structures.mnuSave.PerformClick()
+                                   End Sub)
+
+        Assert.Equal("4950.00", Mid(Record(str, "0301011"), 19, 9).Trim())
+        Dim comments As String() = File.ReadAllLines(str).Where(Function(line) line.StartsWith("#")).ToArray()
+        Assert.Equal(header, comments.Skip(comments.Length - header.Length))
+        Assert.Equal({"3005", "0.60"}, WeightLines(str, "0301011")(0).Take(2))
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsWritesANewStrFileThatTheRcuNamesOnReopening()
+        Dim folder As String = OpenStructureSample()
+        Dim newFile As String = Path.Combine(folder, "structures.str")
+
+        Using New OnShown(Of statecui.frmScenSave)(Sub(question) question.cmdYes.PerformClick())
+            OnStructureForm("0305004", Sub(structures)
+                                           structures.txtSMCap.Text = "0.1800"
+                                           Using New FileDialogAnswerer(structures.CommonDialog1Save, newFile)
+                                               structures.mnuSaveAs.PerformClick()
+                                           End Using
+                                       End Sub)
+        End Using
+
+        Assert.Equal("0.1800", Mid(Record(newFile, "0305004"), 88, 8).Trim())
+        Dim rcu As String() = File.ReadAllLines(Path.Combine(folder, "strsample.rcu"))
+        Assert.EndsWith("structures.str", rcu.Single(Function(line) line.StartsWith("Structure")))
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
+        End Using
+        Dim shown As String = Nothing
+        OnStructureForm("0305004", Sub(structures) shown = structures.txtSMCap.Text)
+        Assert.Equal("0.1800", shown)
+    End Sub
+
+    <Fact>
+    Public Sub AHistoricDiversionSavedIsReadBackFromTheDdhFile()
+        Dim folder As String = OpenStructureSample()
+
+        EditAndSave(Of statecui.frmHistDiv2)("0300905", Function(structures) structures.Command3,
+                                             Sub(editor) GridTable(editor, "dgv_monthly_values").Rows(0)("month1") = 12.5F)
+
+        Dim record1990 As String = Record(Path.Combine(folder, "strsample.ddh"), "1990 0300905 ")
+        Assert.Equal(12.5F, Single.Parse(Mid(record1990, 18, 8)))
+        Assert.Equal(4183.5F, Single.Parse(Mid(record1990, 114, 10)))
+        Assert.Equal(4, File.ReadAllLines(Path.Combine(folder, "strsample.ddh")).Count(Function(line) line.StartsWith("1991 ")))
+    End Sub
+
+    <Fact>
+    Public Sub HistoricPumpingSavedAsANewPvhFileIsNamedByTheRcuAndShownOnReopening()
+        Dim folder As String = OpenStructureSample()
+        Dim newFile As String = Path.Combine(folder, "pumping.pvh")
+
+        Using New OnShown(Of statecui.frmHistDiv2)(Sub(editor)
+                                                       GridTable(editor, "dgv_monthly_values").Rows(0)("month4") = 25.0F
+                                                       Using New FileDialogAnswerer(editor.SaveFileDialog1, newFile)
+                                                           MenuItem(editor, "SaveAsToolStripMenuItem").PerformClick()
+                                                       End Using
+                                                       MenuItem(editor, "mnuExit").PerformClick()
+                                                   End Sub)
+            OnStructureForm("0305004", Sub(structures) structures.Button1.PerformClick())
+        End Using
+
+        Assert.Equal(25.0F, Single.Parse(Mid(Record(newFile, "1990 0305004 "), 42, 8)))
+        Dim rcu As String() = File.ReadAllLines(Path.Combine(folder, "strsample.rcu"))
+        Assert.EndsWith("pumping.pvh", rcu.Single(Function(line) line.StartsWith("Well_Historic_Monthly")))
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
+        End Using
+        Dim april1990 As Object = Nothing
+        Using New OnShown(Of statecui.frmHistDiv2)(Sub(editor)
+                                                       april1990 = GridTable(editor, "dgv_monthly_values").Rows(0)("month4")
+                                                       MenuItem(editor, "mnuExit").PerformClick()
+                                                   End Sub)
+            OnStructureForm("0305004", Sub(structures) structures.Button1.PerformClick())
+        End Using
+        Assert.Equal(25.0F, CSng(april1990))
+    End Sub
+
+    <Fact>
+    Public Sub ACropAcreageSavedIsReadBackFromTheCdsFile()
+        Dim folder As String = OpenStructureSample()
+
+        EditAndSave(Of statecui.frmCDS2)("0300905", Function(structures) structures.Command5,
+                                         Sub(editor) GridTable(editor, "dgv_crop_acreages").Select("crop_name LIKE 'ALFALFA*'").Single()("1990") = 700.0F)
+
+        Dim cds As String() = File.ReadAllLines(Path.Combine(folder, "strsample.cds"))
+        Dim structureAt As Integer = Array.FindIndex(cds, Function(line) line.StartsWith("1990 0300905 "))
+        Assert.Equal(1498.0F, Single.Parse(Mid(cds(structureAt), 36, 10)))
+        Dim alfalfa As String = cds.Skip(structureAt + 1).TakeWhile(Function(line) line.StartsWith(" ")).Single(Function(line) line.Contains("ALFALFA"))
+        Assert.Equal(700.0F, Single.Parse(Mid(alfalfa, 46, 10)))
+    End Sub
+
+    <Fact>
+    Public Sub AnEfficiencySavedIsReadBackFromTheIpyFile()
+        Dim folder As String = OpenStructureSample()
+
+        EditAndSave(Of statecui.frmEff2)("0301011", Function(structures) structures.Command6,
+                                         Sub(editor) GridTable(editor, "dgv_data").Rows(0)("canal_efficiency") = 0.7F)
+
+        Dim record1990 As String = Record(Path.Combine(folder, "strsample.ipy"), "1990 0301011 ")
+        Assert.Equal(0.7F, Single.Parse(Mid(record1990, 18, 6)))
+        Assert.Equal(120.0F, Single.Parse(Mid(record1990, 68, 12)))
+    End Sub
+
+    <Fact>
+    Public Sub APumpingRateSavedIsReadBackFromTheIpyFile()
+        Dim folder As String = OpenStructureSample()
+
+        EditAndSave(Of statecui.frmIPY2)("0301011", Function(structures) structures.Command7,
+                                         Sub(editor) GridTable(editor, "dgv_data").Rows(0)("max_monthly_pumping_af") = 130.0F)
+
+        Dim record1990 As String = Record(Path.Combine(folder, "strsample.ipy"), "1990 0301011 ")
+        Assert.Equal(130.0F, Single.Parse(Mid(record1990, 68, 12)))
+        Assert.Equal(150.0F, Single.Parse(Mid(record1990, 52, 8)))
+    End Sub
+
+    <Fact>
+    Public Sub ClimateWeightsSavedInTheWeightingDialogRewriteTheStrFile()
+        Dim folder As String = OpenStructureSample()
+
+        Using New OnShown(Of statecui.frmClimWts)(Sub(dialog)
+                                                     dialog.txtTmpWt1.Text = "0.40"
+                                                     dialog.txtTmpWt2.Text = "0.35"
+                                                     dialog.mnuSave.PerformClick()
+                                                 End Sub)
+            ' Closing the dialog validates its boxes, the empty ones of the unused rows too.
+            Dim texts As List(Of String) = OnStructureForm("0305004", Sub(structures) structures.Command8.PerformClick())
+            Assert.Empty(texts)
+        End Using
+
+        Dim weights As String()() = WeightLines(Path.Combine(folder, "strsample.str"), "0305004")
+        Assert.Equal({"3005", "0.40", "0.50"}, weights(0).Take(3))
+        Assert.Equal({"3553", "0.35", "0.25"}, weights(1).Take(3))
+        Assert.Equal({"5116", "0.25", "0.25"}, weights(2).Take(3))
+    End Sub
+
+    <Fact>
+    Public Sub AnEfficiencyAboveOneIsRejectedWithItsMessage()
+        Dim folder As String = OpenStructureSample()
+        Dim ipy As String = Path.Combine(folder, "strsample.ipy")
+        Dim before As String = File.ReadAllText(ipy)
+
+        Dim texts As List(Of String) = Nothing
+        Using New OnShown(Of statecui.frmEff2)(Sub(editor)
+                                                   Dim grid As DataGridView = editor.dgv_data
+                                                   grid.CurrentCell = grid.Item(1, 0)
+                                                   grid.BeginEdit(True)
+                                                   grid.EditingControl.Text = "1.5"
+                                                   grid.CurrentCell = grid.Item(2, 0)
+                                                   grid.CancelEdit()
+                                                   MenuItem(editor, "mnuExit").PerformClick()
+                                               End Sub)
+            texts = OnStructureForm("0301011", Sub(structures) structures.Command6.PerformClick())
+        End Using
+
+        Assert.Contains("An efficiency must be a number between 0 and 1", texts)
+        Assert.Equal(before, File.ReadAllText(ipy))
+    End Sub
+
+    ''' <summary>
+    ''' Runs an action on the first visible form of type T that opens while it is in use: a modal
+    ''' form (ShowDialog) blocks the test, so a timer drives it from inside its message loop. A
+    ''' failure inside the action closes the form and is raised again by Check.
+    ''' </summary>
+    Private NotInheritable Class OnShown(Of T As Form)
+        Implements IDisposable
+
+        Private WithEvents Watch As New Timer With {.Interval = 50}
+        Private ReadOnly Act As Action(Of T)
+        Private Ran As Boolean
+        Private Failure As Exception
+
+        Friend Sub New(act As Action(Of T))
+            Me.Act = act
+            Watch.Start()
+        End Sub
+
+        Private Sub Watch_Tick(sender As Object, e As EventArgs) Handles Watch.Tick
+            Dim shown As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(form) form.Visible)
+            If shown Is Nothing Then Return
+            Watch.Stop()
+            Ran = True
+            Try
+                Act(shown)
+            Catch failed As Exception
+                Failure = failed
+                If shown.Visible Then shown.Close()
+            End Try
+        End Sub
+
+        ''' <summary>Fails when the form never opened or the action failed.</summary>
+        Friend Sub Check()
+            If Failure IsNot Nothing Then Throw New Exception(GetType(T).Name & ": " & Failure.Message, Failure)
+            Assert.True(Ran, GetType(T).Name & " was not shown")
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Watch.Stop()
+            Check()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Answers the next showing of a file dialog by typing the given full path into its file name
+    ''' box and choosing its Save button (the fields of Mono's own dialog form).
+    ''' </summary>
+    Private NotInheritable Class FileDialogAnswerer
+        Implements IDisposable
+
+        Private WithEvents Watch As New Timer With {.Interval = 50}
+        Private ReadOnly Dialog As FileDialog
+        Private ReadOnly FileName As String
+
+        Friend Sub New(dialog As FileDialog, fileName As String)
+            Me.Dialog = dialog
+            Me.FileName = fileName
+            Watch.Start()
+        End Sub
+
+        Private Function Part(Of TPart)(name As String) As TPart
+            Return CType(GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog), TPart)
+        End Function
+
+        Private Sub Watch_Tick(sender As Object, e As EventArgs) Handles Watch.Tick
+            Dim form As Form = Part(Of Form)("form")
+            If form Is Nothing OrElse Not form.Visible Then Return
+            Watch.Stop()
+            Part(Of ComboBox)("fileNameComboBox").Text = FileName
+            Part(Of Button)("openSaveButton").PerformClick()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Watch.Stop()
+        End Sub
+    End Class
+End Class
