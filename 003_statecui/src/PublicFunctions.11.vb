@@ -103,8 +103,10 @@ Partial Module PublicFunctions
     End Sub
 	
 	
-	Public Sub CreateRCUFileFromTargetDataset(ByRef myFileName As String, ByRef myCommentRecord As String)
+	Public Sub CreateRCUFileFromTargetDataset(ByVal myFileName As String, ByRef myCommentRecord As String)
 		
+		' A name without a folder (the editors pass rcufile) is the scenario's file in datapath.
+		CompleteStateCUFileName(myFileName)
 		' The backup runs before the StreamWriter below opens, because opening it overwrites the
 		' existing file.
 		file_backup(myFileName)
