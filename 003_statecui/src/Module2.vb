@@ -124,8 +124,8 @@ Module Module2
 			If iover = 1 Then
 				''''''''''''''''''''''''''''''''''''''''''''''''''''end of SaveAs dialog code
 				'
-				' convert the filename lower case
-				NewFileName = VB6.Format(NewFileName, "<")
+				' The names keep their letter case, which the file system here tells apart; they are
+				' only compared without it.
 				
 				'   store your input file as tfile
 				'check if ex file has complete path. If not, add path from .pthout file
@@ -146,13 +146,10 @@ Module Module2
 					temporary_file = datapath & "\temporar"
 				End If
 				
-				'''''lower case for the compare
-				tfile = VB6.Format(tfile, "<")
-				temporary_file = VB6.Format(temporary_file, "<")
 				' When input and output are the same file, the old content is copied to the
 				' scratch file and the original is deleted before anything is written. Until the
 				' caller finishes the save, that content exists only in the scratch file.
-				If Trim(tfile) = Trim(NewFileName) Then
+				If StrComp(Trim(tfile), Trim(NewFileName), CompareMethod.Text) = 0 Then
 					'In & Out are the same file so:
 					' put the output into a temporary file
 					' read temporary file back into input
@@ -272,9 +269,6 @@ Err_Section:
 			temporary_file = datapath & "\temporar"
 		End If
 		
-		'''''lower case for the compare
-		tfile = VB6.Format(tfile, "<")
-		temporary_file = VB6.Format(temporary_file, "<")
 		'
 		'''''''''''''' end of this section that needs to be same for all programs
 		' this section is the same for all programs
@@ -305,8 +299,8 @@ Err_Section:
 		'delete the input file
 		My.Computer.FileSystem.DeleteFile(tfile)
 		'
-		' reopen the input file
-		FileOpen(1, ExistingFile, OpenMode.Output)
+		' reopen the input file, under the full name it was read from
+		FileOpen(1, tfile, OpenMode.Output)
 		' put the comment block in to the file
 		PrintLine(1, "#Modified from " & ExistingFile & " by the StateCU interface.")
 		PrintLine(1, "# ---------------------------")

@@ -625,9 +625,10 @@ WeightedStationErr:
 		Next I
 		If iclim = 0 Then
 			Label11.Text = "Select a climate station or field location:"
-			' At 96 dpi, 2916 twips is about 194 pixels, leaving room for Frame3; 3900 twips below
-			' is about 260 pixels.
-			ListView1.Height = VB6.TwipsToPixelsY(2916)
+			' The list ends just above Frame3 (about 194 pixels at 96 dpi); below, with Frame3
+			' hidden, it ends just above Frame1. Measured from the frames, as the form's font
+			' scaled them.
+			ListView1.Height = Frame3.Top - ListView1.Top - 6
 			txtCounty.Enabled = False
 			txtHuc.Enabled = False
 			txtLatitude.Enabled = False
@@ -666,7 +667,7 @@ WeightedStationErr:
 			AddWeightedStationButton.Visible = False
 			EditWeightedStationButton.Visible = False
 			EditCropTypesButton.Visible = False
-			ListView1.Height = VB6.TwipsToPixelsY(3900)
+			ListView1.Height = Frame1.Top - ListView1.Top - 6
 		End If
 		
 		txtCounty.Enabled = False
@@ -1186,6 +1187,8 @@ SEE_:
             ExistingFile = clifile
             Save(ExistingFile)
         End If
+        ' The old header lines are read back from where Save/SaveAs left the previous content.
+        If PromptForNewFileName And isame = 0 Then cliold = ExistingFile Else cliold = temporary_file
 		Dim Finished As Boolean
 		Dim I As Short
 		Dim tempstring As String
@@ -1279,6 +1282,8 @@ SaveoneError:
             Save(ExistingFile)
 
         End If
+        ' The old header lines are read back from where Save/SaveAs left the previous content.
+        If PromptForNewFileName And isame = 0 Then structold = ExistingFile Else structold = temporary_file
 
         Dim Finished As Boolean
         Dim I As Short
@@ -1441,6 +1446,9 @@ SeeError:
 
     Private Sub txtInstrHt1_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtInstrHt1.Validating
         Dim intInstrHt1 As Single
+        ' A disabled box (showing "NA") is never left by the user; Mono validates every box when
+        ' the form closes.
+        If Not txtInstrHt1.Enabled Then Exit Sub
 
         ' Blank text fails TryParse, so, unlike elevation, an empty height is rejected. The range
         ' is 0 to 100.
@@ -1460,6 +1468,7 @@ SeeError:
 
     Private Sub txtInstrHt2_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtInstrHt2.Validating
         Dim temp As Single
+        If Not txtInstrHt2.Enabled Then Exit Sub
         If Single.TryParse(txtInstrHt2.Text, temp) Then
             Select Case temp
                 Case Is < 0
