@@ -1,5 +1,3 @@
-Imports System.Text
-
 ''' <summary>
 ''' The scenario file list (.rcu, frmRCU2) and the model control options (.ccu: frmClimControl,
 ''' frmStrucControl with frmDailyProcessing, frmAdminNo and frmDDD2), driven from the main window
@@ -26,39 +24,6 @@ Public Class ControlOptionsTests
 
     Private Shared Function Shown(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-    End Function
-
-    ''' <summary>
-    ''' Adds water rights, monthly administration numbers and daily diversions for two of the
-    ''' structure sample's structures to a copy of it, named in its .rcu as a user adds them with
-    ''' Edit › Input File List.
-    ''' </summary>
-    Private Shared Function StructureSampleWithAdministrationData() As String
-        Dim folder As String = CopyOfSample("structure")
-        Dim ids() As String = {"0300905", "0301011"}
-        Dim ddy As New StringBuilder("# Daily historical diversions (cfs)" & vbLf & "    1/1990  -     12/1992  CFS  CYR" & vbLf)
-        Dim adm As New StringBuilder("# Monthly administration numbers" & vbLf & "    1/1990  -     12/1992 ACFT  CYR" & vbLf)
-        Dim ddr As New StringBuilder("# Direct diversion rights" & vbLf)
-        For year As Integer = 1990 To 1992
-            For month As Integer = 1 To 12
-                For Each id As String In ids
-                    ddy.Append(year.ToString().PadLeft(4) & month.ToString().PadLeft(4) & " " & id.PadRight(12))
-                    For day As Integer = 1 To 31
-                        ddy.Append(If(day <= Date.DaysInMonth(year, month), "5.00", "-999.00").PadLeft(8))
-                    Next
-                    ddy.Append(vbLf)
-                Next
-            Next
-            adm.Append(year.ToString().PadRight(8) & String.Concat(Enumerable.Repeat("99999.00000".PadLeft(14), 12)) & vbLf)
-        Next
-        For Each id As String In ids
-            ddr.Append((id & ".01").PadRight(12) & ("RIGHT " & id).PadRight(24) & id.PadRight(12) & "12345.00000".PadLeft(16) & "50.00".PadLeft(8) & "1".PadLeft(8) & vbLf)
-        Next
-        File.WriteAllText(Path.Combine(folder, "strsample.ddy"), ddy.ToString())
-        File.WriteAllText(Path.Combine(folder, "strsample.adm"), adm.ToString())
-        File.WriteAllText(Path.Combine(folder, "strsample.ddr"), ddr.ToString())
-        File.AppendAllText(Path.Combine(folder, "strsample.rcu"), "Diversion_Right = strsample.ddr" & vbLf & "AdministrationDate_Monthly = strsample.adm" & vbLf & "Diversion_Historic_Daily = strsample.ddy" & vbLf)
-        Return folder
     End Function
 
     <Fact>
@@ -195,7 +160,7 @@ Public Class ControlOptionsTests
     <Fact>
     Public Sub MonthlyAdministrationNumbersAreSavedFromTheDailyProcessingDialog()
         Dim main As statecui.initfm = MainForm()
-        Dim folder As String = StructureSampleWithAdministrationData()
+        Dim folder As String = CopyOfSample("structure")
         Using New MessageBoxAnswerer()
             main.scenario_open(Path.Combine(folder, "strsample.rcu"))
         End Using
@@ -233,7 +198,7 @@ Public Class ControlOptionsTests
     <Fact>
     Public Sub DailyDiversionsAreSavedFromTheDailyProcessingDialog()
         Dim main As statecui.initfm = MainForm()
-        Dim folder As String = StructureSampleWithAdministrationData()
+        Dim folder As String = CopyOfSample("structure")
         Using New MessageBoxAnswerer()
             main.scenario_open(Path.Combine(folder, "strsample.rcu"))
         End Using
