@@ -41,4 +41,14 @@ Partial Friend Class Newcrop
         If i9 > 0 Then List1.SelectedIndex = 0
         ok_to_validate = True
     End Sub
+
+    ''' <summary>
+    ''' Closing under Mono runs the Validating handler of every text box, not only the focused one,
+    ''' so the hidden, blank alfalfa cutting fields of any other crop would each show a message. The
+    ''' checks end when the window closes (WM_CLOSE); Newcrop_Load turns them on again.
+    ''' </summary>
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+        If m.Msg = &H10 Then ok_to_validate = False
+        MyBase.WndProc(m)
+    End Sub
 End Class

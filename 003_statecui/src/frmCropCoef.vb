@@ -85,7 +85,8 @@ Partial Friend Class frmCropCoef
 
     End Sub
     Public Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
-        If Not Me.Validate() Then
+        ' EndEdit commits an open cell edit through CellValidating (Mono's Me.Validate does not).
+        If Not DataGridView1.EndEdit() Then
             Exit Sub
         End If
 
@@ -144,7 +145,7 @@ ErrHandler:
     Public Sub mnuSaveAs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSaveAs.Click
         Dim result As DialogResult
         Dim tempspec As String
-        If Not Me.Validate() Then
+        If Not DataGridView1.EndEdit() Then
             Exit Sub
         End If
         On Error GoTo ErrHandler
@@ -730,7 +731,7 @@ ErrHandler:
     Private Shared Sub NotifyUserAndForceRedo(ByVal errorMessage As String, ByVal newValue As DataGridViewCellValidatingEventArgs)
         MessageBox.Show(errorMessage)
         ' Cancel keeps the cell in edit mode until a valid value is entered. It also makes
-        ' Me.Validate return False for Save and Graph.
+        ' EndEdit (Save) and Me.Validate (Graph) return False.
         newValue.Cancel = True
     End Sub
 End Class
