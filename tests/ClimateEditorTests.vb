@@ -1,34 +1,36 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Edit › Climate Station Information (frmClimInfo_Alternative) on copies of the climate sample:
-''' the station and field data it saves to .cli and .str, the weighting dialog frmClimWts, and the
-''' data editors its buttons open, each driven as the program shows it (modal, from the menu).
+''' Edit › Climate Station Information (frmClimInfo_Alternative) on copies of the climate sample
+''' (and of the structure sample for the daily editors and instrument heights): the station and
+''' field data it saves to .cli and .str, the weighting dialog frmClimWts, and the data editors its
+''' buttons open, each driven as the program shows it (modal, from the menu).
 ''' </summary>
 Public Class ClimateEditorTests
 
     ''' <summary>Opens a copy of the climate sample and returns its folder.</summary>
-    ''' <param name="daily">
-    ''' Sets the CU method of the copy's .ccu to Penman-Monteith (5), for which the station form
-    ''' offers the daily editors instead of the monthly ones.
-    ''' </param>
     ''' <param name="folderName">The name of the copy's folder.</param>
-    Private Shared Function OpenClimateSample(Optional daily As Boolean = False, Optional folderName As String = "climate") As String
+    Private Shared Function OpenClimateSample(Optional folderName As String = "climate") As String
         Dim folder As String = CopyOfSample("climate")
         If folderName <> "climate" Then
             Dim renamed As String = Path.Combine(Path.GetDirectoryName(folder), folderName)
             Directory.Move(folder, renamed)
             folder = renamed
         End If
-        If daily Then
-            Dim ccu As String = Path.Combine(folder, "climsample.ccu")
-            Dim lines As String() = File.ReadAllLines(ccu)
-            Dim method As Integer = Array.FindIndex(lines, Function(line) line.Contains("- flag1"))
-            lines(method) = "5" & lines(method).Substring(1)
-            File.WriteAllLines(ccu, lines)
-        End If
         Using New MessageBoxAnswerer()
             MainForm().scenario_open(Path.Combine(folder, "climsample.rcu"))
+        End Using
+        Return folder
+    End Function
+
+    ''' <summary>
+    ''' Opens a copy of the structure sample, whose CU method, Penman-Monteith (5), has the station
+    ''' form offer the daily editors instead of the monthly ones, and returns its folder.
+    ''' </summary>
+    Private Shared Function OpenStructureSample() As String
+        Dim folder As String = CopyOfSample("structure")
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
         End Using
         Return folder
     End Function
@@ -111,6 +113,23 @@ Public Class ClimateEditorTests
         Assert.Equal(header, lines.Take(header.Length))
         Assert.Equal("LARIMER CO", Mid(Record(cli, "3005 "), 30, 20).Trim())
         Assert.Equal(4, lines.Count(Function(line) Not line.StartsWith("#")))
+    End Sub
+
+    <Fact>
+    Public Sub AStationsInstrumentHeightsFollowItsNameInTheCliFile()
+        Dim folder As String = OpenStructureSample()
+        Dim shown As String = Nothing
+
+        OnStationForm("3553", Sub(stations)
+                                  shown = stations.txtInstrHt1.Text
+                                  stations.txtInstrHt2.Text = "9.84"
+                                  stations.mnuSave.PerformClick()
+                              End Sub)
+
+        Assert.Equal("4.92", shown)
+        Dim line As String = Record(Path.Combine(folder, "strsample.cli"), "3553 ")
+        Assert.Equal("GREELEY UNC", Mid(line, 60, 24).Trim())
+        Assert.Equal("  4.92  9.84", Mid(line, 84, 12))
     End Sub
 
     <Fact>
@@ -268,62 +287,62 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub ADailyMaximumTemperatureSavedIsReadBackFromTheTmxFile()
-        Dim folder As String = OpenClimateSample(daily:=True)
+        Dim folder As String = OpenStructureSample()
 
         EditAndSave(Of statecui.frmTMX2)("3005", Function(stations) stations.ViewDailyMaxTempButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(0)("day2") = 51.5F)
 
-        Assert.Equal(51.5F, Field(Record(Path.Combine(folder, "climsample.tmx"), "1990   1 3005 "), 22, 2))
+        Assert.Equal(51.5F, Field(Record(Path.Combine(folder, "strsample.tmx"), "1990   1 3005 "), 22, 2))
     End Sub
 
     <Fact>
     Public Sub ADailyMinimumTemperatureSavedIsReadBackFromTheTmnFile()
-        Dim folder As String = OpenClimateSample(daily:=True)
+        Dim folder As String = OpenStructureSample()
 
         EditAndSave(Of statecui.frmTMN2)("3553", Function(stations) stations.ViewDailyMinTempButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(13)("day3") = 12.5F)
 
-        Assert.Equal(12.5F, Field(Record(Path.Combine(folder, "climsample.tmn"), "1991   2 3553 "), 22, 3))
+        Assert.Equal(12.5F, Field(Record(Path.Combine(folder, "strsample.tmn"), "1991   2 3553 "), 22, 3))
     End Sub
 
     <Fact>
     Public Sub ADailyPrecipitationSavedIsReadBackFromThePdyFile()
-        Dim folder As String = OpenClimateSample(daily:=True)
+        Dim folder As String = OpenStructureSample()
 
         EditAndSave(Of statecui.frmPDY2)("3005", Function(stations) stations.ViewDailyPrecipButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(5)("day10") = 0.42F)
 
-        Assert.Equal(0.42F, Field(Record(Path.Combine(folder, "climsample.pdy"), "1990   6 3005 "), 22, 10))
+        Assert.Equal(0.42F, Field(Record(Path.Combine(folder, "strsample.pdy"), "1990   6 3005 "), 22, 10))
     End Sub
 
     <Fact>
     Public Sub ADailyWindSpeedSavedIsReadBackFromTheWndFile()
-        Dim folder As String = OpenClimateSample(daily:=True)
+        Dim folder As String = OpenStructureSample()
 
         EditAndSave(Of statecui.frmWND2)("5116", Function(stations) stations.ViewDailyWindSpeedButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(0)("day1") = 333.0F)
 
-        Assert.Equal(333.0F, Field(Record(Path.Combine(folder, "climsample.wnd"), "1990   1 5116 "), 22, 1))
+        Assert.Equal(333.0F, Field(Record(Path.Combine(folder, "strsample.wnd"), "1990   1 5116 "), 22, 1))
     End Sub
 
     <Fact>
     Public Sub ADailySolarRadiationSavedIsReadBackFromTheSolFile()
-        Dim folder As String = OpenClimateSample(daily:=True)
+        Dim folder As String = OpenStructureSample()
 
         EditAndSave(Of statecui.frmSOL2)("3005", Function(stations) stations.ViewDailySolarRadButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(6)("day15") = 600.0F)
 
-        Assert.Equal(600.0F, Field(Record(Path.Combine(folder, "climsample.sol"), "1990   7 3005 "), 22, 15))
+        Assert.Equal(600.0F, Field(Record(Path.Combine(folder, "strsample.sol"), "1990   7 3005 "), 22, 15))
     End Sub
 
     <Fact>
     Public Sub ADailyVaporPressureSavedIsReadBackFromTheVapFile()
-        Dim folder As String = OpenClimateSample(daily:=True)
+        Dim folder As String = OpenStructureSample()
 
         EditAndSave(Of statecui.frmVAP2)("3005", Function(stations) stations.ViewDailyVaporPressButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(0)("day4") = 0.5F)
 
-        Assert.Equal(0.5F, Field(Record(Path.Combine(folder, "climsample.vap"), "1990   1 3005 "), 22, 4))
+        Assert.Equal(0.5F, Field(Record(Path.Combine(folder, "strsample.vap"), "1990   1 3005 "), 22, 4))
     End Sub
 
     <Fact>

@@ -109,10 +109,12 @@ Public Class ControlOptionsTests
         Using New MessageBoxAnswerer()
             main.scenario_open(rcu)
         End Using
+        Dim crops As New List(Of String)
 
         WhenShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdYes.PerformClick())
         WhenShown(Of statecui.frmStrucControl)(
             Sub(form)
+                crops.AddRange(form.Combo1.Items.Cast(Of Object)().Select(Function(item) item.ToString()))
                 form.Option2.Checked = True
                 form.mnuSave_Click(Nothing, EventArgs.Empty)
             End Sub)
@@ -120,6 +122,8 @@ Public Class ControlOptionsTests
             main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
         End Using
 
+        ' The subirrigation crop lists offer the crops of the Penman-Monteith coefficient file (.kpm).
+        Assert.Equal({"", "alfalfa", "corn_grain", "grass_pasture", "spring_grain"}, crops)
         Assert.Contains(File.ReadAllLines(Path.Combine(folder, "strsample.ccu")), Function(line) line.StartsWith("2 ") AndAlso line.Contains("typout"))
         Dim list As String = File.ReadAllText(rcu)
         Assert.StartsWith("# Modified (updated ccu file name)", list)
@@ -129,6 +133,7 @@ Public Class ControlOptionsTests
         End Using
         Assert.Equal(2, statecui.Dimensions.iout1)
         Assert.Equal(1, statecui.Dimensions.iclim)
+        Assert.Equal(5, statecui.Dimensions.ioption)
     End Sub
 
     <Fact>

@@ -1,10 +1,11 @@
 ''' <summary>
 ''' Edit › Crop Characteristics/Coefficients: the Newcrop form on the scenario's .cch and, through
-''' its View/Edit Crop Coefficients button, frmCropCoef on the .kbc curve of the chosen crop.
+''' its View/Edit Crop Coefficients button, frmCropCoef on the .kbc curve of the chosen crop (the
+''' .kpm curve in a Penman-Monteith scenario, the structure sample).
 ''' </summary>
 Public Class CropEditorTests
 
-    Private Const CornRow As Integer = 1 ' CORN_GRAIN.TR21, the second crop of the climate sample
+    Private Const CornRow As Integer = 1 ' CORN_GRAIN, the second crop of either sample
 
     ''' <summary>Opens a copy of the climate sample and returns its folder.</summary>
     Private Shared Function OpenClimateSample() As String
@@ -83,6 +84,31 @@ Public Class CropEditorTests
             crops.Close()
         End Using
         Assert.Equal(0.47F, CSng(shown))
+    End Sub
+
+    <Fact>
+    Public Sub APenmanMonteithCoefficientSavedIsReadBackFromTheKpmFile()
+        Dim folder As String = CopyOfSample("structure")
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
+        End Using
+        Dim points As Integer = 0
+
+        Dim edit As Action(Of statecui.frmCropCoef) = Sub(coefficients)
+                                                          points = coefficients.DataGridView1.Rows.Count
+                                                          TypeCoefficient(coefficients, 12, "0.97")
+                                                          coefficients.mnuSave_Click(Nothing, EventArgs.Empty)
+                                                      End Sub
+        Using answers As New MessageBoxAnswerer(), saved As New WhenShown(Of statecui.frmScenSave)(AddressOf AnswerNo), editor As New WhenShown(Of statecui.frmCropCoef)(edit)
+            ShowCropsOnCorn().Command3.PerformClick()
+        End Using
+
+        ' Corn's curve: 11 points by percent of the time to effective cover, 11 by days after it.
+        Assert.Equal(22, points)
+        Dim lines As String() = File.ReadAllLines(Path.Combine(folder, "strsample.kpm"))
+        Dim header As Integer = Array.FindIndex(lines, Function(line) line.Trim() = "2 CORN_GRAIN.ASCEPM")
+        Assert.Equal({"20", "0.97"}, lines(header + 13).Split({" "c}, StringSplitOptions.RemoveEmptyEntries))
+        Assert.Equal("3 GRASS_PASTURE.ASCEPM", lines(header + 23).Trim())
     End Sub
 
     <Fact>

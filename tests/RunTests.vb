@@ -49,6 +49,18 @@ Public Class RunTests
     End Sub
 
     <Fact>
+    Public Sub ARunOnThePenmanMonteithStructureSampleWritesItsOpm()
+        Dim folder As String = CopyOfSample("structure")
+
+        Dim main As statecui.initfm = OpenAndRun(Path.Combine(folder, "strsample.rcu"))
+
+        Assert.Equal("Simulation Performed", main.Label6.Text)
+        Assert.Contains(File.ReadAllLines(Path.Combine(folder, "strsample.log")), Function(line) line.Contains("Penman_CropCoefficient file strsample.kpm"))
+        Assert.Contains("0300905      PLEASANT VALLEY DITCH", File.ReadAllText(Path.Combine(folder, "strsample.opm")))
+        Assert.Equal("Detailed CU Output File (*.opm)", main.tab1.Text)
+    End Sub
+
+    <Fact>
     Public Sub ARunWithAMissingInputShowsTheLogWithoutASuccessLine()
         Dim folder As String = CopyOfSample("structure")
 

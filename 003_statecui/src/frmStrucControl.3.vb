@@ -368,7 +368,7 @@ L2:
 				If GetCropListFromKPMfile() Then
 					Dim kname As String = ""
 					Dim kind As String = ""
-					For i = 1 To intKBCcount
+					For i = 1 To intKPMcount
 						If ParseCropName(cropdata(i), ".", kname, kind) Then
 							Combo1.Items.Add(Trim(kname.ToLower))
 							Combo2.Items.Add(Trim(kname.ToLower))
