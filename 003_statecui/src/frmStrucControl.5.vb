@@ -237,6 +237,8 @@ Partial Friend Class frmStrucControl
     ''' method needs a value of at least 0 (default 0).
     ''' </summary>
     Private Sub EffPrecParam1TextBox_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles EffPrecParam1TextBox.Validating
+        ' A disabled box is never left by the user; Mono validates every box when the form closes.
+        If Not EffPrecParam1TextBox.Enabled Then Exit Sub
         ' Unlike the year boxes, these validators never set e.Cancel. A bad entry is replaced with
         ' the default and Focus is requested instead.
         Dim TestVal1 As Single
@@ -332,6 +334,8 @@ Partial Friend Class frmStrucControl
     ''' other method it must be at least 0, with a default of 0.
     ''' </summary>
     Private Sub EffPrecparam2TextBox_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles EffPrecParam2TextBox.Validating
+        ' A disabled box is never left by the user; Mono validates every box when the form closes.
+        If Not EffPrecParam2TextBox.Enabled Then Exit Sub
         Dim TestVal3 As Single
         Dim TestVal As Single
         If EffPrecOption5.Checked Then
@@ -381,6 +385,8 @@ Partial Friend Class frmStrucControl
     ''' Param3 follows the same rules as Param2, but its method-5 default is 91.
     ''' </summary>
     Private Sub EffPrecparam3TextBox_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles EffPrecParam3TextBox.Validating
+        ' A disabled box is never left by the user; Mono validates every box when the form closes.
+        If Not EffPrecParam3TextBox.Enabled Then Exit Sub
         Dim TestVal3 As Single
         Dim TestVal As Single
         If EffPrecOption5.Checked Then
