@@ -34,6 +34,25 @@ Friend Module TestSupport
         Loop
         Return folder
     End Function
+
+    Friend Function MenuItem(form As Form, name As String) As ToolStripMenuItem
+        Return form.Controls.OfType(Of MenuStrip)().SelectMany(Function(strip) AllItems(strip.Items)).First(Function(item) item.Name = name)
+    End Function
+
+    Friend Function AllItems(items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
+        Dim menuItems As IEnumerable(Of ToolStripMenuItem) = items.OfType(Of ToolStripMenuItem)()
+        Return menuItems.Concat(menuItems.SelectMany(Function(item) AllItems(item.DropDownItems)))
+    End Function
+
+    ''' <summary>The data table an editor shows in its grid of the given name.</summary>
+    Friend Function GridTable(form As Form, name As String) As DataTable
+        Return CType(CType(form.Controls.Find(name, True).Single(), DataGridView).DataSource, DataTable)
+    End Function
+
+    ''' <summary>The record of a written file that starts with the given text.</summary>
+    Friend Function Record(file As String, start As String) As String
+        Return IO.File.ReadAllLines(file).Single(Function(line) line.StartsWith(start))
+    End Function
 End Module
 
 ''' <summary>
@@ -60,6 +79,83 @@ Friend Class MessageBoxAnswerer
                 box.DialogResult = Answer
             End If
         Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Watch.Stop()
+    End Sub
+End Class
+
+''' <summary>
+''' Runs an action on the first visible form of type T that opens while it is in use: a modal
+''' form (ShowDialog) blocks the test, so a timer drives it from inside its message loop. A
+''' failure inside the action closes the form and is raised again by Check.
+''' </summary>
+Friend NotInheritable Class OnShown(Of T As Form)
+    Implements IDisposable
+
+    Private WithEvents Watch As New Timer With {.Interval = 50}
+    Private ReadOnly Act As Action(Of T)
+    Private Ran As Boolean
+    Private Failure As Exception
+
+    Friend Sub New(act As Action(Of T))
+        Me.Act = act
+        Watch.Start()
+    End Sub
+
+    Private Sub Watch_Tick(sender As Object, e As EventArgs) Handles Watch.Tick
+        Dim shown As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(form) form.Visible)
+        If shown Is Nothing Then Return
+        Watch.Stop()
+        Ran = True
+        Try
+            Act(shown)
+        Catch failed As Exception
+            Failure = failed
+            If shown.Visible Then shown.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Fails when the form never opened or the action failed.</summary>
+    Friend Sub Check()
+        If Failure IsNot Nothing Then Throw New Exception(GetType(T).Name & ": " & Failure.Message, Failure)
+        Assert.True(Ran, GetType(T).Name & " was not shown")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Watch.Stop()
+        Check()
+    End Sub
+End Class
+
+''' <summary>
+''' Answers the next showing of a file dialog by typing the given full path into its file name
+''' box and choosing its Save/Open button (the fields of Mono's own dialog form).
+''' </summary>
+Friend NotInheritable Class FileDialogAnswerer
+    Implements IDisposable
+
+    Private WithEvents Watch As New Timer With {.Interval = 50}
+    Private ReadOnly Dialog As FileDialog
+    Private ReadOnly FileName As String
+
+    Friend Sub New(dialog As FileDialog, fileName As String)
+        Me.Dialog = dialog
+        Me.FileName = fileName
+        Watch.Start()
+    End Sub
+
+    Private Function Part(Of TPart)(name As String) As TPart
+        Return CType(GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog), TPart)
+    End Function
+
+    Private Sub Watch_Tick(sender As Object, e As EventArgs) Handles Watch.Tick
+        Dim form As Form = Part(Of Form)("form")
+        If form Is Nothing OrElse Not form.Visible Then Return
+        Watch.Stop()
+        Part(Of ComboBox)("fileNameComboBox").Text = FileName
+        Part(Of Button)("openSaveButton").PerformClick()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
