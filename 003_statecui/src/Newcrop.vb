@@ -134,17 +134,17 @@ Partial Friend Class Newcrop
 		If userdatn(13, lind) = 0 Then
 			Option1.Checked = True
 			Text9.Enabled = True
-			' The two OLE colour codes mark the box as editable or greyed. Keep them paired with
+			' The two system colours mark the box as editable or greyed. Keep them paired with
 			' the Enabled setting in every handler that toggles it.
-			Text9.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			Text9.BackColor = System.Drawing.SystemColors.Window
 		ElseIf userdatn(13, lind) = 1 Then 
 			Option2.Checked = True
 			Text9.Enabled = False
-			Text9.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			Text9.BackColor = System.Drawing.SystemColors.InactiveBorder
 		ElseIf userdatn(13, lind) = 2 Then 
 			Option3.Checked = True
 			Text9.Enabled = False
-			Text9.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			Text9.BackColor = System.Drawing.SystemColors.InactiveBorder
 		End If
 		
 		' Text8 sits in the End frame and maps to field 8. Text9 sits in the Begin frame and maps
@@ -155,15 +155,15 @@ Partial Friend Class Newcrop
 		If userdatn(14, lind) = 0 Then
 			Option5.Checked = True
 			Text8.Enabled = True
-			Text8.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			Text8.BackColor = System.Drawing.SystemColors.Window
 		ElseIf userdatn(14, lind) = 1 Then 
 			Option6.Checked = True
 			Text8.Enabled = False
-			Text8.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			Text8.BackColor = System.Drawing.SystemColors.InactiveBorder
 		ElseIf userdatn(14, lind) = 2 Then 
 			Option7.Checked = True
 			Text8.Enabled = False
-			Text8.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			Text8.BackColor = System.Drawing.SystemColors.InactiveBorder
 		End If
 		
 		Text11.Text = userdatn(11, lind)
@@ -488,7 +488,7 @@ Err_Renamed:
             ' reads back. It writes to the current lind row, so a row must be selected first.
             userdatn(13, lind) = "0"
             Text9.Enabled = True
-            Text9.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+            Text9.BackColor = System.Drawing.SystemColors.Window
 
         End If
 
@@ -500,7 +500,7 @@ Err_Renamed:
 			
 			userdatn(13, lind) = "1"
 			Text9.Enabled = False
-			Text9.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			Text9.BackColor = System.Drawing.SystemColors.InactiveBorder
 			
 		End If
 	End Sub
@@ -511,7 +511,7 @@ Err_Renamed:
 			
 			userdatn(13, lind) = "2"
 			Text9.Enabled = False
-			Text9.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			Text9.BackColor = System.Drawing.SystemColors.InactiveBorder
 			
 		End If
 	End Sub
@@ -525,7 +525,7 @@ Err_Renamed:
 			' leaves field 14 unchanged.
 			userdatn(14, lind) = "0"
 			Text8.Enabled = True
-			Text8.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			Text8.BackColor = System.Drawing.SystemColors.Window
 			
 		End If
 	End Sub
@@ -536,7 +536,7 @@ Err_Renamed:
 			
 			userdatn(14, lind) = "1"
 			Text8.Enabled = False
-			Text8.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			Text8.BackColor = System.Drawing.SystemColors.InactiveBorder
 			
 		End If
 	End Sub
@@ -547,7 +547,7 @@ Err_Renamed:
 			
 			userdatn(14, lind) = "2"
 			Text8.Enabled = False
-			Text8.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			Text8.BackColor = System.Drawing.SystemColors.InactiveBorder
 			
 		End If
 	End Sub

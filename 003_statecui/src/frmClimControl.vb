@@ -16,16 +16,15 @@ Friend Class frmClimControl
             Me.EffPrecParamLabel.Text = ""
             Me.EffPrecParamLabel.Enabled = False
             Me.EffPrecParam1TextBox.Text = ""
-            ' The &H80000000 offset makes FromOle read a system colour index instead of an RGB
-            ' value, so the boxes follow the Windows colour scheme. +11 is used for disabled boxes
-            ' and +5 for enabled ones.
-            Me.EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            ' The boxes take system colours, so they follow the colour scheme: the inactive border
+            ' colour for disabled boxes and the window colour for enabled ones.
+            Me.EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam1TextBox.Enabled = False
             Me.EffPrecParam2TextBox.Text = ""
-            Me.EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam2TextBox.Enabled = False
             Me.EffPrecParam3TextBox.Text = ""
-            Me.EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam3TextBox.Enabled = False
         End If
     End Sub
@@ -57,13 +56,13 @@ Friend Class frmClimControl
             Me.EffPrecParamLabel.Text = ""
             Me.EffPrecParamLabel.Enabled = False
             Me.EffPrecParam1TextBox.Text = ""
-            Me.EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam1TextBox.Enabled = False
             Me.EffPrecParam2TextBox.Text = ""
-            Me.EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam2TextBox.Enabled = False
             Me.EffPrecParam3TextBox.Text = ""
-            Me.EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam3TextBox.Enabled = False
         End If
     End Sub
@@ -90,13 +89,13 @@ Friend Class frmClimControl
             Me.EffPrecParamLabel.Text = ""
             Me.EffPrecParamLabel.Enabled = False
             Me.EffPrecParam1TextBox.Text = ""
-            Me.EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam1TextBox.Enabled = False
             Me.EffPrecParam2TextBox.Text = ""
-            Me.EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam2TextBox.Enabled = False
             Me.EffPrecParam3TextBox.Text = ""
-            Me.EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam3TextBox.Enabled = False
         End If
     End Sub
@@ -120,7 +119,7 @@ Friend Class frmClimControl
             'Enable associated parameters
             Me.EffPrecParamLabel.Text = "Daily precip. max (in):"
             Me.EffPrecParamLabel.Enabled = True
-            Me.EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 5)
+            Me.EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.Window
             ' iprec holds the loaded or last saved method, not the current selection, so cn(1) is
             ' shown only when returning to that method. For example, with loaded iprec 3 and cn(1)
             ' 2.5, choosing method 4 shows an empty box and choosing 3 again shows 2.5.
@@ -131,10 +130,10 @@ Friend Class frmClimControl
             End If
             Me.EffPrecParam1TextBox.Enabled = True
             Me.EffPrecParam2TextBox.Text = ""
-            Me.EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam2TextBox.Enabled = False
             Me.EffPrecParam3TextBox.Text = ""
-            Me.EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam3TextBox.Enabled = False
         End If
     End Sub
@@ -158,7 +157,7 @@ Friend Class frmClimControl
             'Enable associated parameters
             Me.EffPrecParamLabel.Text = "Precip. fraction (0.0-1.0):"
             Me.EffPrecParamLabel.Enabled = True
-            Me.EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 5)
+            Me.EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.Window
             If iprec = 4 Then
                 Me.EffPrecParam1TextBox.Text = CStr(cn(1))
             Else
@@ -166,10 +165,10 @@ Friend Class frmClimControl
             End If
             Me.EffPrecParam1TextBox.Enabled = True
             Me.EffPrecParam2TextBox.Text = ""
-            Me.EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam2TextBox.Enabled = False
             Me.EffPrecParam3TextBox.Text = ""
-            Me.EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 11)
+            Me.EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
             Me.EffPrecParam3TextBox.Enabled = False
         End If
     End Sub
@@ -193,7 +192,7 @@ Friend Class frmClimControl
             'Enable associated parameters
             Me.EffPrecParamLabel.Text = "Curve numbers (I, II, III):"
             Me.EffPrecParamLabel.Enabled = True
-            Me.EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 5)
+            Me.EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.Window
             ' The three curve numbers come from cn(1) to cn(3) only when iprec is already 5.
             ' Otherwise all three boxes start empty and must be filled before a save.
             If iprec = 5 Then
@@ -206,9 +205,9 @@ Friend Class frmClimControl
                 Me.EffPrecParam3TextBox.Text = ""
             End If
             Me.EffPrecParam1TextBox.Enabled = True
-            Me.EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 5)
+            Me.EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.Window
             Me.EffPrecParam2TextBox.Enabled = True
-            Me.EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000000 + 5)
+            Me.EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.Window
             Me.EffPrecParam3TextBox.Enabled = True
         End If
     End Sub

@@ -66,15 +66,15 @@ Partial Friend Class frmStrucControl
 			EffPrecParamLabel.text = ""
 			EffPrecParamLabel.Enabled = False
 			EffPrecParam1TextBox.text = ""
-			' OLE colour values with the high bit set refer to Windows system colours, so disabled
-			' fields follow the theme; &H80000005 is used where a field is enabled.
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			' Disabled fields take the system's inactive-border colour, so they follow the theme;
+			' the window colour is used where a field is enabled.
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam1TextBox.Enabled = False
 			EffPrecParam2TextBox.text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -106,13 +106,13 @@ Partial Friend Class frmStrucControl
 			EffPrecParamLabel.text = ""
 			EffPrecParamLabel.Enabled = False
 			EffPrecParam1TextBox.text = ""
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam1TextBox.Enabled = False
 			EffPrecParam2TextBox.text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -135,13 +135,13 @@ Partial Friend Class frmStrucControl
 			EffPrecParamLabel.text = ""
 			EffPrecParamLabel.Enabled = False
 			EffPrecParam1TextBox.text = ""
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam1TextBox.Enabled = False
 			EffPrecParam2TextBox.text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -165,7 +165,7 @@ Partial Friend Class frmStrucControl
 			' are cleared and disabled.
 			EffPrecParamLabel.text = "Daily precip. max (in):"
 			EffPrecParamLabel.Enabled = True
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.Window
 			' cn(1) is shown only when the stored method is 3, so a parameter saved for another
 			' method never appears under this label.
 			If iprec = 3 Then
@@ -175,10 +175,10 @@ Partial Friend Class frmStrucControl
 			End If
 			EffPrecParam1TextBox.Enabled = True
 			EffPrecParam2TextBox.text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -199,7 +199,7 @@ Partial Friend Class frmStrucControl
 			' Method 4 enables only the first field, for a fraction expected between 0.0 and 1.0.
 			EffPrecParamLabel.text = "Precip. fraction (0.0-1.0):"
 			EffPrecParamLabel.Enabled = True
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.Window
 			' Same rule as method 3: cn(1) is shown only when the stored method is 4; otherwise
 			' the field starts empty.
 			If iprec = 4 Then
@@ -209,10 +209,10 @@ Partial Friend Class frmStrucControl
 			End If
 			EffPrecParam1TextBox.Enabled = True
 			EffPrecParam2TextBox.text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -232,7 +232,7 @@ Partial Friend Class frmStrucControl
 			End If
 			EffPrecParamLabel.text = "Curve numbers (I, II, III):"
 			EffPrecParamLabel.Enabled = True
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.Window
 			' Method 5 uses all three fields, holding cn(1), cn(2) and cn(3) in that order, and
 			' only when the stored method is 5.
 			If iprec = 5 Then
@@ -245,9 +245,9 @@ Partial Friend Class frmStrucControl
 				EffPrecParam3TextBox.text = ""
 			End If
 			EffPrecParam1TextBox.Enabled = True
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.Window
 			EffPrecParam2TextBox.Enabled = True
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.Window
 			EffPrecParam3TextBox.Enabled = True
 		End If
 	End Sub

@@ -76,10 +76,10 @@ Partial Friend Class frmWBSum_New
             .CellAlignment = 4
             '---Column 1
             .Col = 1
-            ' The high bit in this OLE colour makes FromOle return a system colour, so the
-            ' fixed-text columns 1, 3, 5, 6 and 7 follow the Windows scheme while columns 2 and 4,
-            ' which hold the double-click prompt, stay white.
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            ' The fixed-text columns 1, 3, 5, 6 and 7 take the system's inactive-border colour, so
+            ' they follow the colour scheme, while columns 2 and 4, which hold the double-click
+            ' prompt, stay white.
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
             '---Column 2
             .Col = 2
@@ -87,7 +87,7 @@ Partial Friend Class frmWBSum_New
             .CellForeColor = System.Drawing.Color.Black
             '---Column 3
             .Col = 3
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
             '---Column 4
             .Col = 4
@@ -95,15 +95,15 @@ Partial Friend Class frmWBSum_New
             .CellForeColor = System.Drawing.Color.Black
             '---Column 5
             .Col = 5
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
             '---Column 6
             .Col = 6
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
             '---Column 7
             .Col = 7
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
             '---Last row, Column 0
             .set_TextMatrix(NumDataViewRecords, 0, NumDataViewRecords)
