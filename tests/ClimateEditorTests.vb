@@ -223,8 +223,14 @@ Public Class ClimateEditorTests
     Public Sub AMonthlyTemperatureSavedIsReadBackFromTheTmpFile()
         Dim folder As String = OpenClimateSample()
 
+        ' The value is typed and left in edit mode, as a user does before choosing File › Save.
         EditAndSave(Of statecui.frmTemp2)("3005", Function(stations) stations.ViewMonthlyTempButton,
-                                          Sub(editor) GridTable(editor, "dgv_monthly_values").Rows(0)("month1") = 30.5F)
+                                          Sub(editor)
+                                              Dim grid As DataGridView = editor.dgv_monthly_values
+                                              grid.CurrentCell = grid.Item("month1", 0)
+                                              grid.BeginEdit(True)
+                                              grid.EditingControl.Text = "30.5"
+                                          End Sub)
 
         Assert.Equal(30.5F, Field(Record(Path.Combine(folder, "climsample.tmp"), "1990 3005 "), 18, 1))
     End Sub
@@ -383,7 +389,7 @@ Public Class ClimateEditorTests
                                                     grid.CurrentCell = grid.Item(3, 1)
                                                     grid.BeginEdit(True)
                                                     grid.EditingControl.Text = "warm"
-                                                    grid.CurrentCell = grid.Item(4, 1)
+                                                    MenuItem(editor, "mnuSave").PerformClick()
                                                     grid.CancelEdit()
                                                     MenuItem(editor, "mnuExit").PerformClick()
                                                 End Sub)

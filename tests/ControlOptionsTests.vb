@@ -6,26 +6,6 @@
 ''' </summary>
 Public Class ControlOptionsTests
 
-    ''' <summary>Runs an action once, as soon as a condition holds (checked on the UI thread).</summary>
-    Private Shared Sub WhenTrue(condition As Func(Of Boolean), action As Action)
-        Dim watch As New Timer With {.Interval = 100}
-        AddHandler watch.Tick, Sub()
-                                   If Not condition() Then Return
-                                   watch.Stop()
-                                   action()
-                               End Sub
-        watch.Start()
-    End Sub
-
-    ''' <summary>Runs an action on a form of type T once it is on screen.</summary>
-    Private Shared Sub WhenShown(Of T As Form)(action As Action(Of T))
-        WhenTrue(Function() Shown(Of T)() IsNot Nothing, Sub() action(Shown(Of T)()))
-    End Sub
-
-    Private Shared Function Shown(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-    End Function
-
     <Fact>
     Public Sub InputFileListSaveWritesTheChangedRowsAndReopensTheScenario()
         Dim main As statecui.initfm = MainForm()
@@ -37,7 +17,7 @@ Public Class ControlOptionsTests
         ' A file that has gone since the open is blanked when the list is loaded.
         File.Delete(Path.Combine(folder, "climsample.vap"))
 
-        WhenShown(Of statecui.frmRCU2)(
+        Using answers As New MessageBoxAnswerer(), list As New OnShown(Of statecui.frmRCU2)(
             Sub(form)
                 Dim wind As DataGridViewRow = form.dgv_data.Rows.Cast(Of DataGridViewRow)().First(Function(row) CStr(row.Cells("token").Value) = "Wind_Daily")
                 form.dgv_data.CurrentCell = wind.Cells("file_name")
@@ -45,7 +25,6 @@ Public Class ControlOptionsTests
                 form.SaveToolStripMenuItem_Click(Nothing, EventArgs.Empty)
                 form.mnuExit_Click(Nothing, EventArgs.Empty)
             End Sub)
-        Using New MessageBoxAnswerer()
             main.mnuInputFileList_Click(Nothing, EventArgs.Empty)
         End Using
 
@@ -71,8 +50,7 @@ Public Class ControlOptionsTests
         Dim rcuBefore As String = File.ReadAllText(rcu)
         Dim tabs As New List(Of Integer)
 
-        WhenShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdNo.PerformClick())
-        WhenShown(Of statecui.frmClimControl)(
+        Using record As New OnShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdNo.PerformClick()), options As New OnShown(Of statecui.frmClimControl)(
             Sub(form)
                 tabs.Add(form.TabStripclim.TabPages.Count)
                 form.TabStripclim.SelectedIndex = 1
@@ -80,14 +58,16 @@ Public Class ControlOptionsTests
                 form.txtInpBegYr.Text = "1991"
                 form.mnuSave_Click(Nothing, EventArgs.Empty)
             End Sub)
-        main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+            main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+        End Using
         ' Shown again, the form has its two tabs once more, not four.
-        WhenShown(Of statecui.frmClimControl)(
+        Using New OnShown(Of statecui.frmClimControl)(
             Sub(form)
                 tabs.Add(form.TabStripclim.TabPages.Count)
                 form.mnuExit_Click(Nothing, EventArgs.Empty)
             End Sub)
-        main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+            main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+        End Using
 
         Assert.Equal({2, 2}, tabs)
         Dim ccu() As String = File.ReadAllLines(Path.Combine(folder, "climsample.ccu"))
@@ -111,14 +91,12 @@ Public Class ControlOptionsTests
         End Using
         Dim crops As New List(Of String)
 
-        WhenShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdYes.PerformClick())
-        WhenShown(Of statecui.frmStrucControl)(
+        Using answers As New MessageBoxAnswerer(), record As New OnShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdYes.PerformClick()), options As New OnShown(Of statecui.frmStrucControl)(
             Sub(form)
                 crops.AddRange(form.Combo1.Items.Cast(Of Object)().Select(Function(item) item.ToString()))
                 form.Option2.Checked = True
                 form.mnuSave_Click(Nothing, EventArgs.Empty)
             End Sub)
-        Using New MessageBoxAnswerer()
             main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
         End Using
 
@@ -146,14 +124,13 @@ Public Class ControlOptionsTests
         Dim ccu As String = Path.Combine(folder, "strsample.ccu")
         Dim before As String = File.ReadAllText(ccu)
 
-        WhenShown(Of statecui.frmStrucControl)(
+        Using answers As New MessageBoxAnswerer(), options As New OnShown(Of statecui.frmStrucControl)(
             Sub(form)
                 form.txtInpBegYr.Text = "1985"
                 form.mnuSave_Click(Nothing, EventArgs.Empty)
                 form.txtInpBegYr.Text = "1990"
                 form.mnuExit_Click(Nothing, EventArgs.Empty)
             End Sub)
-        Using answers As New MessageBoxAnswerer()
             main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
             Assert.Contains("Analysis period start year must be within the available record years.", answers.Texts)
         End Using
@@ -171,27 +148,26 @@ Public Class ControlOptionsTests
         End Using
         Dim gridTitle As String = ""
 
-        WhenShown(Of statecui.frmStrucControl)(
+        Using answers As New MessageBoxAnswerer(), options As New OnShown(Of statecui.frmStrucControl)(
             Sub(form)
                 form.optionWatRtYes.Checked = True
                 form.cmdDailyProcessingSwitch.PerformClick()
-            End Sub)
-        WhenShown(Of statecui.frmDailyProcessing)(
+                ' The control options stay open once the administration dialogs have closed.
+                Assert.True(form.Visible)
+                form.mnuExit_Click(Nothing, EventArgs.Empty)
+            End Sub),
+              processing As New OnShown(Of statecui.frmDailyProcessing)(
             Sub(form)
                 form.Option4.Checked = True
                 form.cmdAdminNo.PerformClick()
-            End Sub)
-        WhenShown(Of statecui.frmAdminNo)(
+            End Sub),
+              adminNumbers As New OnShown(Of statecui.frmAdminNo)(
             Sub(form)
                 gridTitle = form.Label1.Text
                 form.dgv1(1, 0).Value = 12345.5
                 form.mnuSave_Click(Nothing, EventArgs.Empty)
-            End Sub)
-        WhenShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdNo.PerformClick())
-        ' The control options stay open once the administration dialogs have closed.
-        WhenTrue(Function() Shown(Of statecui.frmDailyProcessing)() Is Nothing AndAlso Shown(Of statecui.frmAdminNo)() Is Nothing AndAlso Shown(Of statecui.frmStrucControl)() IsNot Nothing,
-                 Sub() Shown(Of statecui.frmStrucControl)().mnuExit_Click(Nothing, EventArgs.Empty))
-        Using New MessageBoxAnswerer()
+            End Sub),
+              record As New OnShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdNo.PerformClick())
             main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
         End Using
 
@@ -208,26 +184,25 @@ Public Class ControlOptionsTests
             main.scenario_open(Path.Combine(folder, "strsample.rcu"))
         End Using
 
-        WhenShown(Of statecui.frmStrucControl)(
+        Using answers As New MessageBoxAnswerer(), options As New OnShown(Of statecui.frmStrucControl)(
             Sub(form)
                 form.optionWatRtYes.Checked = True
                 form.cmdDailyProcessingSwitch.PerformClick()
                 form.mnuExit_Click(Nothing, EventArgs.Empty)
-            End Sub)
-        WhenShown(Of statecui.frmDailyProcessing)(
+            End Sub),
+              processing As New OnShown(Of statecui.frmDailyProcessing)(
             Sub(form)
                 form.Option2.Checked = True
                 form.cmdViewDailyDiversions.PerformClick()
                 form.cmdCancel.PerformClick()
-            End Sub)
-        WhenShown(Of statecui.frmDDD2)(
+            End Sub),
+              diversions As New OnShown(Of statecui.frmDDD2)(
             Sub(form)
                 form.cboStructure.SelectedItem = "0301011"
                 form.dgv_daily_values(2, 0).Value = 7.5F
                 form.mnuSave_Click(Nothing, EventArgs.Empty)
                 form.mnuExit_Click(Nothing, EventArgs.Empty)
             End Sub)
-        Using New MessageBoxAnswerer()
             main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
         End Using
 

@@ -40,7 +40,7 @@ Public Class CropEditorTests
     Public Sub ACropValueChangedAndSavedIsReadBackFromTheCchFile()
         Dim folder As String = OpenClimateSample()
 
-        Using answers As New MessageBoxAnswerer(), saved As New WhenShown(Of statecui.frmScenSave)(AddressOf AnswerNo)
+        Using answers As New MessageBoxAnswerer(), saved As New OnShown(Of statecui.frmScenSave)(AddressOf AnswerNo)
             Dim crops As statecui.Newcrop = ShowCropsOnCorn()
             crops.Text11.Text = "4.5"
             crops.mnuSave_Click(Nothing, EventArgs.Empty)
@@ -66,7 +66,7 @@ Public Class CropEditorTests
                                                           TypeCoefficient(coefficients, 1, "0.47")
                                                           coefficients.mnuSave_Click(Nothing, EventArgs.Empty)
                                                       End Sub
-        Using answers As New MessageBoxAnswerer(), saved As New WhenShown(Of statecui.frmScenSave)(AddressOf AnswerNo), editor As New WhenShown(Of statecui.frmCropCoef)(edit)
+        Using answers As New MessageBoxAnswerer(), saved As New OnShown(Of statecui.frmScenSave)(AddressOf AnswerNo), editor As New OnShown(Of statecui.frmCropCoef)(edit)
             ShowCropsOnCorn().Command3.PerformClick()
         End Using
 
@@ -78,7 +78,7 @@ Public Class CropEditorTests
                                                           shown = coefficients.DataGridView1.Item(1, 1).Value
                                                           coefficients.mnuExit_Click(Nothing, EventArgs.Empty)
                                                       End Sub
-        Using answers As New MessageBoxAnswerer(), viewer As New WhenShown(Of statecui.frmCropCoef)(look)
+        Using answers As New MessageBoxAnswerer(), viewer As New OnShown(Of statecui.frmCropCoef)(look)
             Dim crops As statecui.Newcrop = ShowCropsOnCorn()
             crops.Command3.PerformClick()
             crops.Close()
@@ -99,7 +99,7 @@ Public Class CropEditorTests
                                                           TypeCoefficient(coefficients, 12, "0.97")
                                                           coefficients.mnuSave_Click(Nothing, EventArgs.Empty)
                                                       End Sub
-        Using answers As New MessageBoxAnswerer(), saved As New WhenShown(Of statecui.frmScenSave)(AddressOf AnswerNo), editor As New WhenShown(Of statecui.frmCropCoef)(edit)
+        Using answers As New MessageBoxAnswerer(), saved As New OnShown(Of statecui.frmScenSave)(AddressOf AnswerNo), editor As New OnShown(Of statecui.frmCropCoef)(edit)
             ShowCropsOnCorn().Command3.PerformClick()
         End Using
 
@@ -138,7 +138,7 @@ Public Class CropEditorTests
                                                             coefficients.DataGridView1.CancelEdit()
                                                             coefficients.mnuExit_Click(Nothing, EventArgs.Empty)
                                                         End Sub
-        Using answers As New MessageBoxAnswerer(), saved As New WhenShown(Of statecui.frmScenSave)(AddressOf AnswerNo), editor As New WhenShown(Of statecui.frmCropCoef)(reject)
+        Using answers As New MessageBoxAnswerer(), editor As New OnShown(Of statecui.frmCropCoef)(reject)
             Dim crops As statecui.Newcrop = ShowCropsOnCorn()
             crops.Command3.PerformClick()
             crops.Close()
@@ -146,33 +146,5 @@ Public Class CropEditorTests
         End Using
 
         Assert.Equal(before, File.ReadAllText(kbc))
-    End Sub
-End Class
-
-''' <summary>
-''' Runs an action on the first visible form of type T that opens while it is in use: a modal form
-''' (ShowDialog) blocks the test, so a timer drives it from inside its message loop.
-''' </summary>
-Friend Class WhenShown(Of T As Form)
-    Implements IDisposable
-
-    Private WithEvents Watch As New Timer With {.Interval = 50}
-    Private ReadOnly Act As Action(Of T)
-
-    Friend Sub New(act As Action(Of T))
-        Me.Act = act
-        Watch.Start()
-    End Sub
-
-    Private Sub Watch_Tick(sender As Object, e As EventArgs) Handles Watch.Tick
-        Dim shown As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(form) form.Visible)
-        If shown IsNot Nothing Then
-            Watch.Stop()
-            Act(shown)
-        End If
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Watch.Stop()
     End Sub
 End Class

@@ -320,8 +320,8 @@ Friend Class frmCDS2
         Dim template_file As String
 
         'Check edits before leaving form.
-        If Not Me.Validate Then
-            'The Validate routine, called automatically, set the focus back to invalid control, so
+        If Not dgv_crop_acreages.EndEdit() Then
+            'EndEdit runs CellValidating, which keeps the invalid cell in edit mode, so
             ' don't need to set the focus on the failed control.
             Exit Sub
         Else
@@ -355,8 +355,8 @@ Friend Class frmCDS2
     Public Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
 
         'Check edits before leaving form.
-        If Not Me.Validate Then
-            'The Validate routine, called automatically, set the focus back to invalid control, so
+        If Not dgv_crop_acreages.EndEdit() Then
+            'EndEdit runs CellValidating, which keeps the invalid cell in edit mode, so
             ' don't need to set the focus on the failed control.
             Exit Sub
         Else
@@ -373,8 +373,8 @@ Friend Class frmCDS2
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveAsToolStripMenuItem.Click
 
         'Check edits before leaving form.
-        If Not Me.Validate Then
-            'The Validate routine, called automatically, set the focus back to invalid control, so
+        If Not dgv_crop_acreages.EndEdit() Then
+            'EndEdit runs CellValidating, which keeps the invalid cell in edit mode, so
             ' don't need to set the focus on the failed control.
             Exit Sub
         Else

@@ -28,9 +28,9 @@ Partial Friend Class frmCropCoef
 
         Dim titl, outfile_xlt, seriesLabel, categoryLabel As String
 
-        ' Validate commits any open cell edit through CellValidating. A rejected value stops the
+        ' EndEdit commits any open cell edit through CellValidating. A rejected value stops the
         ' handler here.
-        If Not Me.Validate() Then
+        If Not DataGridView1.EndEdit() Then
             Exit Sub
         End If
         intChartFlag = 2 'whether with or without ET value through end of year
@@ -85,7 +85,7 @@ Partial Friend Class frmCropCoef
 
     End Sub
     Public Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
-        ' EndEdit commits an open cell edit through CellValidating (Mono's Me.Validate does not).
+        ' EndEdit commits an open cell edit through CellValidating.
         If Not DataGridView1.EndEdit() Then
             Exit Sub
         End If
@@ -731,7 +731,7 @@ ErrHandler:
     Private Shared Sub NotifyUserAndForceRedo(ByVal errorMessage As String, ByVal newValue As DataGridViewCellValidatingEventArgs)
         MessageBox.Show(errorMessage)
         ' Cancel keeps the cell in edit mode until a valid value is entered. It also makes
-        ' EndEdit (Save) and Me.Validate (Graph) return False.
+        ' EndEdit (Save and Graph) return False.
         newValue.Cancel = True
     End Sub
 End Class

@@ -167,9 +167,9 @@ Friend Class frmEff2
 	End Sub
 	Public Sub mnuGraph_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuGraph.Click
         intChartFlag = 7
-        ' Validate commits or rejects the cell being edited before the grid is checked, so the
+        ' EndEdit commits or rejects the cell being edited before the grid is checked, so the
         ' chart and the save never use an uncommitted edit.
-        If Not Me.Validate Then Exit Sub
+        If Not dgv_data.EndEdit() Then Exit Sub
         If Not check_the_grid_values() Then Exit Sub
         Dim ys As String = "Effiency"
         Dim Xs As String = "Year"
@@ -184,13 +184,13 @@ Friend Class frmEff2
     End Sub
 
     Public Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
-        If Not Me.Validate Then Exit Sub
+        If Not dgv_data.EndEdit() Then Exit Sub
         If Not check_the_grid_values() Then Exit Sub
         Call save()
         dirty_flag = False
     End Sub
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
-        If Not Me.Validate Then Exit Sub
+        If Not dgv_data.EndEdit() Then Exit Sub
         If Not check_the_grid_values() Then Exit Sub
         Call save_as()
         dirty_flag = False

@@ -223,7 +223,7 @@ Friend Class frmFrost2
     Sub mnuGraph_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         'Export selected rows to Excel for charting
 
-        If Me.Validate Then
+        If dgv_monthly_values.EndEdit() Then
             Call CreateExcelChartFromMonthlyDataGridView(dgv_monthly_values, Not tmpcalyr, "MonthlyClimChart.xlt", "Date", "Monthly Total Precipitation (inches)", Label1.Text)
         End If
 
@@ -237,15 +237,15 @@ Friend Class frmFrost2
     End Sub
 
     Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
-        ' Validate commits the cell being edited first. If that commit is cancelled by
+        ' EndEdit commits the cell being edited first. If that commit is cancelled by
         ' CheckFrostDate, nothing is saved and the dirty flag stays set.
-        If Me.Validate Then
+        If dgv_monthly_values.EndEdit() Then
             Call save()
             dirty_flag = False
         End If
     End Sub
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
-        If Me.Validate Then
+        If dgv_monthly_values.EndEdit() Then
             Call save_as()
             dirty_flag = False
         End If

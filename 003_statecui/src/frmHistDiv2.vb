@@ -391,9 +391,9 @@ Friend Class frmHistDiv2
 		Dim value_axis As String
         Dim date_axis As String
 
-        ' Validate commits the current cell. It returns False when CellValidating cancels, and the
+        ' EndEdit commits the current cell. It returns False when CellValidating cancels, and the
         ' action stops.
-        If Not Validate() Then Exit Sub
+        If Not dgv_monthly_values.EndEdit() Then Exit Sub
 
         If Not check_the_grid_values() Then Exit Sub
 
@@ -440,7 +440,7 @@ Friend Class frmHistDiv2
 		frmInputFileInfo.ShowDialog()
 	End Sub
 	Public Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
-        If Not Validate() Then Exit Sub
+        If Not dgv_monthly_values.EndEdit() Then Exit Sub
 
         If Not check_the_grid_values() Then Exit Sub
         save()
@@ -450,7 +450,7 @@ Friend Class frmHistDiv2
 	
     Private Sub SaveAsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
 
-        If Not Validate() Then Exit Sub
+        If Not dgv_monthly_values.EndEdit() Then Exit Sub
 
         If Not check_the_grid_values() Then Exit Sub
         save_as()

@@ -545,9 +545,9 @@ Partial Friend Class frmIPY2
         ' Set the chart flag.
         Dimensions.intChartFlag = 7
 
-        ' Validate first runs the pending cell's validation; if CellValidating cancels, Validate
+        ' EndEdit first runs the pending cell's validation; if CellValidating cancels, EndEdit
         ' returns False and nothing is charted.
-        If Not Me.Validate Then
+        If Not dgv_data.EndEdit() Then
             ' The screen could not be validated - no chart.
         ElseIf check_the_grid_values() = True Then
             ' The records hold valid data.
@@ -573,7 +573,7 @@ Partial Friend Class frmIPY2
     Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
         ' Before saving, perform a check on the if the grid is complete and has
         ' valid data in each cell.
-        If Not Me.Validate Then
+        If Not dgv_data.EndEdit() Then
             ' The screen could not be validated - no save.
         ElseIf check_the_grid_values() = True Then
             save()
@@ -588,7 +588,7 @@ Partial Friend Class frmIPY2
 
         ' Before saving, perform a check on the if the grid is complete and has
         ' valid data in each cell.
-        If Not Me.Validate Then
+        If Not dgv_data.EndEdit() Then
             ' The screen could not be validated - no save.
         ElseIf check_the_grid_values() = True Then
             save_as()
@@ -714,7 +714,7 @@ Partial Friend Class frmIPY2
                 'User chose the "Yes" button.
 
                 If check_the_grid_values() = True Then
-                    ' Saving on close skips Me.Validate; only values already committed to dt are
+                    ' Saving on close skips EndEdit; only values already committed to dt are
                     ' written.
                     save()
                 Else

@@ -229,7 +229,7 @@ Friend Class frmPrecip2
         Dim charttitle As String
 
         'validate
-        If Not Me.Validate Then
+        If Not Me.dgv_monthly_values.EndEdit() Then
             Exit Sub
         End If
 
@@ -258,9 +258,9 @@ Friend Class frmPrecip2
     End Sub
 
     Public Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
-        ' Validate commits the cell being edited. If CheckPrecip cancels that edit, nothing is
+        ' EndEdit commits the cell being edited. If CheckPrecip cancels that edit, nothing is
         ' saved. check_the_grid_values then blocks saving while any month cell is invalid.
-        If Not Me.Validate Then
+        If Not Me.dgv_monthly_values.EndEdit() Then
             Exit Sub
         End If
 
@@ -274,7 +274,7 @@ Friend Class frmPrecip2
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         ' Same guard as Save, so that an invalid value is never written under a new file name.
-        If Not Me.Validate Then
+        If Not Me.dgv_monthly_values.EndEdit() Then
             Exit Sub
         End If
 

@@ -236,9 +236,9 @@ Friend Class frmTMN2
 
     Public Sub mnuGraph_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuGraph.Click
         Dim template_name, xaxis_label, yaxis_label, title As String
-        ' Validate commits a pending cell edit first. If the cell fails CheckTemperature, nothing
+        ' EndEdit commits a pending cell edit first. If the cell fails CheckTemperature, nothing
         ' is charted or saved.
-        If Not Me.Validate Then Exit Sub
+        If Not Me.dgv_daily_values.EndEdit() Then Exit Sub
         yaxis_label = "Temperature (deg F)"
         xaxis_label = "Date"
         title = Label1.Text
@@ -255,15 +255,15 @@ Friend Class frmTMN2
     End Sub
 
     Public Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
-        ' Validate commits a pending cell edit first. If the cell fails CheckTemperature, nothing
+        ' EndEdit commits a pending cell edit first. If the cell fails CheckTemperature, nothing
         ' is saved.
-        If Not Me.Validate Then Exit Sub
+        If Not Me.dgv_daily_values.EndEdit() Then Exit Sub
         save()
         dirty_flag = False
     End Sub
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
-        If Not Me.Validate Then Exit Sub
+        If Not Me.dgv_daily_values.EndEdit() Then Exit Sub
         save_as()
         dirty_flag = False
     End Sub

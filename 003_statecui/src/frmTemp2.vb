@@ -205,9 +205,9 @@ Friend Class frmTemp2
     End Sub
 
     Sub mnuGraph_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuGraph.Click
-        ' Validate commits the cell being edited and runs CellValidating. A rejected value stops
+        ' EndEdit commits the cell being edited and runs CellValidating. A rejected value stops
         ' the graph here.
-        If Me.Validate = False Then Exit Sub
+        If dgv_monthly_values.EndEdit() = False Then Exit Sub
         If check_the_grid_values() = False Then Exit Sub
 
         Dim ValueCol As String = "Temperature (deg F)"
@@ -232,7 +232,7 @@ Friend Class frmTemp2
 
     Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
         
-        If Me.Validate = False Then Exit Sub
+        If dgv_monthly_values.EndEdit() = False Then Exit Sub
         If check_the_grid_values() = False Then Exit Sub
 
         ' The flag is cleared only after save returns.
@@ -241,7 +241,7 @@ Friend Class frmTemp2
     End Sub
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
-        If Me.Validate = False Then Exit Sub
+        If dgv_monthly_values.EndEdit() = False Then Exit Sub
         If check_the_grid_values() = False Then Exit Sub
 
         save_as()
