@@ -58,6 +58,17 @@ Public Class RunTests
         Assert.Contains(File.ReadAllLines(Path.Combine(folder, "strsample.log")), Function(line) line.Contains("Penman_CropCoefficient file strsample.kpm"))
         Assert.Contains("0300905      PLEASANT VALLEY DITCH", File.ReadAllText(Path.Combine(folder, "strsample.opm")))
         Assert.Equal("Detailed CU Output File (*.opm)", main.tab1.Text)
+
+        ' Opened again from another current folder, Results › StateCU Model Log File shows the log.
+        Using answers As New MessageBoxAnswerer()
+            main.scenario_open(Path.Combine(folder, "strsample.rcu"))
+            Assert.False(statecui.My.MyProject.Forms.frmFortranLog.Visible)
+            main.mnuToolsLog.PerformClick()
+            Assert.Empty(answers.Texts)
+        End Using
+        Dim viewer As statecui.frmFortranLog = statecui.My.MyProject.Forms.frmFortranLog
+        Assert.Contains("Penman_CropCoefficient file strsample.kpm", viewer.Text1.Text)
+        viewer.Close()
     End Sub
 
     <Fact>

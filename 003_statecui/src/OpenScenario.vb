@@ -254,8 +254,8 @@ Partial Module OpenScenario
         openf = ccufile
         filename2 = filename2 & "|" & openf
 
-        ' A name whose second character is ':' carries a drive letter and is opened as given. Any
-        ' other name is taken relative to datapath, and a '\' is added only when datapath does not
+        ' A name with a drive letter (second character ':') or starting with '/' is opened as given.
+        ' Any other name is taken relative to datapath, and a '\' is added only when datapath does not
         ' already end in one. Every input file below is resolved the same way.
         If Mid(ccufile, 2, 1) = ":" Or Mid(ccufile, 1, 1) = "/" Then
             FileOpen(4, ccufile, OpenMode.Input)
@@ -860,7 +860,7 @@ Partial Module OpenScenario
             'Check the structure dBase file against the StrID/StrName
             strFileTemp = ""
             ' The shape-file name carries no extension; ".dbf" is added. Names without a drive
-            ' letter are taken relative to gispath.
+            ' letter or a leading '/' are taken relative to gispath.
             If Mid(strucgis, 2, 1) = ":" Or Mid(strucgis, 1, 1) = "/" Then
                 strFileTemp = strucgis & ".dbf"
             Else

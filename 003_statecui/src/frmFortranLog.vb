@@ -11,7 +11,7 @@ Friend Class frmFortranLog
             initfm.Label6.Text = "Unsuccessful Simulation"
         End If
 
-        ' A second character of ":" marks a drive-qualified path, which is used as is; otherwise
+        ' A second character of ":" or a first of "/" marks a full path, which is used as is; otherwise
         ' the name is joined to datapath, adding a backslash only when datapath lacks one.
         If Mid(logfile, 2, 1) = ":" Or Mid(logfile, 1, 1) = "/" Then
             FileOpen(2, logfile, OpenMode.Input)

@@ -361,7 +361,8 @@ Friend Class initfm
 
         ilogsw = 2
         logname = logfile
-        ' logfile is checked exactly as stored, without joining it to datapath.
+        ' A full name (drive letter or "/") is checked as given; a bare name in the scenario folder.
+        If Mid(logfile, 2, 1) <> ":" And Mid(logfile, 1, 1) <> "/" Then logname = datapath & logfile
         If My.Computer.FileSystem.FileExists(logname) Then
             ShowLogFile()
         Else
