@@ -28,6 +28,30 @@ Public Class SubsetScenarioTests
     End Sub
 
     <Fact>
+    Public Sub AStructureSubsetKeepsOnlyTheChosenStructuresAndTheirWaterRights()
+        Dim folder As String = CopyOfSample("structure")
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
+        End Using
+        Dim dialog As New statecui.frmCreateNew
+        dialog.Show()
+        dialog.txtName.Text = "twostructures"
+        For i As Integer = 0 To dialog.lstEntries.Items.Count - 1
+            If {"0300905", "0301302"}.Any(Function(id) dialog.lstEntries.Items(i).ToString().StartsWith(id & " ")) Then dialog.lstEntries.SetItemChecked(i, True)
+        Next
+
+        Using New MessageBoxAnswerer(DialogResult.No)
+            dialog.cmdCreate.PerformClick()
+        End Using
+
+        Dim subset As String = Path.Combine(Path.GetDirectoryName(folder), "twostructures")
+        Dim str As String() = File.ReadAllLines(Path.Combine(subset, "twostructures.str"))
+        Assert.Equal({"0300905", "0301302"}, str.Where(Function(line) Not line.StartsWith("#") AndAlso line.Length > 60).Select(Function(line) Trim(Mid(line, 1, 12))))
+        Dim ddr As String() = File.ReadAllLines(Path.Combine(subset, "twostructures.ddr"))
+        Assert.Equal(File.ReadAllLines(Path.Combine(folder, "strsample.ddr")).Take(2), ddr)
+    End Sub
+
+    <Fact>
     Public Sub ASubsetWithNothingChosenIsRefused()
         Dim folder As String = CopyOfSample("climate")
         Using New MessageBoxAnswerer()

@@ -111,6 +111,8 @@ Friend Class frmCreateNew
                             'written above
                         Case "cli"
                             WriteCLISubset(fileName, prefix & ext)
+                        Case "ddr"
+                            WriteDDRSubset(fileName, prefix & ext)
                         Case "tmp", "ppt", "fd", "tmx", "tmn", "pdy", "wnd", "vap", "sol", "cds", "ddh", "pvh", "ipy", "ddy"
                             If Not WriteDatasetSubset(ext, fileName, prefix & ext) Then
                                 Throw New System.Exception("could not read " & fileName)
@@ -193,6 +195,19 @@ Friend Class frmCreateNew
             Do While sr.Peek() >= 0
                 record = sr.ReadLine()
                 If Mid(record, 1, 1) = "#" Or StationIDs.Contains(Trim(Mid(record, 1, 12))) Then sw.WriteLine(record)
+            Loop
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Copies "#" lines and the water rights of the structures kept (structure ID in columns 37-48).
+    ''' </summary>
+    Private Sub WriteDDRSubset(ByVal src As String, ByVal dst As String)
+        Dim record As String
+        Using sr As New IO.StreamReader(src), sw As New IO.StreamWriter(dst)
+            Do While sr.Peek() >= 0
+                record = sr.ReadLine()
+                If Mid(record, 1, 1) = "#" Or StructureIDs.Contains(Trim(Mid(record, 37, 12))) Then sw.WriteLine(record)
             Loop
         End Using
     End Sub

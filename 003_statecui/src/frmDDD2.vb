@@ -265,7 +265,7 @@ Friend Class frmDDD2
     Private Sub save_as()
 
 
-        SaveFileDialog1.Filter = "Historical daily diversions (*.ddd)|*.ddd|All Files (*.*)|*.*"
+        SaveFileDialog1.Filter = "Historical daily diversions (*.ddy)|*.ddy|All Files (*.*)|*.*"
         SaveFileDialog1.FilterIndex = 1
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.InitialDirectory = My.Computer.FileSystem.GetFileInfo(dddfile).DirectoryName
