@@ -8,29 +8,12 @@ Imports System.Reflection
 ''' </summary>
 Public Class ClimateEditorTests
 
-    ''' <summary>Opens a copy of the climate sample and returns its folder.</summary>
-    ''' <param name="folderName">The name of the copy's folder.</param>
-    Private Shared Function OpenClimateSample(Optional folderName As String = "climate") As String
-        Dim folder As String = CopyOfSample("climate")
-        If folderName <> "climate" Then
-            Dim renamed As String = Path.Combine(Path.GetDirectoryName(folder), folderName)
-            Directory.Move(folder, renamed)
-            folder = renamed
-        End If
+    ''' <summary>Opens a copy of the climate sample in a folder of the given name and returns the folder.</summary>
+    Private Shared Function OpenClimateSample(folderName As String) As String
+        Dim folder As String = Path.Combine(Path.GetDirectoryName(CopyOfSample("climate")), folderName)
+        Directory.Move(Path.Combine(Path.GetDirectoryName(folder), "climate"), folder)
         Using New MessageBoxAnswerer()
             MainForm().scenario_open(Path.Combine(folder, "climsample.rcu"))
-        End Using
-        Return folder
-    End Function
-
-    ''' <summary>
-    ''' Opens a copy of the structure sample, whose CU method, Penman-Monteith (5), has the station
-    ''' form offer the daily editors instead of the monthly ones, and returns its folder.
-    ''' </summary>
-    Private Shared Function OpenStructureSample() As String
-        Dim folder As String = CopyOfSample("structure")
-        Using New MessageBoxAnswerer()
-            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
         End Using
         Return folder
     End Function
@@ -98,7 +81,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub AStationsInstrumentHeightsFollowItsNameInTheCliFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim shown As String = Nothing
 
         OnStationForm("3553", Sub(stations)
@@ -115,7 +98,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub SaveAsWritesAFieldToANewStrFileThatTheRcuThenNames()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim newFile As String = Path.Combine(folder, "fields.str")
 
         Using New OnShown(Of statecui.frmScenSave)(Sub(question) question.cmdYes.PerformClick())
@@ -138,7 +121,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub AFieldsWeightsSavedInTheWeightingDialogRewriteTheStrFile()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
 
         Using New OnShown(Of statecui.frmClimWts)(Sub(weights)
                                                      weights.txtTmpWt1.Text = "0.60"
@@ -158,7 +141,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub AnAddedFieldLocationIsWrittenToTheStrAndCdsFilesAndListedOnReopening()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
 
         Using weights As New OnShown(Of statecui.frmClimWts)(Sub(dialog)
                                                                  dialog.txtID.Text = "FLD002"
@@ -193,7 +176,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub AFieldAddedWithSaveAsGoesToNewStrAndCdsFilesThatTheRcuNames()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim newStr As String = Path.Combine(folder, "fields.str")
 
         Using weights As New OnShown(Of statecui.frmClimWts)(Sub(dialog)
@@ -221,7 +204,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub AMonthlyTemperatureSavedIsReadBackFromTheTmpFile()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
 
         ' The value is typed and left in edit mode, as a user does before choosing File › Save.
         EditAndSave(Of statecui.frmTemp2)("3005", Function(stations) stations.ViewMonthlyTempButton,
@@ -237,7 +220,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub AMonthlyPrecipitationSavedIsReadBackFromThePptFile()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
 
         EditAndSave(Of statecui.frmPrecip2)("3553", Function(stations) stations.ViewMonthlyPrecipButton,
                                             Sub(editor) GridTable(editor, "dgv_monthly_values").Rows(1)("month7") = 2.75F)
@@ -247,7 +230,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub AFrostDateSavedIsReadBackFromTheFdFile()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
 
         EditAndSave(Of statecui.frmFrost2)("3005", Function(stations) stations.ViewAnnualFrostDateButton,
                                            Sub(editor) GridTable(editor, "dgv_monthly_values").Rows(0)("first_fall_32") = #10/21/1990#)
@@ -257,7 +240,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub ACropFractionSavedIsReadBackFromTheCdsFile()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
 
         EditAndSave(Of statecui.frmCDS2)("3005", Function(stations) stations.EditCropTypesButton,
                                          Sub(editor)
@@ -274,7 +257,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub ADailyMaximumTemperatureSavedIsReadBackFromTheTmxFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmTMX2)("3005", Function(stations) stations.ViewDailyMaxTempButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(0)("day2") = 51.5F)
@@ -284,7 +267,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub ADailyMinimumTemperatureSavedIsReadBackFromTheTmnFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmTMN2)("3553", Function(stations) stations.ViewDailyMinTempButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(13)("day3") = 12.5F)
@@ -294,7 +277,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub ADailyPrecipitationSavedIsReadBackFromThePdyFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmPDY2)("3005", Function(stations) stations.ViewDailyPrecipButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(5)("day10") = 0.42F)
@@ -304,7 +287,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub ADailyWindSpeedSavedIsReadBackFromTheWndFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmWND2)("5116", Function(stations) stations.ViewDailyWindSpeedButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(0)("day1") = 333.0F)
@@ -314,7 +297,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub ADailySolarRadiationSavedIsReadBackFromTheSolFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmSOL2)("3005", Function(stations) stations.ViewDailySolarRadButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(6)("day15") = 600.0F)
@@ -324,7 +307,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub ADailyVaporPressureSavedIsReadBackFromTheVapFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmVAP2)("3005", Function(stations) stations.ViewDailyVaporPressButton,
                                          Sub(editor) GridTable(editor, "dgv_daily_values").Rows(0)("day4") = 0.5F)
@@ -334,7 +317,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub SaveAsWritesANewFileAndRecordsItInTheScenariosRcu()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim newFile As String = Path.Combine(folder, "edited.tmp")
 
         Using New OnShown(Of statecui.frmTemp2)(Sub(editor)
@@ -358,7 +341,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub CopiedCellsArePastedThroughTheClipboard()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
 
         EditAndSave(Of statecui.frmTemp2)("3005", Function(stations) stations.ViewMonthlyTempButton,
                                           Sub(editor)
@@ -379,7 +362,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub ANonNumericTemperatureIsRejectedWithItsMessage()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim tmp As String = Path.Combine(folder, "climsample.tmp")
         Dim before As String = File.ReadAllText(tmp)
 
@@ -402,7 +385,7 @@ Public Class ClimateEditorTests
 
     <Fact>
     Public Sub InputFileInfoNamesTheStationAndStructureFiles()
-        OpenClimateSample()
+        OpenCopyOfSample("climate")
         Dim shown As String = Nothing
 
         OnStationForm("3005", Sub(stations)

@@ -9,11 +9,8 @@ Public Class ControlOptionsTests
     <Fact>
     Public Sub InputFileListSaveWritesTheChangedRowsAndReopensTheScenario()
         Dim main As statecui.initfm = MainForm()
-        Dim folder As String = CopyOfSample("climate")
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim rcu As String = Path.Combine(folder, "climsample.rcu")
-        Using New MessageBoxAnswerer()
-            main.scenario_open(rcu)
-        End Using
         ' A file that has gone since the open is blanked when the list is loaded.
         File.Delete(Path.Combine(folder, "climsample.vap"))
 
@@ -42,11 +39,8 @@ Public Class ControlOptionsTests
     <Fact>
     Public Sub ClimateControlSaveWritesTheChangedOptionsToTheCcu()
         Dim main As statecui.initfm = MainForm()
-        Dim folder As String = CopyOfSample("climate")
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim rcu As String = Path.Combine(folder, "climsample.rcu")
-        Using New MessageBoxAnswerer()
-            main.scenario_open(rcu)
-        End Using
         Dim rcuBefore As String = File.ReadAllText(rcu)
         Dim tabs As New List(Of Integer)
 
@@ -84,11 +78,8 @@ Public Class ControlOptionsTests
     <Fact>
     Public Sub StructureControlSaveWritesTheCcuAndRecordsItInTheScenario()
         Dim main As statecui.initfm = MainForm()
-        Dim folder As String = CopyOfSample("structure")
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim rcu As String = Path.Combine(folder, "strsample.rcu")
-        Using New MessageBoxAnswerer()
-            main.scenario_open(rcu)
-        End Using
         Dim crops As New List(Of String)
 
         Using answers As New MessageBoxAnswerer(), record As New OnShown(Of statecui.frmScenSave)(Sub(dialog) dialog.cmdYes.PerformClick()), options As New OnShown(Of statecui.frmStrucControl)(
@@ -117,10 +108,7 @@ Public Class ControlOptionsTests
     <Fact>
     Public Sub AStartYearOutsideTheRecordIsRefusedAndNothingIsWritten()
         Dim main As statecui.initfm = MainForm()
-        Dim folder As String = CopyOfSample("structure")
-        Using New MessageBoxAnswerer()
-            main.scenario_open(Path.Combine(folder, "strsample.rcu"))
-        End Using
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim ccu As String = Path.Combine(folder, "strsample.ccu")
         Dim before As String = File.ReadAllText(ccu)
 
@@ -142,10 +130,7 @@ Public Class ControlOptionsTests
     <Fact>
     Public Sub MonthlyAdministrationNumbersAreSavedFromTheDailyProcessingDialog()
         Dim main As statecui.initfm = MainForm()
-        Dim folder As String = CopyOfSample("structure")
-        Using New MessageBoxAnswerer()
-            main.scenario_open(Path.Combine(folder, "strsample.rcu"))
-        End Using
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim gridTitle As String = ""
 
         Using answers As New MessageBoxAnswerer(), options As New OnShown(Of statecui.frmStrucControl)(
@@ -179,10 +164,7 @@ Public Class ControlOptionsTests
     <Fact>
     Public Sub DailyDiversionsAreSavedFromTheDailyProcessingDialog()
         Dim main As statecui.initfm = MainForm()
-        Dim folder As String = CopyOfSample("structure")
-        Using New MessageBoxAnswerer()
-            main.scenario_open(Path.Combine(folder, "strsample.rcu"))
-        End Using
+        Dim folder As String = OpenCopyOfSample("structure")
 
         Using answers As New MessageBoxAnswerer(), options As New OnShown(Of statecui.frmStrucControl)(
             Sub(form)

@@ -7,15 +7,6 @@ Public Class CropEditorTests
 
     Private Const CornRow As Integer = 1 ' CORN_GRAIN, the second crop of either sample
 
-    ''' <summary>Opens a copy of the climate sample and returns its folder.</summary>
-    Private Shared Function OpenClimateSample() As String
-        Dim folder As String = CopyOfSample("climate")
-        Using New MessageBoxAnswerer()
-            MainForm().scenario_open(Path.Combine(folder, "climsample.rcu"))
-        End Using
-        Return folder
-    End Function
-
     ''' <summary>The crop form as Edit › Crop Characteristics/Coefficients loads it, on the corn row.</summary>
     Private Shared Function ShowCropsOnCorn() As statecui.Newcrop
         Dim crops As statecui.Newcrop = statecui.My.MyProject.Forms.Newcrop
@@ -38,7 +29,7 @@ Public Class CropEditorTests
 
     <Fact>
     Public Sub ACropValueChangedAndSavedIsReadBackFromTheCchFile()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
 
         Using answers As New MessageBoxAnswerer(), saved As New OnShown(Of statecui.frmScenSave)(AddressOf AnswerNo)
             Dim crops As statecui.Newcrop = ShowCropsOnCorn()
@@ -60,7 +51,7 @@ Public Class CropEditorTests
 
     <Fact>
     Public Sub ACoefficientChangedAndSavedIsReadBackFromTheKbcFile()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
 
         Dim edit As Action(Of statecui.frmCropCoef) = Sub(coefficients)
                                                           TypeCoefficient(coefficients, 1, "0.47")
@@ -88,10 +79,7 @@ Public Class CropEditorTests
 
     <Fact>
     Public Sub APenmanMonteithCoefficientSavedIsReadBackFromTheKpmFile()
-        Dim folder As String = CopyOfSample("structure")
-        Using New MessageBoxAnswerer()
-            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
-        End Using
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim points As Integer = 0
 
         Dim edit As Action(Of statecui.frmCropCoef) = Sub(coefficients)
@@ -113,7 +101,7 @@ Public Class CropEditorTests
 
     <Fact>
     Public Sub ARejectedCropValueShowsItsMessage()
-        OpenClimateSample()
+        OpenCopyOfSample("climate")
 
         Using answers As New MessageBoxAnswerer()
             Dim crops As statecui.Newcrop = ShowCropsOnCorn()
@@ -128,7 +116,7 @@ Public Class CropEditorTests
 
     <Fact>
     Public Sub ARejectedCoefficientIsNotSaved()
-        Dim folder As String = OpenClimateSample()
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim kbc As String = Path.Combine(folder, "climsample.kbc")
         Dim before As String = File.ReadAllText(kbc)
 

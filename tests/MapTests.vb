@@ -12,10 +12,7 @@ Public Class MapTests
     <Fact>
     Public Sub ARightClickOnAStationIdentifiesItAndSelectsItsListEntry()
         Dim main As statecui.initfm = MainForm()
-        Dim folder As String = CopyOfSample("climate")
-        Using New MessageBoxAnswerer()
-            main.scenario_open(Path.Combine(folder, "climsample.rcu"))
-        End Using
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim entry As ListViewItem = main.ListView1.Items.Cast(Of ListViewItem)().First(Function(item) item.SubItems(1).Text = "3553")
         Dim featureId As Integer = CInt(entry.Tag)
         Dim station As Double() = PointOfRecord(Path.Combine(folder, "climsample_stations.shp"), featureId)

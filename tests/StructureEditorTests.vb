@@ -8,15 +8,6 @@ Imports System.Reflection
 ''' </summary>
 Public Class StructureEditorTests
 
-    ''' <summary>Opens a copy of the structure sample and returns its folder.</summary>
-    Private Shared Function OpenStructureSample() As String
-        Dim folder As String = CopyOfSample("structure")
-        Using New MessageBoxAnswerer()
-            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
-        End Using
-        Return folder
-    End Function
-
     ''' <summary>
     ''' Opens Edit › Structure Information, selects the structure's row as a click does and runs the
     ''' action on the form while it is shown; message boxes are answered No. Returns their texts.
@@ -60,7 +51,7 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub AStructuresValuesSavedRewriteTheStrFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim str As String = Path.Combine(folder, "strsample.str")
         Dim header As String() = File.ReadAllLines(str).TakeWhile(Function(line) line.StartsWith("#")).ToArray()
 
@@ -77,7 +68,7 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub SaveAsWritesANewStrFileThatTheRcuNamesOnReopening()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim newFile As String = Path.Combine(folder, "structures.str")
 
         Using New OnShown(Of statecui.frmScenSave)(Sub(question) question.cmdYes.PerformClick())
@@ -102,7 +93,7 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub AHistoricDiversionSavedIsReadBackFromTheDdhFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmHistDiv2)("0300905", Function(structures) structures.Command3,
                                              Sub(editor) GridTable(editor, "dgv_monthly_values").Rows(0)("month1") = 12.5F)
@@ -115,7 +106,7 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub HistoricPumpingSavedAsANewPvhFileIsNamedByTheRcuAndShownOnReopening()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim newFile As String = Path.Combine(folder, "pumping.pvh")
 
         Using New OnShown(Of statecui.frmHistDiv2)(Sub(editor)
@@ -146,7 +137,7 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub ACropAcreageSavedIsReadBackFromTheCdsFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmCDS2)("0300905", Function(structures) structures.Command5,
                                          Sub(editor) GridTable(editor, "dgv_crop_acreages").Select("crop_name LIKE 'ALFALFA*'").Single()("1990") = 700.0F)
@@ -160,7 +151,7 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub AnEfficiencySavedIsReadBackFromTheIpyFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmEff2)("0301011", Function(structures) structures.Command6,
                                          Sub(editor) GridTable(editor, "dgv_data").Rows(0)("canal_efficiency") = 0.7F)
@@ -172,7 +163,7 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub APumpingRateSavedIsReadBackFromTheIpyFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         EditAndSave(Of statecui.frmIPY2)("0301011", Function(structures) structures.Command7,
                                          Sub(editor) GridTable(editor, "dgv_data").Rows(0)("max_monthly_pumping_af") = 130.0F)
@@ -184,7 +175,7 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub ClimateWeightsSavedInTheWeightingDialogRewriteTheStrFile()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
 
         Using New OnShown(Of statecui.frmClimWts)(Sub(dialog)
                                                      dialog.txtTmpWt1.Text = "0.40"
@@ -204,7 +195,7 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub AnEfficiencyAboveOneIsRejectedWithItsMessage()
-        Dim folder As String = OpenStructureSample()
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim ipy As String = Path.Combine(folder, "strsample.ipy")
         Dim before As String = File.ReadAllText(ipy)
 

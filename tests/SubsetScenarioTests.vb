@@ -6,10 +6,7 @@ Public Class SubsetScenarioTests
 
     <Fact>
     Public Sub ASubsetOfTwoStationsWritesFilesHoldingOnlyThoseTwo()
-        Dim folder As String = CopyOfSample("climate")
-        Using New MessageBoxAnswerer()
-            MainForm().scenario_open(Path.Combine(folder, "climsample.rcu"))
-        End Using
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim dialog As New statecui.frmCreateNew
         dialog.Show()
         dialog.txtName.Text = "twostations"
@@ -29,10 +26,7 @@ Public Class SubsetScenarioTests
 
     <Fact>
     Public Sub AStructureSubsetKeepsOnlyTheChosenStructuresAndTheirWaterRights()
-        Dim folder As String = CopyOfSample("structure")
-        Using New MessageBoxAnswerer()
-            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
-        End Using
+        Dim folder As String = OpenCopyOfSample("structure")
         Dim dialog As New statecui.frmCreateNew
         dialog.Show()
         dialog.txtName.Text = "twostructures"
@@ -53,10 +47,7 @@ Public Class SubsetScenarioTests
 
     <Fact>
     Public Sub ASubsetWithNothingChosenIsRefused()
-        Dim folder As String = CopyOfSample("climate")
-        Using New MessageBoxAnswerer()
-            MainForm().scenario_open(Path.Combine(folder, "climsample.rcu"))
-        End Using
+        Dim folder As String = OpenCopyOfSample("climate")
         Dim dialog As New statecui.frmCreateNew
         dialog.Show()
         dialog.txtName.Text = "nothing"

@@ -27,6 +27,15 @@ Friend Module TestSupport
         Return target
     End Function
 
+    ''' <summary>A copy of a sample scenario, opened in the main window; returns the copy's folder.</summary>
+    Friend Function OpenCopyOfSample(name As String) As String
+        Dim folder As String = CopyOfSample(name)
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, If(name = "climate", "climsample.rcu", "strsample.rcu")))
+        End Using
+        Return folder
+    End Function
+
     Friend Function RepositoryFolder() As String
         Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until Directory.Exists(Path.Combine(folder, "samples")) AndAlso Directory.Exists(Path.Combine(folder, "tests"))
