@@ -97,7 +97,6 @@ Partial Module PublicFunctions
         Dim myCropRows() As DataRow
         Dim mNewRow As DataRow
         Dim cropIndex As Integer
-        Dim curveType As String
 
         ' Login to hbWebService
         objLogin = cHBWebService.StateCuLogin(Dimensions.hbws_username, Dimensions.hbws_password)
@@ -119,19 +118,11 @@ Partial Module PublicFunctions
             With StateCUSourceDataSet.Tables("blaney_criddle_crop_coefficient_list")
                 myCropRows = .Select("crop_name = '" & Replace(Trim(cropKBCs(i).cropname), "'", "''") & "'")
                 If myCropRows.Length = 0 Then
-                    ' The KBC reader knows a curve only by the word Day or Percent after the crop
-                    ' name, so a type given as a letter or in other case is written out in full.
-                    curveType = Trim(cropKBCs(i).growthCurveType)
-                    If UCase(VB.Left(curveType, 1)) = "P" Then
-                        curveType = "Percent"
-                    ElseIf UCase(VB.Left(curveType, 1)) = "D" Then
-                        curveType = "Day"
-                    End If
                     cropIndex = .Rows.Count + 1
                     mNewRow = .NewRow
                     mNewRow.Item("crop_index") = cropIndex
                     mNewRow.Item("crop_name") = Trim(cropKBCs(i).cropname)
-                    mNewRow.Item("coefficient_type") = curveType
+                    mNewRow.Item("coefficient_type") = Trim(cropKBCs(i).growthCurveType)
                     mNewRow.Item("cu_method_flag") = cropKBCs(i).cuMethodFlag
                     .Rows.Add(mNewRow)
                 Else

@@ -2,23 +2,15 @@ Option Strict Off
 Option Explicit On
 ''' <summary>
 ''' Explains the map and the marks of the two lists in the main window (Help > About Map
-''' Features). Callers may put their own texts into Label1 to Label7 before ShowDialog, as
-''' frmClimInfo_Alternative does; the map texts come back once the window closes, since the
-''' default instance of a modal dialog is reused.
+''' Features).
 ''' </summary>
 Friend Class frmAboutMap
 
     Public Sub New()
         MyBase.New()
         InitializeComponent()
-        ShowMapFeatureText()
-    End Sub
-
-    ''' <summary>
-    ''' The marks are those openscen gives the list entries; the layers and colours are those
-    ''' initfm.mapload draws.
-    ''' </summary>
-    Private Sub ShowMapFeatureText()
+        ' The marks are those openscen gives the list entries; the layers and colours are those
+        ' initfm.mapload draws.
         Label1.Text = "The map shows the scenario's layers: state boundary (light gray), division boundaries (white), rivers (blue), structures (black) and climate stations (green). " & _
             "Drag with the left mouse button to zoom; click with another button to identify the feature under the pointer in the active list. " & _
             "'Reset Map' shows the full extent; a list entry you select is marked in red."
@@ -32,9 +24,5 @@ Friend Class frmAboutMap
 
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
         Me.Close()
-    End Sub
-
-    Private Sub frmAboutMap_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ShowMapFeatureText()
     End Sub
 End Class

@@ -28,7 +28,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private mWindow As WorkbookWindow
 
         Public Sub New()
-            mWorkbooks = New Workbooks(Me)
+            mWorkbooks = New Workbooks()
         End Sub
 
         Public ReadOnly Property Workbooks() As Workbooks
@@ -88,19 +88,14 @@ Namespace Microsoft.Office.Interop.Excel
     ''' <summary>The open workbooks.</summary>
     Public Class Workbooks
 
-        Private ReadOnly mApplication As Application
         Private ReadOnly mItems As New List(Of Workbook)
-
-        Friend Sub New(ByVal application As Application)
-            mApplication = application
-        End Sub
 
         ''' <summary>
         ''' Opens a new workbook from Template. The templates are not here, so the workbook starts
         ''' empty and makes its sheets and charts when they are first asked for.
         ''' </summary>
         Public Function Add(Optional ByVal Template As Object = Nothing) As Workbook
-            Dim book As New Workbook(mApplication, If(Template Is Nothing, "", CStr(Template)))
+            Dim book As New Workbook(If(Template Is Nothing, "", CStr(Template)))
             mItems.Add(book)
             Return book
         End Function
@@ -122,13 +117,11 @@ Namespace Microsoft.Office.Interop.Excel
     ''' <summary>A workbook: its worksheets and its chart sheets.</summary>
     Public Class Workbook
 
-        Private ReadOnly mApplication As Application
         Private ReadOnly mTemplate As String
         Private ReadOnly mWorksheets As New Sheets(Function(name As String) New Worksheet(name))
         Private ReadOnly mCharts As New Sheets(Function(name As String) New Chart(name))
 
-        Friend Sub New(ByVal application As Application, ByVal template As String)
-            mApplication = application
+        Friend Sub New(ByVal template As String)
             mTemplate = template.Substring(template.LastIndexOfAny(New Char() {"\"c, "/"c}) + 1)
         End Sub
 
@@ -188,12 +181,6 @@ Namespace Microsoft.Office.Interop.Excel
             Next
         End Sub
 
-        Public ReadOnly Property Application() As Application
-            Get
-                Return mApplication
-            End Get
-        End Property
-
         Public ReadOnly Property Worksheets() As Sheets
             Get
                 Return mWorksheets
@@ -209,8 +196,8 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     ''' <summary>
-    ''' The worksheets or the chart sheets of a workbook, by name or by number from 1. A name not
-    ''' yet in the workbook makes a new sheet of that name.
+    ''' The worksheets or the chart sheets of a workbook, by name. A name not yet in the workbook
+    ''' makes a new sheet of that name.
     ''' </summary>
     Public Class Sheets
 
@@ -222,12 +209,6 @@ Namespace Microsoft.Office.Interop.Excel
             mMake = make
         End Sub
 
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return mItems.Count
-            End Get
-        End Property
-
         ''' <summary>The sheets, in the order they were made.</summary>
         Friend ReadOnly Property All() As List(Of Object)
             Get
@@ -237,17 +218,14 @@ Namespace Microsoft.Office.Interop.Excel
 
         Default Public ReadOnly Property Item(ByVal Index As Object) As Object
             Get
-                If TypeOf Index Is String Then
-                    Dim name As String = CStr(Index)
-                    For i As Integer = 0 To mNames.Count - 1
-                        If String.Equals(mNames(i), name, StringComparison.OrdinalIgnoreCase) Then Return mItems(i)
-                    Next
-                    Dim sheet As Object = mMake(name)
-                    mItems.Add(sheet)
-                    mNames.Add(name)
-                    Return sheet
-                End If
-                Return mItems(CInt(Index) - 1)
+                Dim name As String = CStr(Index)
+                For i As Integer = 0 To mNames.Count - 1
+                    If String.Equals(mNames(i), name, StringComparison.OrdinalIgnoreCase) Then Return mItems(i)
+                Next
+                Dim sheet As Object = mMake(name)
+                mItems.Add(sheet)
+                mNames.Add(name)
+                Return sheet
             End Get
         End Property
 
@@ -418,13 +396,6 @@ Namespace Microsoft.Office.Interop.Excel
                     For i As Integer = 0 To rows - 1
                         For j As Integer = 0 To columns - 1
                             mSheet.SetValue(mTop + i, mLeft + j, source.GetValue(source.GetLowerBound(0) + i, source.GetLowerBound(1) + j))
-                        Next
-                    Next
-                ElseIf source IsNot Nothing AndAlso source.Rank = 1 Then
-                    Dim columns As Integer = Math.Min(mRight - mLeft + 1, source.Length)
-                    For r As Integer = mTop To mBottom
-                        For j As Integer = 0 To columns - 1
-                            mSheet.SetValue(r, mLeft + j, source.GetValue(source.GetLowerBound(0) + j))
                         Next
                     Next
                 Else

@@ -105,60 +105,55 @@ Namespace HydroBaseStandIn
                 Return
             End If
 
-            Try
-                Select Case operation.LocalName
-                    Case "GetColoradoCounties"
-                        result = data.Counties()
-                    Case "GetWaterDistricts"
-                        result = data.WaterDistricts()
-                    Case "GetStation_ID"
-                        result = data.Stations(Function(s) String.Equals(s("station_id"), Trim(Parameter(operation, "stationId")), StringComparison.OrdinalIgnoreCase))
-                    Case "GetStationList_County"
-                        result = data.Stations(Function(s) String.Equals(s("county"), Trim(Parameter(operation, "county")), StringComparison.OrdinalIgnoreCase))
-                    Case "GetStationList_Div"
-                        result = data.Stations(Function(s) CInt(s("div")) = IntParameter(operation, "wdiv"))
-                    Case "GetStationList_WD"
-                        result = data.Stations(Function(s) CInt(s("wd")) = IntParameter(operation, "wd"))
-                    Case "GetStationList_StationName"
-                        result = data.Stations(Function(s) InArea(s, operation) AndAlso NameMatches(s("name"), operation, "StationName"))
-                    Case "GetStationList_LikeID"
-                        result = data.Stations(Function(s) Contains(s("station_id"), Parameter(operation, "stationIdPartial")))
-                    Case "GetStationPrecip"
-                        result = data.Precipitation(IntParameter(operation, "precipId"), IntParameter(operation, "calYearStart"), IntParameter(operation, "calYearEnd"))
-                    Case "GetStationTemp"
-                        result = data.Temperature(IntParameter(operation, "meanTempId"), IntParameter(operation, "calYearStart"), IntParameter(operation, "calYearEnd"))
-                    Case "GetStationFrostDates"
-                        result = data.FrostDates(IntParameter(operation, "frostDatesId"), IntParameter(operation, "calYearStart"), IntParameter(operation, "calYearEnd"))
-                    Case "GetStructureList_County"
-                        result = data.Structures(Function(s) String.Equals(s("county"), Trim(Parameter(operation, "county")), StringComparison.OrdinalIgnoreCase))
-                    Case "GetStructureList_WD"
-                        result = data.Structures(Function(s) CInt(s("wd")) = IntParameter(operation, "wd"))
-                    Case "GetStructureList_StructName"
-                        result = data.Structures(Function(s) InArea(s, operation) AndAlso NameMatches(s("name"), operation, "StructureName"))
-                    Case "GetStructureList_WDID"
-                        result = data.Structures(Function(s) s("wdid").StartsWith(Trim(Parameter(operation, "wdidStart"))) AndAlso Trim(Parameter(operation, "wdidStart")) <> "")
-                    Case "GetStructureMeasurementTypes"
-                        result = data.MeasurementTypes(Trim(Parameter(operation, "wdid")))
-                    Case "GetStructureMeasurementDiversions"
-                        result = data.MeasurementDiversions(IntParameter(operation, "measurementNumber"), Trim(Parameter(operation, "measurementType")))
-                    Case "GetStructureDiversions"
-                        result = data.DivTotalDiversions(Trim(Parameter(operation, "wdid")))
-                    Case "GetCropIrrigationSummary_Recent"
-                        result = data.CropIrrigation(Trim(Parameter(operation, "wdid")), 0)
-                    Case "GetCropIrrigationSummary_Year"
-                        result = data.CropIrrigation(Trim(Parameter(operation, "wdid")), IntParameter(operation, "calYear"))
-                    Case "GetCropsAll"
-                        result = data.CropCharacteristics()
-                    Case "GetCropBcCoeffs"
-                        result = data.CropCoefficients()
-                    Case Else
-                        WriteFault(context, "soap:Client", "The stand-in does not answer the operation " & operation.LocalName & ".")
-                        Return
-                End Select
-            Catch ex As ArgumentException
-                WriteFault(context, "soap:Client", ex.Message)
-                Return
-            End Try
+            Select Case operation.LocalName
+                Case "GetColoradoCounties"
+                    result = data.Counties()
+                Case "GetWaterDistricts"
+                    result = data.WaterDistricts()
+                Case "GetStation_ID"
+                    result = data.Stations(Function(s) String.Equals(s("station_id"), Trim(Parameter(operation, "stationId")), StringComparison.OrdinalIgnoreCase))
+                Case "GetStationList_County"
+                    result = data.Stations(Function(s) String.Equals(s("county"), Trim(Parameter(operation, "county")), StringComparison.OrdinalIgnoreCase))
+                Case "GetStationList_Div"
+                    result = data.Stations(Function(s) CInt(s("div")) = IntParameter(operation, "wdiv"))
+                Case "GetStationList_WD"
+                    result = data.Stations(Function(s) CInt(s("wd")) = IntParameter(operation, "wd"))
+                Case "GetStationList_StationName"
+                    result = data.Stations(Function(s) InArea(s, operation) AndAlso NameMatches(s("name"), operation, "StationName"))
+                Case "GetStationList_LikeID"
+                    result = data.Stations(Function(s) Contains(s("station_id"), Parameter(operation, "stationIdPartial")))
+                Case "GetStationPrecip"
+                    result = data.Precipitation(IntParameter(operation, "precipId"), IntParameter(operation, "calYearStart"), IntParameter(operation, "calYearEnd"))
+                Case "GetStationTemp"
+                    result = data.Temperature(IntParameter(operation, "meanTempId"), IntParameter(operation, "calYearStart"), IntParameter(operation, "calYearEnd"))
+                Case "GetStationFrostDates"
+                    result = data.FrostDates(IntParameter(operation, "frostDatesId"), IntParameter(operation, "calYearStart"), IntParameter(operation, "calYearEnd"))
+                Case "GetStructureList_County"
+                    result = data.Structures(Function(s) String.Equals(s("county"), Trim(Parameter(operation, "county")), StringComparison.OrdinalIgnoreCase))
+                Case "GetStructureList_WD"
+                    result = data.Structures(Function(s) CInt(s("wd")) = IntParameter(operation, "wd"))
+                Case "GetStructureList_StructName"
+                    result = data.Structures(Function(s) InArea(s, operation) AndAlso NameMatches(s("name"), operation, "StructureName"))
+                Case "GetStructureList_WDID"
+                    result = data.Structures(Function(s) s("wdid").StartsWith(Trim(Parameter(operation, "wdidStart"))) AndAlso Trim(Parameter(operation, "wdidStart")) <> "")
+                Case "GetStructureMeasurementTypes"
+                    result = data.MeasurementTypes(Trim(Parameter(operation, "wdid")))
+                Case "GetStructureMeasurementDiversions"
+                    result = data.MeasurementDiversions(IntParameter(operation, "measurementNumber"), Trim(Parameter(operation, "measurementType")))
+                Case "GetStructureDiversions"
+                    result = data.DivTotalDiversions(Trim(Parameter(operation, "wdid")))
+                Case "GetCropIrrigationSummary_Recent"
+                    result = data.CropIrrigation(Trim(Parameter(operation, "wdid")), 0)
+                Case "GetCropIrrigationSummary_Year"
+                    result = data.CropIrrigation(Trim(Parameter(operation, "wdid")), IntParameter(operation, "calYear"))
+                Case "GetCropsAll"
+                    result = data.CropCharacteristics()
+                Case "GetCropBcCoeffs"
+                    result = data.CropCoefficients()
+                Case Else
+                    WriteFault(context, "soap:Client", "The stand-in does not answer the operation " & operation.LocalName & ".")
+                    Return
+            End Select
 
             resultType = result.GetType()
             ' The list searches' callers test for Nothing: an empty list leaves the result out.
@@ -234,13 +229,11 @@ Namespace HydroBaseStandIn
         End Function
 
         ''' <summary>
-        ''' MatchStyle 3: the name contains the text, in any case; "" and "*" match every name.
+        ''' As the program asks (MatchStyle 3): the name contains the text, in any case; "" and "*"
+        ''' match every name.
         ''' </summary>
         Private Function NameMatches(ByVal name As String, ByVal operation As XmlElement, ByVal parameterName As String) As Boolean
             Dim text As String = Trim(Parameter(operation, parameterName))
-            If IntParameter(operation, "MatchStyle") <> 3 Then
-                Throw New ArgumentException("MatchStyle " & IntParameter(operation, "MatchStyle") & " is not supported; use 3 (name contains the text).")
-            End If
             Return text = "" OrElse text = "*" OrElse Contains(name, text)
         End Function
 

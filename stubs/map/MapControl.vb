@@ -75,12 +75,6 @@ Namespace MapStandIn
             Redraw()
         End Sub
 
-        Public Sub CenterAt(x As Double, y As Double) Implements MapObjectsLT._DMap.CenterAt
-            Dim r = DirectCast(GetExtent(), MapRectangle)
-            r.Offset(x - (r.Left + r.Right) / 2, y - (r.Bottom + r.Top) / 2)
-            SetExtent(r)
-        End Sub
-
         Friend Sub ResetExtent()
             shown = Nothing
             Redraw()
@@ -97,10 +91,6 @@ Namespace MapStandIn
         Public Overrides Sub Refresh() Implements MapObjectsLT._DMap.Refresh
             dirty = True
             MyBase.Refresh()
-        End Sub
-
-        Public Sub RefreshLayer(index As Short) Implements MapObjectsLT._DMap.RefreshLayer
-            Refresh()
         End Sub
 
         Private Sub Fit()
@@ -232,8 +222,8 @@ Namespace MapStandIn
         End Function
 
         ' The members below are not used by the program.
-        Private Shared Function Unused() As Exception
-            Return New NotSupportedException("This member of the map control is not used by the program.")
+        Friend Shared Function Unused() As Exception
+            Return New NotSupportedException("This member of the map stand-in is not used by the program.")
         End Function
 
         Private Function UnusedGetMousePointer() As MapObjectsLT.MousePointerConstants Implements MapObjectsLT._DMap.get_MousePointer
@@ -257,6 +247,14 @@ Namespace MapStandIn
         End Sub
 
         Private Sub UnusedCommand() Implements MapObjectsLT._DMap.Pan, MapObjectsLT._DMap.AboutBox
+            Throw Unused()
+        End Sub
+
+        Private Sub UnusedCenterAt(x As Double, y As Double) Implements MapObjectsLT._DMap.CenterAt
+            Throw Unused()
+        End Sub
+
+        Private Sub UnusedRefreshLayer(index As Short) Implements MapObjectsLT._DMap.RefreshLayer
             Throw Unused()
         End Sub
 

@@ -180,22 +180,11 @@ Namespace MapStandIn
         End Function
 
         ''' <summary>
-        ''' The first shape where "field = value" holds (FeatureID or a .dbf field; numbers compare
-        ''' as numbers, text without regard to case), or Nothing.
+        ''' The first shape where "FeatureID = value" holds, or Nothing.
         ''' </summary>
         Public Function Find(expression As String) As Object Implements MapObjectsLT._MapLayer.Find
             Dim parts = expression.Split("="c)
-            Dim field = parts(0).Trim(), value = parts(parts.Length - 1).Trim().Trim("'"c, """"c)
-            If String.Equals(field, "FeatureID", StringComparison.OrdinalIgnoreCase) Then
-                Return Shapes.Find(Function(s) s.FeatureID = Val(value))
-            End If
-            Dim f = fieldNames.FindIndex(Function(n) String.Equals(n, field, StringComparison.OrdinalIgnoreCase))
-            If f < 0 Then Return Nothing
-            For r = 0 To Math.Min(records.Count, Shapes.Count) - 1
-                Dim cell = records(r)(f)
-                If If(IsNumeric(cell) AndAlso IsNumeric(value), Val(cell) = Val(value), String.Equals(cell, value, StringComparison.OrdinalIgnoreCase)) Then Return Shapes(r)
-            Next
-            Return Nothing
+            Return Shapes.Find(Function(s) s.FeatureID = Val(parts(parts.Length - 1)))
         End Function
 
         Friend Sub Draw(map As MapControl, g As Graphics)
@@ -232,14 +221,6 @@ Namespace MapStandIn
         Private Function GetLayerType() As MapObjectsLT.LayerTypeConstants Implements MapObjectsLT._MapLayer.get_LayerType
             Return MapObjectsLT.LayerTypeConstants.moMapLayer
         End Function
-
-        Private Function GetFieldName(index As Short) As String Implements MapObjectsLT._MapLayer.get_FieldName
-            Return fieldNames(index)
-        End Function
-
-        Private Sub Reload() Implements MapObjectsLT._MapLayer.Refresh
-            Load()
-        End Sub
 
         ' The members below are not used by the program.
         Private Shared Function Unused() As Exception
@@ -286,11 +267,15 @@ Namespace MapStandIn
             Throw Unused()
         End Sub
 
+        Private Function UnusedFieldName(index As Short) As String Implements MapObjectsLT._MapLayer.get_FieldName
+            Throw Unused()
+        End Function
+
         Private Sub UnusedFieldName(index As Short, value As String) Implements MapObjectsLT._MapLayer.set_FieldName
             Throw Unused()
         End Sub
 
-        Private Sub UnusedAboutBox() Implements MapObjectsLT._MapLayer.AboutBox
+        Private Sub UnusedAboutBox() Implements MapObjectsLT._MapLayer.AboutBox, MapObjectsLT._MapLayer.Refresh
             Throw Unused()
         End Sub
     End Class

@@ -19,8 +19,7 @@ Namespace MapStandIn
     End Class
 
     ''' <summary>
-    ''' The map's layers. Add puts a layer on top, at index 0; the indexer takes a 0-based position
-    ''' or a layer name.
+    ''' The map's layers. Add puts a layer on top, at index 0; the indexer takes a 0-based position.
     ''' </summary>
     Public Class MapLayers
         Implements MapObjectsLT.Layers
@@ -39,7 +38,6 @@ Namespace MapStandIn
         End Property
 
         Public Function Item(index As Object) As Object Implements MapObjectsLT.Layers.Item
-            If TypeOf index Is String Then Return list.Find(Function(l) String.Equals(l.Name, CStr(index), StringComparison.OrdinalIgnoreCase))
             Return list(CInt(index))
         End Function
 
@@ -60,9 +58,8 @@ Namespace MapStandIn
             Return True
         End Function
 
-        Public Sub Remove(index As Short) Implements MapObjectsLT.Layers.Remove
-            list.RemoveAt(index)
-            owner.Redraw()
+        Private Sub UnusedRemove(index As Short) Implements MapObjectsLT.Layers.Remove, MapObjectsLT.Layers.MoveToTop, MapObjectsLT.Layers.MoveToBottom
+            Throw MapControl.Unused()
         End Sub
 
         ''' <summary>
@@ -73,19 +70,8 @@ Namespace MapStandIn
             owner.ResetExtent()
         End Sub
 
-        Public Sub MoveTo(fromIndex As Short, toIndex As Short) Implements MapObjectsLT.Layers.MoveTo
-            Dim l = list(fromIndex)
-            list.RemoveAt(fromIndex)
-            list.Insert(toIndex, l)
-            owner.Redraw()
-        End Sub
-
-        Public Sub MoveToTop(index As Short) Implements MapObjectsLT.Layers.MoveToTop
-            MoveTo(index, 0)
-        End Sub
-
-        Public Sub MoveToBottom(index As Short) Implements MapObjectsLT.Layers.MoveToBottom
-            MoveTo(index, CShort(list.Count - 1))
+        Private Sub UnusedMoveTo(fromIndex As Short, toIndex As Short) Implements MapObjectsLT.Layers.MoveTo
+            Throw MapControl.Unused()
         End Sub
     End Class
 
@@ -107,11 +93,8 @@ Namespace MapStandIn
             Return list.Count
         End Function
 
-        Private Sub SetCount(value As Integer) Implements MapObjectsLT._Strings.set_Count
-            If value < list.Count Then list.RemoveRange(value, list.Count - value)
-            Do While list.Count < value
-                list.Add("")
-            Loop
+        Private Sub UnusedSetCount(value As Integer) Implements MapObjectsLT._Strings.set_Count
+            Throw MapControl.Unused()
         End Sub
 
         Public Function Item(index As Object) As String Implements MapObjectsLT._Strings.Item
@@ -159,18 +142,12 @@ Namespace MapStandIn
             Top -= deltaY
         End Sub
 
-        Public Sub Offset(deltaX As Double, deltaY As Double) Implements MapObjectsLT.Rectangle.Offset
-            Left += deltaX
-            Right += deltaX
-            Bottom += deltaY
-            Top += deltaY
+        Private Sub UnusedOffset(deltaX As Double, deltaY As Double) Implements MapObjectsLT.Rectangle.Offset
+            Throw MapControl.Unused()
         End Sub
 
-        ''' <summary>
-        ''' Grows or shrinks the rectangle about its centre; 100 keeps it.
-        ''' </summary>
-        Public Sub ScaleRectangle(percentage As Double) Implements MapObjectsLT.Rectangle.ScaleRectangle
-            Inset((Right - Left) * (1 - percentage / 100) / 2, (Top - Bottom) * (1 - percentage / 100) / 2)
+        Private Sub UnusedScaleRectangle(percentage As Double) Implements MapObjectsLT.Rectangle.ScaleRectangle
+            Throw MapControl.Unused()
         End Sub
     End Class
 

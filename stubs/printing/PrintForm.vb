@@ -46,7 +46,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
             End Set
         End Property
 
-        ''' <summary>To the printer, to a preview window, or to the file PrintFileName.</summary>
+        ''' <summary>Set by the forms' designers to PrintToPrinter, the only action printed.</summary>
         Public Property PrintAction() As PrintAction
             Get
                 Return mPrintAction
@@ -94,19 +94,8 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
                             e.Graphics.DrawImage(picture, e.MarginBounds.Left, e.MarginBounds.Top, CSng(picture.Width * scale), CSng(picture.Height * scale))
                             e.HasMorePages = False
                         End Sub
-                    Select Case mPrintAction
-                        Case System.Drawing.Printing.PrintAction.PrintToPreview
-                            Using preview As New System.Windows.Forms.PrintPreviewDialog
-                                preview.Document = document
-                                preview.ShowDialog(mForm)
-                            End Using
-                        Case System.Drawing.Printing.PrintAction.PrintToFile
-                            settings.PrintToFile = True
-                            If mPrintFileName <> "" Then settings.PrintFileName = mPrintFileName
-                            document.Print()
-                        Case Else
-                            document.Print()
-                    End Select
+                    ' The forms print to the printer (PrintAction PrintToPrinter).
+                    document.Print()
                 End Using
             Catch ex As InvalidPrinterException
                 SavePicture(picture)

@@ -13,14 +13,14 @@ Module Results
     Friend Fields As New List(Of String)
     Friend Supply As Boolean
     Friend Result As Double(,,,)  ' location, year, month, field
-    Friend Temp, Prec, Daylight As Double(,,)
+    Friend Temp, Prec As Double(,,)
 
     Sub Simulate()
         Supply = AnalysisType <> 0 AndAlso SupplyOption > 0
         Fields.AddRange(CropFields)
         If Supply Then Fields.AddRange(SupplyFields)
         Dim ny As Integer = EndYear - BeginYear + 1
-        ReDim Result(Locations.Count - 1, ny - 1, 11, Fields.Count - 1), Temp(Locations.Count - 1, ny - 1, 11), Prec(Locations.Count - 1, ny - 1, 11), Daylight(Locations.Count - 1, ny - 1, 11)
+        ReDim Result(Locations.Count - 1, ny - 1, 11, Fields.Count - 1), Temp(Locations.Count - 1, ny - 1, 11), Prec(Locations.Count - 1, ny - 1, 11)
         ' Climate-station scenarios hold crop fractions of a unit area: depths in inches; structures: acre-feet.
         Dim scale As Double = If(AnalysisType = 0, 1.0, 1.0 / 12.0)
         For l = 0 To Locations.Count - 1
@@ -40,7 +40,6 @@ Module Results
                 End If
                 Dim frost = StationFrost(loc, year)
                 For m = 0 To 11
-                    Daylight(l, y, m) = p(m)
                     Temp(l, y, m) = Weighted(Temperature, loc, loc.TmpWeights, year, m, "temperature")
                     If PrecipMethod > 0 Then Prec(l, y, m) = Weighted(Precipitation, loc, loc.PptWeights, year, m, "precipitation")
                     For Each c In area

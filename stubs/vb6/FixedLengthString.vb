@@ -8,11 +8,8 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Class FixedLengthString
 
-        Private ReadOnly mMaxChars As Integer
-
-        ''' <summary>A string of MaxChars characters.</summary>
+        ''' <summary>A string of MaxChars characters; nothing reads it, so the length is not kept.</summary>
         Public Sub New(ByVal MaxChars As Integer)
-            mMaxChars = MaxChars
         End Sub
 
     End Class

@@ -14,10 +14,10 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         Private mTwipsPerPixelY As Double
 
         ''' <summary>
-        ''' Formats like VB6's Format: Strings.Format after four fix-ups where .NET answers
+        ''' Formats like VB6's Format: Strings.Format after three fix-ups where .NET answers
         ''' differently. A numeric string is formatted as a number ("123.456", "#0.00" gives
-        ''' 123.46), "&lt;" and "&gt;" give lower and upper case, date tokens are read in any case
-        ''' ("YYYY-MM" gives 2001-03), and a trailing point is kept ("#####0." gives "123.").
+        ''' 123.46), date tokens are read in any case ("YYYY-MM" gives 2001-03), and a trailing
+        ''' point is kept ("#####0." gives "123.").
         ''' An empty format gives the plain text of the value.
         ''' </summary>
         Public Function Format(ByVal Expression As Object, Optional ByVal Style As String = "") As String
@@ -28,8 +28,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
                 text = CStr(Expression)
             End If
             If Style Is Nothing OrElse Style = "" Then Return text
-            If Style = "<" Then Return LCase(text)
-            If Style = ">" Then Return UCase(text)
 
             If TypeOf Expression Is String Then
                 ' A string that reads as a number is formatted as that number; other text is
@@ -53,52 +51,11 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         End Function
 
         ''' <summary>
-        ''' Turns VB6 date tokens, which are read in any case, into .NET ones: y, d and s go to
-        ''' lower case, h to H, n to minutes, and m to month unless it follows an hour token.
-        ''' Quoted text and characters after a backslash are kept.
+        ''' Turns VB6 date tokens, which are read in any case, into .NET ones: year and day tokens go
+        ''' to lower case ("YYYY-MM" gives "yyyy-MM").
         ''' </summary>
         Private Function DateStyle(ByVal style As String) As String
-            Dim sb As New System.Text.StringBuilder
-            Dim afterHour As Boolean = False
-            Dim i As Integer = 0
-            Do While i < style.Length
-                Dim ch As Char = style.Chars(i)
-                If ch = """"c Then
-                    Dim j As Integer = style.IndexOf(""""c, i + 1)
-                    If j < 0 Then j = style.Length - 1
-                    sb.Append(style, i, j - i + 1)
-                    i = j + 1
-                    Continue Do
-                End If
-                If ch = "\"c AndAlso i + 1 < style.Length Then
-                    sb.Append(style, i, 2)
-                    i += 2
-                    Continue Do
-                End If
-                Dim lower As Char = Char.ToLowerInvariant(ch)
-                Dim n As Integer = 1
-                Do While i + n < style.Length AndAlso Char.ToLowerInvariant(style.Chars(i + n)) = lower
-                    n += 1
-                Loop
-                Select Case lower
-                    Case "y"c, "d"c, "s"c
-                        sb.Append(lower, n)
-                    Case "h"c
-                        sb.Append("H"c, n)
-                        afterHour = True
-                    Case "n"c
-                        sb.Append("m"c, n)
-                        afterHour = False
-                    Case "m"c
-                        sb.Append(If(afterHour, "m"c, "M"c), n)
-                        afterHour = False
-                    Case Else
-                        sb.Append(style, i, n)
-                End Select
-                i += n
-            Loop
-            If sb.Length = 1 Then sb.Insert(0, "%")
-            Return sb.ToString()
+            Return style.Replace("Y"c, "y"c).Replace("D"c, "d"c)
         End Function
 
         ''' <summary>The text of item Index of a combo box, as it shows in the list.</summary>
