@@ -1,6 +1,6 @@
 Imports statecui.us.co.state.zalmenex.www
 
-Public Class DiversionTypeDataPreviewForm
+Public Class DiversionDataPreviewForm
 
     Private wd_id As String
 

@@ -642,7 +642,7 @@ Partial Public Class WizardChooseStructureForm
 
             Else
 
-                Dim frmStructure() As DiversionTypeDataPreviewForm
+                Dim frmStructure() As DiversionDataPreviewForm
                 Dim row As DataGridViewRow
                 Dim iCount As Integer
 
@@ -653,7 +653,7 @@ Partial Public Class WizardChooseStructureForm
                 Me.Cursor = Cursors.WaitCursor
                 For Each row In .SelectedRows
                     iCount += 1
-                    frmStructure(iCount) = New DiversionTypeDataPreviewForm
+                    frmStructure(iCount) = New DiversionDataPreviewForm
                     frmStructure(iCount).WDID = row.Cells("WDID").Value
                     frmStructure(iCount).Show()
                 Next row

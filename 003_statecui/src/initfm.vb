@@ -361,8 +361,8 @@ Friend Class initfm
 
         ilogsw = 2
         logname = logfile
-        ' A full name (drive letter or "/") is checked as given; a bare name in the scenario folder.
-        If Mid(logfile, 2, 1) <> ":" And Mid(logfile, 1, 1) <> "/" Then logname = datapath & logfile
+        ' A full name is checked as given, a bare name in the scenario folder (datapath).
+        addpath(logname)
         If My.Computer.FileSystem.FileExists(logname) Then
             ShowLogFile()
         Else
