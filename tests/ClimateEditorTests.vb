@@ -205,8 +205,24 @@ Public Class ClimateEditorTests
     <Fact>
     Public Sub AMonthlyTemperatureSavedIsReadBackFromTheTmpFile()
         Dim folder As String = OpenCopyOfSample("climate")
+        Dim tmp As String = Path.Combine(folder, "climsample.tmp")
+        Dim before As String = File.ReadAllText(tmp)
 
-        ' The value is typed and left in edit mode, as a user does before choosing File › Save.
+        ' A value typed and left in edit mode when the editor is exited is dropped without a word.
+        Using New OnShown(Of statecui.frmTemp2)(Sub(editor)
+                                                    Dim grid As DataGridView = editor.dgv_monthly_values
+                                                    grid.CurrentCell = grid.Item("month2", 1)
+                                                    grid.BeginEdit(True)
+                                                    grid.EditingControl.Text = "99.9"
+                                                    MenuItem(editor, "mnuExit").PerformClick()
+                                                End Sub)
+            Dim texts As List(Of String) = OnStationForm("3005", Sub(stations) stations.ViewMonthlyTempButton.PerformClick())
+            Assert.DoesNotContain(texts, Function(text) text.StartsWith("Invalid cell entry") OrElse text.StartsWith("Some values have been changed"))
+        End Using
+        Assert.Equal(before, File.ReadAllText(tmp))
+
+        ' The editor opened again saves; the value is typed and left in edit mode, as a user does
+        ' before choosing File › Save.
         EditAndSave(Of statecui.frmTemp2)("3005", Function(stations) stations.ViewMonthlyTempButton,
                                           Sub(editor)
                                               Dim grid As DataGridView = editor.dgv_monthly_values
@@ -215,7 +231,7 @@ Public Class ClimateEditorTests
                                               grid.EditingControl.Text = "30.5"
                                           End Sub)
 
-        Assert.Equal(30.5F, Field(Record(Path.Combine(folder, "climsample.tmp"), "1990 3005 "), 18, 1))
+        Assert.Equal(30.5F, Field(Record(tmp, "1990 3005 "), 18, 1))
     End Sub
 
     <Fact>
@@ -373,7 +389,6 @@ Public Class ClimateEditorTests
                                                     grid.BeginEdit(True)
                                                     grid.EditingControl.Text = "warm"
                                                     MenuItem(editor, "mnuSave").PerformClick()
-                                                    grid.CancelEdit()
                                                     MenuItem(editor, "mnuExit").PerformClick()
                                                 End Sub)
             texts = OnStationForm("3005", Sub(stations) stations.ViewMonthlyTempButton.PerformClick())

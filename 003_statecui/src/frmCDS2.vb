@@ -480,9 +480,9 @@ Friend Class frmCDS2
         Dim response As DialogResult
 
         ' If pending edits, make sure user wants to lose them.
-        dgv_crop_acreages.RefreshEdit()
+        dgv_crop_acreages.CancelEdit()
 
-        ' RefreshEdit above drops a value still being typed, so only committed edits count as
+        ' CancelEdit above drops a value still being typed, so only committed edits count as
         ' changes here.
         If dirty_flag Then
             response = MessageBox.Show("Some values have been changed.  Do you want to save the changes before exiting?", "StateCU", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)

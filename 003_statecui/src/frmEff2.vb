@@ -254,7 +254,7 @@ Friend Class frmEff2
     	Private Sub frmEff2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Any edit still in progress is replaced with the committed value, so the dirty check and
         ' the save see only committed data.
-        dgv_data.RefreshEdit()
+        dgv_data.CancelEdit()
         'Ask user to save if the dirty flag is set.
         If dirty_flag Then
             Dim result As System.Windows.Forms.DialogResult

@@ -364,6 +364,8 @@ Friend Class frmFrost2
     Private Sub frmFrost2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Another handler has already cancelled the close, so the prompt is skipped.
         If eventArgs.Cancel Then Exit Sub
+        ' A value typed but not committed is dropped before the dirty check.
+        dgv_monthly_values.CancelEdit()
 
         If dirty_flag Then
             'prompt to save changes?

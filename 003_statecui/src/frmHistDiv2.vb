@@ -585,7 +585,7 @@ Friend Class frmHistDiv2
     Private Sub frmHistDiv2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Discards an uncommitted cell edit, so the save prompt only considers committed values.
-        dgv_monthly_values.RefreshEdit()
+        dgv_monthly_values.CancelEdit()
 
         If dirty_flag Then
             Dim result As DialogResult = MessageBox.Show("Some values have been changed." _

@@ -697,9 +697,9 @@ Partial Friend Class frmIPY2
 
     Private Sub frmIPY2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' RefreshEdit puts the stored value back into a cell still in edit mode, so text typed but
-        ' not committed is dropped before the dirty check and is never saved.
-        dgv_data.RefreshEdit()
+        ' CancelEdit ends the edit of a cell still in edit mode and keeps its stored value, so text
+        ' typed but not committed is dropped before the dirty check and is never saved.
+        dgv_data.CancelEdit()
 
         Dim result As DialogResult
 

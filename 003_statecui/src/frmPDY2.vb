@@ -311,6 +311,8 @@ Friend Class frmPDY2
         CreatePDYFileFromTargetDataset((pdyfile), "# Modified by the StateCU GUI on: " & Date.Now & " by user: " & My.User.Name)
     End Sub
     Private Sub frmPDY2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' A value typed but not committed is dropped before the dirty check.
+        dgv_daily_values.CancelEdit()
         If dirty_flag Then
             Dim response As DialogResult = MessageBox.Show("Some values have been changed.  Do you want to save the changes before exiting?", "StateCU", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             If response = System.Windows.Forms.DialogResult.Yes Then

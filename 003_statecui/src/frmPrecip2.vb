@@ -365,7 +365,7 @@ Friend Class frmPrecip2
 
         ' Any uncommitted edit in the current cell is replaced by its stored value before the
         ' dirty check, so an unfinished entry is discarded rather than saved.
-        Call Me.dgv_monthly_values.RefreshEdit()
+        Call Me.dgv_monthly_values.CancelEdit()
 
         If dirty_flag = True Then
             ans = MessageBox.Show("Some values have been changed.  Do you want to save the changes before exiting?", _

@@ -322,9 +322,9 @@ Friend Class frmTMN2
     End Sub
     Private Sub frmTMN2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim response As DialogResult
-        ' RefreshEdit discards a cell edit that was not committed. This is why the label warns
+        ' CancelEdit discards a cell edit that was not committed. This is why the label warns
         ' that uncommitted changes are lost.
-        Me.dgv_daily_values.RefreshEdit()
+        Me.dgv_daily_values.CancelEdit()
         ' Answering No still closes the form. Cancel is left as it was, so closing is never
         ' blocked here.
         If dirty_flag = True Then

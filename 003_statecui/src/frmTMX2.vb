@@ -317,6 +317,8 @@ Friend Class frmTMX2
         CreateTMXFileFromTargetDataset(tmxfile, "# Modified by the StateCU GUI on: " & CStr(Date.Now) & " by user: " & My.User.Name)
     End Sub
     Private Sub frmTMX2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' A value typed but not committed is dropped before the dirty check.
+        dgv_daily_values.CancelEdit()
         If dirty_flag Then
             Dim answer As DialogResult = MessageBox.Show("Some values have been changed.  Do you want to save the changes before exiting?", "StateCU", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             ' Answering No closes the form without writing, and the edits are lost.

@@ -308,9 +308,9 @@ Friend Class frmTemp2
 
     Private Sub frmTemp2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' RefreshEdit puts the stored value back into the cell being edited, so an uncommitted
+        ' CancelEdit ends the edit and keeps the cell's stored value, so an uncommitted
         ' edit is dropped before the dirty check.
-        dgv_monthly_values.RefreshEdit()
+        dgv_monthly_values.CancelEdit()
 
         If dirty_flag = True Then
             Dim response As System.Windows.Forms.DialogResult = MessageBox.Show("Some values have been changed.  Do you want to save the changes before exiting?", "StateCU", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
