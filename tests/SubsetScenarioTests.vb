@@ -7,15 +7,7 @@ Public Class SubsetScenarioTests
     <Fact>
     Public Sub ASubsetOfTwoStationsWritesFilesHoldingOnlyThoseTwo()
         Dim folder As String = OpenCopyOfSample("climate")
-        Dim dialog As New statecui.frmCreateNew
-        dialog.Show()
-        dialog.txtName.Text = "twostations"
-        dialog.lstEntries.SetItemChecked(0, True)
-        dialog.lstEntries.SetItemChecked(1, True)
-
-        Using New MessageBoxAnswerer(DialogResult.No)
-            dialog.cmdCreate.PerformClick()
-        End Using
+        CreateSubset("twostations", "3005", "3553")
 
         Dim subset As String = Path.Combine(Path.GetDirectoryName(folder), "twostations")
         Assert.Equal({"3005", "3553"}, File.ReadAllLines(Path.Combine(subset, "twostations.cli")).Where(Function(line) Not line.StartsWith("#")).Select(Function(line) Trim(Mid(line, 1, 12))))
@@ -27,16 +19,7 @@ Public Class SubsetScenarioTests
     <Fact>
     Public Sub AStructureSubsetKeepsOnlyTheChosenStructuresAndTheirWaterRights()
         Dim folder As String = OpenCopyOfSample("structure")
-        Dim dialog As New statecui.frmCreateNew
-        dialog.Show()
-        dialog.txtName.Text = "twostructures"
-        For i As Integer = 0 To dialog.lstEntries.Items.Count - 1
-            If {"0300905", "0301302"}.Any(Function(id) dialog.lstEntries.Items(i).ToString().StartsWith(id & " ")) Then dialog.lstEntries.SetItemChecked(i, True)
-        Next
-
-        Using New MessageBoxAnswerer(DialogResult.No)
-            dialog.cmdCreate.PerformClick()
-        End Using
+        CreateSubset("twostructures", "0300905", "0301302")
 
         Dim subset As String = Path.Combine(Path.GetDirectoryName(folder), "twostructures")
         Dim str As String() = File.ReadAllLines(Path.Combine(subset, "twostructures.str"))

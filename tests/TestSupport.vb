@@ -36,6 +36,22 @@ Friend Module TestSupport
         Return folder
     End Function
 
+    ''' <summary>
+    ''' File › Create new StateCU "subset" scenario of the open scenario, keeping the stations or
+    ''' structures of the given IDs; its question whether to open the subset is answered No.
+    ''' </summary>
+    Friend Sub CreateSubset(name As String, ParamArray ids As String())
+        Dim dialog As New statecui.frmCreateNew
+        dialog.Show()
+        dialog.txtName.Text = name
+        For i As Integer = 0 To dialog.lstEntries.Items.Count - 1
+            If ids.Any(Function(id) dialog.lstEntries.Items(i).ToString().StartsWith(id & " ")) Then dialog.lstEntries.SetItemChecked(i, True)
+        Next
+        Using New MessageBoxAnswerer(DialogResult.No)
+            dialog.cmdCreate.PerformClick()
+        End Using
+    End Sub
+
     Friend Function RepositoryFolder() As String
         Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until Directory.Exists(Path.Combine(folder, "samples")) AndAlso Directory.Exists(Path.Combine(folder, "tests"))

@@ -44,6 +44,9 @@ Public Class WizardTests
     <Fact>
     Public Sub TheWizardMakesAClimateStationScenarioFromTheServicesDataAndOpensIt()
         Dim main As statecui.initfm = MainForm()
+        ' A subset made earlier in the session leaves its rows in the program's tables.
+        OpenCopyOfSample("climate")
+        CreateSubset("twostations", "3005", "3553")
         Dim folder As String = NewWizardFolder()
         Dim forms = statecui.My.MyProject.Forms
         Dim closeAssumptions As New Timer With {.Interval = 50}

@@ -968,6 +968,9 @@ Friend Class initfm
 
     Private Sub CreateNewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateNewToolStripMenuItem.Click
 
+        ' Tables filled by an editor's save or a subset earlier in the session are emptied, so the
+        ' wizard writes only what is chosen in it.
+        bClearDataTables()
         WizardIntroForm.Show()
         Me.Hide()
 
