@@ -110,9 +110,9 @@ Friend Class frmCreateNew
                         Case "str"
                             'written above
                         Case "cli"
-                            WriteCLISubset(fileName, prefix & ext)
+                            WriteLineSubset(fileName, prefix & ext, StationIDs, 1)
                         Case "ddr"
-                            WriteDDRSubset(fileName, prefix & ext)
+                            WriteLineSubset(fileName, prefix & ext, StructureIDs, 37)
                         Case "tmp", "ppt", "fd", "tmx", "tmn", "pdy", "wnd", "vap", "sol", "cds", "ddh", "pvh", "ipy", "ddy"
                             If Not WriteDatasetSubset(ext, fileName, prefix & ext) Then
                                 Throw New System.Exception("could not read " & fileName)
@@ -187,27 +187,15 @@ Friend Class frmCreateNew
     End Sub
 
     ''' <summary>
-    ''' Copies "#" lines and the stations (ID in columns 1-12) to keep.
+    ''' Copies "#" lines and the lines whose ID (12 characters from the given column) is kept: the
+    ''' stations of a .cli (column 1), the water rights of the structures of a .ddr (column 37).
     ''' </summary>
-    Private Sub WriteCLISubset(ByVal src As String, ByVal dst As String)
+    Private Sub WriteLineSubset(ByVal src As String, ByVal dst As String, ByVal ids As List(Of String), ByVal column As Integer)
         Dim record As String
         Using sr As New IO.StreamReader(src), sw As New IO.StreamWriter(dst)
             Do While sr.Peek() >= 0
                 record = sr.ReadLine()
-                If Mid(record, 1, 1) = "#" Or StationIDs.Contains(Trim(Mid(record, 1, 12))) Then sw.WriteLine(record)
-            Loop
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Copies "#" lines and the water rights of the structures kept (structure ID in columns 37-48).
-    ''' </summary>
-    Private Sub WriteDDRSubset(ByVal src As String, ByVal dst As String)
-        Dim record As String
-        Using sr As New IO.StreamReader(src), sw As New IO.StreamWriter(dst)
-            Do While sr.Peek() >= 0
-                record = sr.ReadLine()
-                If Mid(record, 1, 1) = "#" Or StructureIDs.Contains(Trim(Mid(record, 37, 12))) Then sw.WriteLine(record)
+                If Mid(record, 1, 1) = "#" Or ids.Contains(Trim(Mid(record, column, 12))) Then sw.WriteLine(record)
             Loop
         End Using
     End Sub
