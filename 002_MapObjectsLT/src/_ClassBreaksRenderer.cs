@@ -11,23 +11,22 @@ namespace MapObjectsLT
     public interface _ClassBreaksRenderer
     {
         /// <summary>
-        /// Unlike the other pairs, the SymbolType getter and setter have different dispatch ids, 0
-        /// and 1.
+        /// The SymbolType getter and setter share dispatch id 0.
         /// </summary>
         [DispId(0), MethodImpl(MethodImplOptions.InternalCall)]
         [return: ComAliasName("MapObjectsLT.SymbolTypeConstants")]
         SymbolTypeConstants get_SymbolType(short index);
 
-        [DispId(1), SpecialName, MethodImpl(MethodImplOptions.InternalCall)]
+        [DispId(0), SpecialName, MethodImpl(MethodImplOptions.InternalCall)]
         void set_SymbolType(short index, [ComAliasName("MapObjectsLT.SymbolTypeConstants")] SymbolTypeConstants pnewValue);
 
         /// <summary>
-        /// Count also uses separate ids for get and set, 2 and 3.
+        /// The Count getter and setter share dispatch id 2.
         /// </summary>
         [DispId(2), MethodImpl(MethodImplOptions.InternalCall)]
         int get_Count();
 
-        [MethodImpl(MethodImplOptions.InternalCall), SpecialName, DispId(3)]
+        [MethodImpl(MethodImplOptions.InternalCall), SpecialName, DispId(2)]
         void set_Count(int pnewValue);
 
         [MethodImpl(MethodImplOptions.InternalCall), DispId(4)]
