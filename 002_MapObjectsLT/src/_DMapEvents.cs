@@ -12,16 +12,16 @@ namespace MapObjectsLT
     public interface _DMapEvents
     {
         /// <summary>
-        /// These mouse events use dispatch ids -600, -601 and -602, which are the standard mouse
+        /// These mouse events use dispatch ids -605, -606 and -607, which are the standard mouse
         /// event ids.
         /// </summary>
-        [DispId(-600), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(-605), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         void MouseDown([In] short Button, [In] short Shift, [In] int X, [In] int Y);
 
-        [DispId(-601), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(-606), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         void MouseMove([In] short Button, [In] short Shift, [In] int X, [In] int Y);
 
-        [TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(-602)]
+        [TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(-607)]
         void MouseUp([In] short Button, [In] short Shift, [In] int X, [In] int Y);
 
         /// <summary>
