@@ -32,13 +32,13 @@ namespace MapObjectsLT
         [return: ComAliasName("MapObjectsLT.SymbolTypeConstants")]
         public virtual extern SymbolTypeConstants get_SymbolType(short index);
 
-        [DispId(1), SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0), SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         public virtual extern void set_SymbolType(short index, [ComAliasName("MapObjectsLT.SymbolTypeConstants")] SymbolTypeConstants pnewValue);
 
         [DispId(2), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         public virtual extern int get_Count();
 
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), SpecialName, DispId(3)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), SpecialName, DispId(2)]
         public virtual extern void set_Count(int pnewValue);
 
         [DispId(6), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
