@@ -12,13 +12,13 @@ namespace MapObjectsLT
         /// <summary>
         /// The dispatch ids must match those on _DMapEvents for the sink to fire.
         /// </summary>
-        [DispId(-600)]
+        [DispId(-605)]
         event _DMapEvents_MouseDownEventHandler MouseDown;
 
-        [DispId(-601)]
+        [DispId(-606)]
         event _DMapEvents_MouseMoveEventHandler MouseMove;
 
-        [DispId(-602)]
+        [DispId(-607)]
         event _DMapEvents_MouseUpEventHandler MouseUp;
 
         [DispId(2)]
