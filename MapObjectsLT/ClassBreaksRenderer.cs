@@ -9,7 +9,7 @@ namespace MapObjectsLT
     /// The coclass interface lets C# code write "new ClassBreaksRenderer()" and get a
     /// ClassBreaksRendererClass instance.
     /// </summary>
-    [TypeLibType((short) 2), DefaultMember("Symbol"), Guid("DD0277A2-D0EF-11CF-989B-00805F7CED21")]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate), DefaultMember("Symbol"), Guid("DD0277A2-D0EF-11CF-989B-00805F7CED21")]
     [CoClass(typeof (ClassBreaksRendererClass))]
     public interface ClassBreaksRenderer : _ClassBreaksRenderer
     {

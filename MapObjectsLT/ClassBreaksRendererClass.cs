@@ -4,7 +4,7 @@ using System.Runtime.InteropServices;
 
 namespace MapObjectsLT
 {
-    [TypeLibType((short) 2), Guid("BCFD68B1-E3E3-11CF-989F-00805F7CED21"), ClassInterface(ClassInterfaceType.None)]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("BCFD68B1-E3E3-11CF-989F-00805F7CED21"), ClassInterface(ClassInterfaceType.None)]
     [ComImport]
     public class ClassBreaksRendererClass : _ClassBreaksRenderer, ClassBreaksRenderer
     {
@@ -44,7 +44,7 @@ namespace MapObjectsLT
         [DispId(6), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         public virtual extern bool Import([MarshalAs(UnmanagedType.BStr)] string clrFile);
 
-        [DispId(7), TypeLibFunc((short) 0x40), SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(7), TypeLibFunc(TypeLibFuncFlags.FHidden), SpecialName, MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         public virtual extern void set_Symbol(short index, [MarshalAs(UnmanagedType.IDispatch)] object pobjOLE);
 
         [DispId(8), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -61,7 +61,7 @@ namespace MapObjectsLT
         [DispId(9), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), SpecialName]
         public virtual extern void set_UpperValue(short index, [ComAliasName("StdType.OLE_COLOR")] uint pnewValue);
 
-        [DispId(-4), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(-4), TypeLibFunc(TypeLibFuncFlags.FHidden), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string _Item(int index);
     }

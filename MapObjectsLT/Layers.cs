@@ -7,7 +7,7 @@ namespace MapObjectsLT
     /// <summary>
     /// The default member is _Item at dispatch id 0, so late-bound indexing goes there.
     /// </summary>
-    [Guid("DD0277B8-D0EF-11CF-989B-00805F7CED21"), InterfaceType((short) 2)]
+    [Guid("DD0277B8-D0EF-11CF-989B-00805F7CED21"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     [ComImport]
     public interface Layers
     {

@@ -9,7 +9,7 @@ namespace MapObjectsLT
     /// Through _DMapEvents_Event this interface exposes both the map methods and its mouse and
     /// layer-draw events.
     /// </summary>
-    [TypeLibType((short) 2), Guid("DD02779E-D0EF-11CF-989B-00805F7CED21"), CoClass(typeof (MapClass)), DefaultMember("Layers")]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("DD02779E-D0EF-11CF-989B-00805F7CED21"), CoClass(typeof (MapClass)), DefaultMember("Layers")]
     public interface Map : _DMap, _DMapEvents_Event
     {
     }

@@ -9,7 +9,7 @@ namespace MapObjectsLT
     /// ComSourceInterfaces names _DMapEvents as the event source, with a double-null-terminated
     /// list of interface names.
     /// </summary>
-    [ComSourceInterfaces("MapObjectsLT._DMapEvents\x0000\x0000"), Guid("64925803-D0EE-11CF-989B-00805F7CED21"), TypeLibType((short) 38), ClassInterface(ClassInterfaceType.None), DefaultMember("_Layers")]
+    [ComSourceInterfaces("MapObjectsLT._DMapEvents\x0000\x0000"), Guid("64925803-D0EE-11CF-989B-00805F7CED21"), TypeLibType(TypeLibTypeFlags.FControl | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), DefaultMember("_Layers")]
     [ComImport]
     public class MapClass : _DMap, Map, _DMapEvents_Event
     {

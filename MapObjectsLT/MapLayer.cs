@@ -8,7 +8,7 @@ namespace MapObjectsLT
     /// <summary>
     /// DefaultMember Symbol makes the layer's symbol the default property for late-bound callers.
     /// </summary>
-    [TypeLibType((short) 2), Guid("DD0277BA-D0EF-11CF-989B-00805F7CED21"), CoClass(typeof (MapLayerClass)), DefaultMember("Symbol")]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("DD0277BA-D0EF-11CF-989B-00805F7CED21"), CoClass(typeof (MapLayerClass)), DefaultMember("Symbol")]
     public interface MapLayer : _MapLayer
     {
     }

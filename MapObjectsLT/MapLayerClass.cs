@@ -4,7 +4,7 @@ using System.Runtime.InteropServices;
 
 namespace MapObjectsLT
 {
-    [ClassInterface(ClassInterfaceType.None), TypeLibType((short) 2), Guid("DD0277BB-D0EF-11CF-989B-00805F7CED21")]
+    [ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("DD0277BB-D0EF-11CF-989B-00805F7CED21")]
     [ComImport]
     public class MapLayerClass : _MapLayer, MapLayer
     {

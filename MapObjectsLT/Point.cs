@@ -6,7 +6,7 @@ namespace MapObjectsLT
     /// A location in map units as returned by ToMapPoint and passed to Identify. It is an IDispatch
     /// interface, so its members are reached late-bound.
     /// </summary>
-    [InterfaceType((short) 2)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface Point
     {
     }

@@ -7,7 +7,7 @@ namespace MapObjectsLT
     /// Dispinterface: every call goes through IDispatch by dispatch id, so the DispId values must
     /// match the component.
     /// </summary>
-    [InterfaceType((short) 2), Guid("DD0277B2-D0EF-11CF-989B-00805F7CED21")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("DD0277B2-D0EF-11CF-989B-00805F7CED21")]
     [ComImport]
     public interface Rectangle
     {

@@ -6,7 +6,7 @@ namespace MapObjectsLT
     /// A feature's geometry as returned by a layer's Find and passed to DrawShape. It is an
     /// IDispatch interface, so its members are reached late-bound.
     /// </summary>
-    [InterfaceType((short) 2)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface Shape
     {
     }

@@ -8,7 +8,7 @@ namespace MapObjectsLT
     /// <summary>
     /// Strings uses the same GUID as StringsClass, whereas _Strings has a different one.
     /// </summary>
-    [Guid("DD0277BD-D0EF-11CF-989B-00805F7CED21"), CoClass(typeof (StringsClass)), TypeLibType((short) 2), DefaultMember("_Item")]
+    [Guid("DD0277BD-D0EF-11CF-989B-00805F7CED21"), CoClass(typeof (StringsClass)), TypeLibType(TypeLibTypeFlags.FCanCreate), DefaultMember("_Item")]
     public interface Strings : _Strings
     {
     }

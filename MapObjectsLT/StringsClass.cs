@@ -8,7 +8,7 @@ namespace MapObjectsLT
     /// <summary>
     /// _Item has dispatch id 0, so indexing a Strings instance calls _Item.
     /// </summary>
-    [Guid("DD0277BD-D0EF-11CF-989B-00805F7CED21"), TypeLibType((short) 2), ClassInterface(ClassInterfaceType.None)]
+    [Guid("DD0277BD-D0EF-11CF-989B-00805F7CED21"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     [ComImport]
     public class StringsClass : _Strings, Strings
     {

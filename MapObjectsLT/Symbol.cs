@@ -6,7 +6,7 @@ namespace MapObjectsLT
     /// How a layer or a drawn shape looks. Color is an OLE_COLOR (0x00BBGGRR, as ColorConstants)
     /// and Style a MarkerStyleConstants value for points.
     /// </summary>
-    [InterfaceType((short) 2)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface Symbol
     {
         [ComAliasName("StdType.OLE_COLOR")]

@@ -5,7 +5,7 @@ namespace MapObjectsLT
     /// <summary>
     /// The coclass interface of ValueMapRendererClass; its members come through _ValueMapRenderer.
     /// </summary>
-    [TypeLibType((short) 2)]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public interface ValueMapRenderer : _ValueMapRenderer
     {
     }

@@ -7,7 +7,7 @@ namespace MapObjectsLT
     /// <summary>
     /// Dispinterface, so members are matched only by DispId, and getters and setters share an id.
     /// </summary>
-    [Guid("DD0277A2-D0EF-11CF-989B-00805F7CED21"), InterfaceType((short) 2)]
+    [Guid("DD0277A2-D0EF-11CF-989B-00805F7CED21"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _ClassBreaksRenderer
     {
         /// <summary>
@@ -44,11 +44,11 @@ namespace MapObjectsLT
         /// <summary>
         /// The hidden Symbol property is indexed by a short break index.
         /// </summary>
-        [DispId(7), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.InternalCall)]
+        [DispId(7), TypeLibFunc(TypeLibFuncFlags.FHidden), MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object get_Symbol(short index);
 
-        [DispId(7), TypeLibFunc((short) 0x40), SpecialName, MethodImpl(MethodImplOptions.InternalCall)]
+        [DispId(7), TypeLibFunc(TypeLibFuncFlags.FHidden), SpecialName, MethodImpl(MethodImplOptions.InternalCall)]
         [param: MarshalAs(UnmanagedType.IDispatch)]
         void set_Symbol(short index, [MarshalAs(UnmanagedType.IDispatch)] object pobjOLE);
 
@@ -74,7 +74,7 @@ namespace MapObjectsLT
         /// Dispatch id -4 is the standard _NewEnum id, but this member returns a BSTR and takes an
         /// int.
         /// </summary>
-        [DispId(-4), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.InternalCall)]
+        [DispId(-4), TypeLibFunc(TypeLibFuncFlags.FHidden), MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.BStr)]
         string _Item(int index);
     }

@@ -7,7 +7,7 @@ namespace MapObjectsLT
     /// <summary>
     /// The GUID here differs from Map's; the coclass implements both.
     /// </summary>
-    [Guid("E47E62C0-CB25-11D0-98C3-00805F0C9C53"), InterfaceType((short) 2)]
+    [Guid("E47E62C0-CB25-11D0-98C3-00805F0C9C53"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DMap
     {
         /// <summary>

@@ -6,7 +6,7 @@ namespace MapObjectsLT
     /// <summary>
     /// Adding a handler to these events goes through _DMapEvents_SinkHelper.
     /// </summary>
-    [InterfaceType((short) 2), ComEventInterface(typeof (_DMapEvents), typeof (_DMapEvents_SinkHelper))]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComEventInterface(typeof (_DMapEvents), typeof (_DMapEvents_SinkHelper))]
     public interface _DMapEvents_Event
     {
         /// <summary>

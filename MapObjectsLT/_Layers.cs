@@ -5,7 +5,7 @@ namespace MapObjectsLT
     /// <summary>
     /// _LayersClass implements the layer collection through this interface as well as Layers.
     /// </summary>
-    [InterfaceType((short) 2)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _Layers : Layers
     {
     }

@@ -9,7 +9,7 @@ namespace MapObjectsLT
     /// DefaultMember names Symbol, but dispatch id 0 is Name, so late-bound default access resolves
     /// to Name.
     /// </summary>
-    [InterfaceType((short) 2), DefaultMember("Symbol"), Guid("DD0277B9-D0EF-11CF-989B-00805F7CED21")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch), DefaultMember("Symbol"), Guid("DD0277B9-D0EF-11CF-989B-00805F7CED21")]
     public interface _MapLayer
     {
         [DispId(0), MethodImpl(MethodImplOptions.InternalCall)]
@@ -157,7 +157,7 @@ namespace MapObjectsLT
         /// <summary>
         /// Identify is hidden here but exposed again on MapLayerClass.
         /// </summary>
-        [TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.InternalCall), DispId(17)]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden), MethodImpl(MethodImplOptions.InternalCall), DispId(17)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object Identify([MarshalAs(UnmanagedType.IDispatch)] object Point, double searchTol);
 

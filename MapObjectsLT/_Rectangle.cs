@@ -5,7 +5,7 @@ namespace MapObjectsLT
     /// <summary>
     /// _RectangleClass implements the rectangle through this interface as well as Rectangle.
     /// </summary>
-    [InterfaceType((short) 2)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _Rectangle : Rectangle
     {
     }

@@ -8,7 +8,7 @@ namespace MapObjectsLT
     /// <summary>
     /// The default member _Item is at dispatch id 0.
     /// </summary>
-    [TypeLibType((short) 2), Guid("DD0277BF-D0EF-11CF-989B-00805F7CED21"), InterfaceType((short) 2)]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("DD0277BF-D0EF-11CF-989B-00805F7CED21"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _Strings
     {
         /// <summary>
