@@ -28,48 +28,46 @@ namespace MapObjectsLT
         /// Every dispatch checks for null first, so an event with no subscriber is dropped without
         /// an exception.
         /// </summary>
-        public void MouseDown(short a, short b, int c, int d)
+        public void MouseDown(short Button, short Shift, int X, int Y)
         {
             if (m_MouseDownDelegate != null)
             {
-                // The arguments pass through in COM order: a and b are Button and Shift, c and d
-                // are X and Y.
-                m_MouseDownDelegate(a, b, c, d);
+                m_MouseDownDelegate(Button, Shift, X, Y);
             }
         }
 
-        public void MouseMove(short a, short b, int c, int d)
+        public void MouseMove(short Button, short Shift, int X, int Y)
         {
             if (m_MouseMoveDelegate != null)
             {
-                m_MouseMoveDelegate(a, b, c, d);
+                m_MouseMoveDelegate(Button, Shift, X, Y);
             }
         }
 
-        public void MouseUp(short a, short b, int c, int d)
+        public void MouseUp(short Button, short Shift, int X, int Y)
         {
             if (m_MouseUpDelegate != null)
             {
-                m_MouseUpDelegate(a, b, c, d);
+                m_MouseUpDelegate(Button, Shift, X, Y);
             }
         }
 
         /// <summary>
-        /// a is the layer number and b is the device-context handle, carried as an int.
+        /// The device-context handle is carried as an int.
         /// </summary>
-        public void BeforeLayerDraw(short a, int b)
+        public void BeforeLayerDraw(short layerNumber, int drawingHDC)
         {
             if (m_BeforeLayerDrawDelegate != null)
             {
-                m_BeforeLayerDrawDelegate(a, b);
+                m_BeforeLayerDrawDelegate(layerNumber, drawingHDC);
             }
         }
 
-        public void AfterLayerDraw(short a, int b)
+        public void AfterLayerDraw(short layerNumber, int drawingHDC)
         {
             if (m_AfterLayerDrawDelegate != null)
             {
-                m_AfterLayerDrawDelegate(a, b);
+                m_AfterLayerDrawDelegate(layerNumber, drawingHDC);
             }
         }
 
