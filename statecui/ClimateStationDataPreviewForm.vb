@@ -42,6 +42,7 @@ Public Class ClimateStationDataPreviewForm
         stateCUWS.HbAuthenticationHeaderValue = hb_header
 
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         ' Only the first station in the returned array is shown, and any further matches are
         ' ignored. If the array is empty, stationData(0) throws and Load stops before the grid is
@@ -184,9 +185,11 @@ Public Class ClimateStationDataPreviewForm
         End With
 
         Me.Text = "StateCU: Preview climate station information"
-        ' This line runs only when every step above succeeds. A failed login, a service error or
-        ' an empty result leaves the wait cursor showing.
+        ' The cursor is restored whether the steps above succeed or a service error or an empty
+        ' result stops them.
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
 End Class
