@@ -57,6 +57,7 @@ Partial Module ExcelCharting
                     MyMsgBoxStyle = MsgBoxStyle.Critical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    appExcel.Quit()
                     Exit Sub
                 End If
             End If

@@ -52,6 +52,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ''' <summary>Ends Excel: its window closes.</summary>
+        Public Sub Quit()
+            Visible = False
+        End Sub
+
         ''' <summary>The name of the user, as the system knows it.</summary>
         Public ReadOnly Property UserName() As String
             Get
