@@ -140,6 +140,9 @@ Partial Module ExcelCharting
                 With WorkSheetObject
                     .Cells(2, k + 2).Value = MSFlexGridtoChart.TextMatrix(0, j)
                     .Range(.Cells(3, k + 2), .Cells(MSFlexGridtoChart.Rows - 2 + 2, k + 2)).Value = VB6.CopyArray(ValueArray)
+                    For i = 1 To MSFlexGridtoChart.Rows - 2
+                        If Not IsNumeric(MSFlexGridtoChart.TextMatrix(i, j)) Then .Cells(i + 2, k + 2).ClearContents()
+                    Next
                 End With
             End If
         Next
