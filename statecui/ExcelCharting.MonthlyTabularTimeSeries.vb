@@ -48,6 +48,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = MsgBoxStyle.OkOnly + MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                locApp.Quit()
                 Exit Sub
             End If
         Else 'reuse the running excel.application
@@ -216,7 +217,7 @@ Partial Module ExcelCharting
                     iEndCol = iDateCol
 
                     ' Every kept series shares the same date column as its X values.
-                    .SeriesCollection(iChartSerial).XValues = oSheet.Range(oSheet.Cells(iStartRow, iStartCol), oSheet.Cells(iEndRow, iEndCol)).Value
+                    .SeriesCollection(iChartSerial).XValues = oSheet.Range(oSheet.Cells(iStartRow, iStartCol), oSheet.Cells(iEndRow, iEndCol))
 
                     ' Chart series n plots sheet column n + 1, which holds grid column n.
                     iSeriesCol = iFirstSeriesCol + iChartSerial - 1
@@ -225,7 +226,7 @@ Partial Module ExcelCharting
                     iStartCol = iSeriesCol
                     iEndCol = iSeriesCol
 
-                    .SeriesCollection(iChartSerial).Values = oSheet.Range(oSheet.Cells(iStartRow, iStartCol), oSheet.Cells(iEndRow, iEndCol)).Value
+                    .SeriesCollection(iChartSerial).Values = oSheet.Range(oSheet.Cells(iStartRow, iStartCol), oSheet.Cells(iEndRow, iEndCol))
                 Else
                     ' Series beyond the grid's column count are removed along with their legend
                     ' entry at the same index.
