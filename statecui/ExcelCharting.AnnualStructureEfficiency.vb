@@ -17,7 +17,7 @@ Partial Module ExcelCharting
         Dim intChartSeriesCount As Short
         Dim j As Short
         Dim k As Short
-        Dim AnnualDataArray(0, 0) As Single
+        Dim AnnualDataArray(0, 0) As Object
         Dim ApExcel As Excel.Application
         Dim ApChart As Excel.Chart
         Dim ApWSheet As Excel.Worksheet
@@ -92,7 +92,8 @@ Partial Module ExcelCharting
                 intChartSeriesCount = intChartSeriesCount + 1
                 For j = 1 To MSFlexGridtoChart.Rows - 1
                     ' A cell CSng cannot convert raises an error that is skipped, so that slot
-                    ' keeps its earlier value.
+                    ' stays empty and is written as a blank cell.
+                    AnnualDataArray(j - 1, 0) = Nothing
                     AnnualDataArray(j - 1, 0) = CSng(MSFlexGridtoChart.TextMatrix(j, i)) '- 1 columns in AnnualDataArray() array start at 0, therefore we must minus 1
                 Next j
                 With ApWSheet
@@ -134,7 +135,7 @@ Partial Module ExcelCharting
         Dim i As Short
         Dim intChartSeriesCount As Short
         Dim j As Short
-        Dim AnnualDataArray(0, 0) As Single
+        Dim AnnualDataArray(0, 0) As Object
         Dim ApExcel As Excel.Application
         Dim ApChart As Excel.Chart
         Dim ApWSheet As Excel.Worksheet
@@ -194,6 +195,7 @@ Partial Module ExcelCharting
         ' column i goes to worksheet column i+1.
         For i = 1 To DataGridViewtoChart.Columns.Count - 1
             For j = 1 To DataGridViewtoChart.Rows.Count
+                AnnualDataArray(j - 1, 0) = Nothing
                 AnnualDataArray(j - 1, 0) = CSng(DataGridViewtoChart.Item(i, j - 1).Value) '- 1 columns in AnnualDataArray() array start at 0, therefore we must minus 1
             Next j
             With ApWSheet
