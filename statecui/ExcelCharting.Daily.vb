@@ -61,6 +61,8 @@ Partial Module ExcelCharting
                     MyMsgBoxStyle = MsgBoxStyle.Critical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    objApp_Excel.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(objApp_Excel)
                     Exit Sub
                 End If
             End If
