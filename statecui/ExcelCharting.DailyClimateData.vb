@@ -42,8 +42,8 @@ Partial Module ExcelCharting
         ReDim Y(0, 0)
         ReDim TempArray(0, 0)
 
-        ' On Error Resume Next stays in force for the rest of the sub, so any later failure skips
-        ' that statement and carries on.
+        ' On Error Resume Next covers only starting Excel and opening the template; it is turned
+        ' off once the workbook is open, so later failures raise an error.
         On Error Resume Next
         ' GetObject only attaches to an Excel that is already running. If none is running it
         ' raises an error, which leads to starting a new instance.
@@ -83,6 +83,7 @@ Partial Module ExcelCharting
                 Exit Sub
             End If
         End If
+        On Error GoTo 0
         ChartWSRd = ChartWorkbook.Worksheets("Raw Data")
         ChartWSd = ChartWorkbook.Worksheets("Processed Data")
         Dim ChartChrt As Excel.Chart
