@@ -25,9 +25,9 @@ Partial Module ExcelCharting
         Dim i As Short
         Dim j As Short
         Dim chartarray(0, 0) As Single
-        ' Every later failure is skipped silently from here on, so Err is checked only after the
-        ' Excel and workbook steps, and a template missing a named sheet or chart still runs to
-        ' the end.
+        ' Failures are skipped while Excel and the workbook are set up, so Err is checked after
+        ' those steps. Later failures, such as a template missing a named sheet or chart, go to
+        ' ChartErr.
         On Error Resume Next
         'If Excel is already open and running then the following statement attaches to it, otherwise an error is raised
         Dim xlApp As Excel.Application = GetObject(, "Excel.Application")
@@ -55,6 +55,7 @@ Partial Module ExcelCharting
                     MyMsgBoxStyle = MsgBoxStyle.Critical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    xlApp.Quit()
                     GoTo ErrHandler
                 End If
             End If
@@ -69,6 +70,7 @@ Partial Module ExcelCharting
                 GoTo ErrHandler
             End If
         End If
+        On Error GoTo ChartErr
         'Get the data sheet and the charts of the template by name
         xlDataSheet = xlWorkBook.Worksheets("Data")
         ' These chart sheet names must match the template exactly.
@@ -196,6 +198,13 @@ Partial Module ExcelCharting
         ' user.
         xlApp.Visible = True
 
+        Exit Sub
+ChartErr:
+        MyMsgBoxPrompt = "Error filling the workbook based on the template: " & My.Application.Info.DirectoryPath & "\" & strExcelAnnualDataTemplateFileName & " [" & Err.Number & " " & Err.Description & "]"
+        MyMsgBoxStyle = MsgBoxStyle.Critical
+        MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
+        MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+        xlApp.Visible = True
         Exit Sub
 ErrHandler:
         Exit Sub
