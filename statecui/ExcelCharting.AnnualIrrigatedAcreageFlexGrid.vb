@@ -57,6 +57,7 @@ Partial Module ExcelCharting
 
 		End If
 		
+		On Error GoTo ChartError
 		' The template must contain a sheet named "Data" and chart sheets with these two names.
 		Dim oSheet As Excel.Worksheet = oWorkbook.Worksheets("Data")
         Dim oChart As Excel.Chart = oWorkbook.Charts("IrrigatedAcreageChart")
@@ -130,7 +131,15 @@ Partial Module ExcelCharting
         ' Reactivated so the acreage chart is the one shown when Excel appears.
         oChart.Activate()
 		
-        ' Excel is made visible only after all data and charts are filled.
+        ' On success, Excel is made visible only after all data and charts are filled.
+        oApp.Visible = True
+        Exit Sub
+
+ChartError:
+        MyMsgBoxPrompt = "Error filling the Excel data sheet or charts from the template: " & My.Application.Info.DirectoryPath & "\" & strExcelAnnualDataTemplateFileName & " [" & Err.Number & " " & Err.Description & "]"
+        MyMsgBoxStyle = vbCritical
+        MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
+        MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
         oApp.Visible = True
 
     End Sub
