@@ -182,7 +182,7 @@ Partial Friend Class frmWBSum_New
                                         MyMsgBoxStyle = MsgBoxStyle.Critical
                                         MyMsgBoxTitle = "Check Binary Data File"
                                         MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                        Exit Sub
+                                        GoTo READ_ERROR
                                     End Try
                                     varStructureData(iStr, iStrVarNumber) = i
                                 Case "R"
@@ -193,7 +193,7 @@ Partial Friend Class frmWBSum_New
                                         MyMsgBoxStyle = MsgBoxStyle.Critical
                                         MyMsgBoxTitle = "Check Binary Data File"
                                         MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                        Exit Sub
+                                        GoTo READ_ERROR
                                     End Try
                                     varStructureData(iStr, iStrVarNumber) = k
                                 Case "C" 'character
@@ -206,7 +206,7 @@ Partial Friend Class frmWBSum_New
                                             MyMsgBoxStyle = MsgBoxStyle.Critical
                                             MyMsgBoxTitle = "Check Binary Data File"
                                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                            Exit Sub
+                                            GoTo READ_ERROR
                                         End Try
                                         s = s & Chr(byteValue)
                                     Next iByte
@@ -216,7 +216,7 @@ Partial Friend Class frmWBSum_New
                                     MyMsgBoxStyle = MsgBoxStyle.Critical
                                     MyMsgBoxTitle = "Check Binary Data File"
                                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                    GoTo PROCEDURE_EXIT
+                                    GoTo READ_ERROR
                             End Select
                         Next iStrVarNumber
                         ' Grid column 2 is compared below with this "ID (Name)" text, with both
@@ -243,7 +243,7 @@ Partial Friend Class frmWBSum_New
                                             MyMsgBoxStyle = MsgBoxStyle.Critical
                                             MyMsgBoxTitle = "Check Binary Data File"
                                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                            Exit Sub
+                                            GoTo READ_ERROR
                                         End Try
                                         varTSData(iStr, iTS, iTSVarNumber) = i
                                     Case "R"
@@ -254,7 +254,7 @@ Partial Friend Class frmWBSum_New
                                             MyMsgBoxStyle = MsgBoxStyle.Critical
                                             MyMsgBoxTitle = "Check Binary Data File"
                                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                            Exit Sub
+                                            GoTo READ_ERROR
                                         End Try
                                         varTSData(iStr, iTS, iTSVarNumber) = k
                                     Case "C" 'character
@@ -267,7 +267,7 @@ Partial Friend Class frmWBSum_New
                                                 MyMsgBoxStyle = MsgBoxStyle.Critical
                                                 MyMsgBoxTitle = "Check Binary Data File"
                                                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                                Exit Sub
+                                                GoTo READ_ERROR
                                             End Try
                                             s = s & Chr(byteValue)
                                         Next iByte
@@ -278,7 +278,7 @@ Partial Friend Class frmWBSum_New
                                         MyMsgBoxStyle = MsgBoxStyle.Critical
                                         MyMsgBoxTitle = "Check Binary Data File"
                                         MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                        GoTo PROCEDURE_EXIT
+                                        GoTo READ_ERROR
                                 End Select
                             Next iTSVarNumber
                         Next iTS
@@ -346,7 +346,7 @@ Partial Friend Class frmWBSum_New
                             End If
                         Next iTSVarNumber
                         '*****************************************************************
-                        'find the structure array index for structure iStrIndex is iStrIndexPointer(iStrIndex)
+                        'structure iStrIndex is its position in the file, which is its row of varTSData
                         '*****************************************************************
                         iTS = 0
                         ' iTS restarts at 1, so the second dimension of varTSDataToDisplay counts
@@ -356,9 +356,9 @@ Partial Friend Class frmWBSum_New
 
                             ReadDataFileHeaderRecordProgressBar.Value = ReadDataFileHeaderRecordProgressBar.Value + 1
                             '*****************************************************************
-                            'find the structure array index for structure iStrIndex is iStrIndexPointer(iStrIndex)
+                            'structure iStrIndex is its position in the file, which is its row of varTSData
                             '*****************************************************************
-                            varTSDataToDisplay(iRecord, iTS, iStrIndex) = varTSData(iStrIndexPointer(iStrIndex), iTSIndex, iColIndex)
+                            varTSDataToDisplay(iRecord, iTS, iStrIndex) = varTSData(iStrIndex, iTSIndex, iColIndex)
                         Next iTSIndex
                     Next iStrIndex
                 Else 'Add More
@@ -400,10 +400,10 @@ Partial Friend Class frmWBSum_New
 
                         ReadDataFileHeaderRecordProgressBar.Value = ReadDataFileHeaderRecordProgressBar.Value + 1
                         '*****************************************************************
-                        'find the structure array index for structure iStrIndex is iStrIndexPointer(iStrIndex)
+                        'structure iStrIndex is its position in the file, which is its row of varTSData
                         '*****************************************************************
                         '4/19/06 for GUI WB or other that have data more recent than iBeginTSIndex
-                        varTSDataToDisplay(iRecord, iTS, 1) = varTSData(iStrIndexPointer(iStrIndex), iTSIndex, iColIndex)
+                        varTSDataToDisplay(iRecord, iTS, 1) = varTSData(iStrIndex, iTSIndex, iColIndex)
                     Next iTSIndex
                 End If
                 ReadDataFileHeaderRecordProgressBar.Value = 0
@@ -414,7 +414,12 @@ Partial Friend Class frmWBSum_New
         ReadDataFileHeaderRecordProgressBar.Visible = False
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
-PROCEDURE_EXIT:
+        Exit Sub
+READ_ERROR:
+        FileClose(iBinaryFileNumber)
+        ReadDataFileHeaderRecordProgressBar.Visible = False
+        ReadDataFileHeaderRecordProgressBar.Value = 0
+        System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 
 End Class
