@@ -270,6 +270,8 @@ Partial Friend Class Newcrop
 
 Err_Renamed:
 
+        FileClose(1)
+        FileClose(2)
         ' Any other error shows its description and leaves the form open without saving.
         If Err.Number = 32755 Then Exit Sub ' Cancel was selected
         If Err.Number > 0 Then MsgBox(Err.Description)
@@ -373,6 +375,8 @@ GetFileName:
 
 Err_Renamed:
 
+        FileClose(1)
+        FileClose(2)
         If Err.Number = 32755 Then Exit Sub
         If Err.Number > 0 Then MsgBox(Err.Description)
 
