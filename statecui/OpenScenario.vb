@@ -835,6 +835,9 @@ Partial Module OpenScenario
                 MyMsgBoxStyle = MsgBoxStyle.Critical
                 MyMsgBoxTitle = "Check STR File"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                FileClose(5)
+                initfm_scenario_close()
+                openscen = False
                 Exit Function
             End If
             ' Each structure record is followed directly by NumWts weighting lines. These lines
@@ -878,7 +881,7 @@ Partial Module OpenScenario
                 If .FileExists(strFileTemp) Then
                     'Copy the file so that the dbase dataset can be linked
                     strtempdir = .GetFileInfo(strFileTemp).DirectoryName & "\s_t_r__.dbf"
-                    .CopyFile(strFileTemp, strtempdir)
+                    .CopyFile(strFileTemp, strtempdir, True)
 
                     DBSStr = New DataSet
                     If dbf_load_into_dataset(strtempdir, DBSStr) Then
@@ -1325,7 +1328,7 @@ Partial Module OpenScenario
                 If .FileExists(strFileTemp) Then
                     'Copy the file so that the dbase dataset can be linked
                     strtempdir = .GetFileInfo(strFileTemp).DirectoryName & "\c_l_i__.dbf"
-                    .CopyFile(strFileTemp, strtempdir)
+                    .CopyFile(strFileTemp, strtempdir, True)
 
                     DBSc = New DataSet
                     If dbf_load_into_dataset(strtempdir, DBSc) Then
@@ -1506,8 +1509,9 @@ Partial Module OpenScenario
             StrCDSAcreage(cdsNumStr, 1) = CSng(Val(Mid(strString1, 36, 10)))
             'Read the structures of the first year
 111:
-            ' This loop has no end-of-file test. If the data stops within its first year,
-            ' LineInput raises an error that ends the open through 640.
+            ' If the data stops within its first year, the remaining data reads are skipped and
+            ' the header period is applied at 114.
+            If EOF(1) Then GoTo 114
             strString1 = LineInput(1)
             ' Lines beginning with a blank are skipped, here and in the loop below. Only lines
             ' that start with a year count as structure records.
