@@ -92,6 +92,9 @@ Public Class PrecipitationDataPreviewForm
                 ' Skipped when the service returns no rows; the grid disallows user-added rows, so
                 ' Count holds data rows only.
                 .Rows(0).Selected = True
+                For Each cell As DataGridViewCell In .Rows(0).Cells
+                    If cell.Visible Then cell.Selected = True
+                Next
 
             End If
         End With
