@@ -38,7 +38,7 @@ Partial Module PublicFunctions
 
         ' Opening the file here replaces any existing file of that name. No backup is taken for
         ' this file.
-        Dim outFile1 As New IO.StreamWriter(myFileName)
+        Using outFile1 As New IO.StreamWriter(myFileName)
 
         'Write out header information
         outFile1.WriteLine("# Created by the StateCU Wizard on: " & Date.Now & " by user: " & My.User.Name)
@@ -99,6 +99,7 @@ Partial Module PublicFunctions
 
         Next i
         outFile1.Close()
+        End Using
 
     End Sub
 	
@@ -114,7 +115,7 @@ Partial Module PublicFunctions
 		
 		Dim myDataRows(), aRow As DataRow
 		Dim i As Short
-		Dim OutStream As New IO.StreamWriter(myFileName)
+		Using OutStream As New IO.StreamWriter(myFileName)
 		
 		OutStream.WriteLine(myCommentRecord)
 		
@@ -145,6 +146,7 @@ Partial Module PublicFunctions
 		Next 
 		
 		OutStream.Close()
+		End Using
 		
 	End Sub
 	
@@ -157,7 +159,7 @@ Partial Module PublicFunctions
 		Dim myDataRows() As DataRow
 		Dim myRow As DataRow
 		Dim i As Integer
-		Dim OutStream As New IO.StreamWriter(myFileName)
+		Using OutStream As New IO.StreamWriter(myFileName)
 		
 		
 		OutStream.WriteLine("# Created by the StateCU Wizard on: " & Date.Now & " by user: " & My.User.Name)
@@ -196,6 +198,7 @@ Partial Module PublicFunctions
 		Next 
 		
 		OutStream.Close()
+		End Using
 		
 	End Sub
 	
@@ -210,7 +213,7 @@ Partial Module PublicFunctions
 		
 		Dim i As Integer
 		Dim j As Integer
-		Dim OutStream As New IO.StreamWriter(myFileName)
+		Using OutStream As New IO.StreamWriter(myFileName)
 		
 		OutStream.WriteLine("# Created by the StateCU Wizard on: " & Date.Now & " by user: " & My.User.Name)
 		
@@ -276,6 +279,7 @@ Partial Module PublicFunctions
 		
 		
 		OutStream.Close()
+		End Using
 		
 	End Sub
 	
