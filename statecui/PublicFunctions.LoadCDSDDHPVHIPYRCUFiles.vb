@@ -351,6 +351,7 @@ Partial Module PublicFunctions
                 Dim tmaxpump_af As Single = 0
                 Dim tgwmode As Integer = 0
                 Dim tgwpumpcapacity As Single = 0
+                Dim tHasHeader As Boolean = False
                 ipyminyr = 9999
                 ipymaxyr = 0
                 Do
@@ -364,11 +365,17 @@ Partial Module PublicFunctions
                             tRecordIndex = tRecordIndex + 1
                         Else
                             ' this is not a comment line.  Read it.
-                            If tInTimeSeries = True Then
+                            ' a first line that starts with a year means there is no control line (its first columns are blank)
+                            If tInTimeSeries = True OrElse Trim(Mid(record, 1, 4)) <> "" Then
+                                tInTimeSeries = True
                                 ' read an IPY record
                                 If (blnReadIPYFileRecord(record, tipyyear, tidentifier, tcanal_eff, _
                                                         tflood_eff, tspr_eff, tswonly_flood, tswonly_sprinkler, tswgw_flood, tswgw_sprinkler, tmaxpump_af, tgwmode, tgwpumpcapacity)) = True Then
                                     ' this was a good IPY record
+                                    If Not tHasHeader Then
+                                        If tipyyear < ipyminyr Then ipyminyr = tipyyear
+                                        If tipyyear > ipymaxyr Then ipymaxyr = tipyyear
+                                    End If
                                     Dim o_ie As DataRow
                                     o_ie = StateCUSourceDataSet.Tables("structures_efficiency").NewRow()
                                     o_ie("wdid") = tidentifier
@@ -410,9 +417,10 @@ Partial Module PublicFunctions
                                 o_trecord("record_text") = record
                                 StateCUSourceDataSet.Tables("ipy_copied_records").Rows.Add(o_trecord)
                                 tRecordIndex = tRecordIndex + 1
-                                ' Whatever it holds, the first non-comment line is copied here and
-                                ' never parsed as an IPY record. No calendar or water year test is
+                                ' A first non-comment line that starts with blanks is copied here
+                                ' as the control line. No calendar or water year test is
                                 ' made, so the range is kept as read.
+                                tHasHeader = True
                                 tInTimeSeries = True
                                 ipyminyr = Val(Trim(Mid(record, 7, 4)))
                                 ipymaxyr = Val(Trim(Mid(record, 22, 4)))
