@@ -73,7 +73,7 @@ Partial Module PublicFunctions
 			
 			Dim myYear, myMonth As Short
 			Dim myStation As Short
-			myStation = 1
+			myStation = -1
 			For z = 0 To myStationCounter - 1
 				' Column 0 must hold the station ID, column 1 the year, column 2 the month and
 				' column 3 the volume.
@@ -88,7 +88,9 @@ Partial Module PublicFunctions
 			myMonth = myDataRow.Item(2) - 1
 			
 			' A later row for the same station, year and month overwrites an earlier one.
-			myTotal(myStation, myYear, myMonth) = myDataRow.Item(3)
+			If myStation >= 0 Then
+				myTotal(myStation, myYear, myMonth) = myDataRow.Item(3)
+			End If
 		Next myDataRow
 		
 		Dim myAcre As Single
@@ -199,7 +201,7 @@ Partial Module PublicFunctions
 		
 		'Extract data from the target-dataset and put it into the array
 		For Each myDataRow2 In StateCUTargetDataSet.Tables("stations_daily_tmx").Rows
-			myStation = 1
+			myStation = -1
 			For z = 0 To myStationCounter - 1
 				If (myWDIDCode(z) = myDataRow2.Item(0).ToString) Then
 					myStation = z
@@ -212,7 +214,9 @@ Partial Module PublicFunctions
 			
 			' Columns are ID, year, month, day and value. Day 31 goes to index 30, and a date
 			' outside the range raises an index error.
-			myTMax(myStation, myYear - Dimensions.tmxMinYr, myMonth - 1, myDay - 1) = myDataRow2.Item(4)
+			If myStation >= 0 Then
+				myTMax(myStation, myYear - Dimensions.tmxMinYr, myMonth - 1, myDay - 1) = myDataRow2.Item(4)
+			End If
 		Next myDataRow2
 		
 		'Create iDataLines
@@ -382,7 +386,7 @@ Partial Module PublicFunctions
 		
 		'Extract data from the target-dataset and put it into the array
 		For Each myDataRow2 In StateCUTargetDataSet.Tables("stations_daily_tmn").Rows
-			myStation = 1
+			myStation = -1
 			For z = 0 To myStationCounter - 1
 				If (myWDIDCode(z) = myDataRow2.Item(0).ToString) Then
 					myStation = z
@@ -395,7 +399,9 @@ Partial Module PublicFunctions
 			
 			' Columns are ID, year, month, day and value. A date outside tmnMinYr..tmnMaxYr raises
 			' an index error.
-			myTMin(myStation, myYear - Dimensions.tmnMinYr, myMonth - 1, myDay - 1) = myDataRow2.Item(4)
+			If myStation >= 0 Then
+				myTMin(myStation, myYear - Dimensions.tmnMinYr, myMonth - 1, myDay - 1) = myDataRow2.Item(4)
+			End If
 		Next myDataRow2
 		
 		'Create iDataLines
