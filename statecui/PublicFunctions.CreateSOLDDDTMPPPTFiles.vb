@@ -7,6 +7,7 @@ Partial Module PublicFunctions
 
         CompleteStateCUFileName(myFileName)
         Dim fO1 As New System.IO.StreamWriter(myFileName)
+        Try
 
         Dim myRows() As DataRow
         Dim iRowIndex As Integer
@@ -82,7 +83,7 @@ Partial Module PublicFunctions
         ' must lie in solminyr to solmaxyr, its month in 1-12 and its day in 1-31, or the index
         ' falls outside the array.
         For Each solrow In StateCUTargetDataSet.Tables("stations_daily_sol").Rows
-            stix = 1
+            stix = -1
             For iStation = 0 To myStationCount - 1
                 If myStations(iStation) = solrow(0).ToString Then
                     stix = iStation
@@ -91,7 +92,7 @@ Partial Module PublicFunctions
             hydyr = CShort(solrow(1))
             mo = CShort(solrow(2))
             da = CShort(solrow(3))
-            stations(stix, hydyr - solminyr, mo - 1, da - 1) = CSng(solrow(4))
+            If stix >= 0 Then stations(stix, hydyr - solminyr, mo - 1, da - 1) = CSng(solrow(4))
         Next
 
         '-- Write the data
@@ -168,7 +169,9 @@ Partial Module PublicFunctions
             Loop Until wy > 11
 
         Next
-        fO1.Close()
+        Finally
+            fO1.Close()
+        End Try
 
     End Sub
 
@@ -244,7 +247,7 @@ Partial Module PublicFunctions
         ' must lie in dddminyr to dddmaxyr, its month in 1-12 and its day in 1-31, or the index
         ' falls outside the array.
         For Each dddrow In StateCUTargetDataSet.Tables("structures_daily_ddd").Rows
-            stix = 1
+            stix = -1
             For iStation = 0 To myStationCount - 1
                 If myStations(iStation) = dddrow(0).ToString Then
                     stix = iStation
@@ -253,7 +256,7 @@ Partial Module PublicFunctions
             hydyr = CShort(dddrow(1))
             mo = CShort(dddrow(2))
             da = CShort(dddrow(3))
-            stations(stix, hydyr - dddminyr, mo - 1, da - 1) = CSng(dddrow(4))
+            If stix >= 0 Then stations(stix, hydyr - dddminyr, mo - 1, da - 1) = CSng(dddrow(4))
         Next
 
         '-- Write the data
@@ -337,6 +340,7 @@ Partial Module PublicFunctions
         Dim iRowIndex As Integer, i As Integer, iYear As Short, iMonth As Short, iStationCount As Integer '-- row position counters
         Dim MonTemp() As Single, AnnualMeanTemp As Single, annualTotalTemp As Single, numMonths As Integer
         Dim fO1 As New System.IO.StreamWriter(myFileName)
+        Try
         Dim bOutYearTemp As Boolean, stationAlreadyExists As Boolean
         Dim sTempString As String
         Dim myStations() As String
@@ -417,7 +421,9 @@ Partial Module PublicFunctions
             Next
         Next
 
-        fO1.Close()
+        Finally
+            fO1.Close()
+        End Try
 
     End Sub
 
@@ -429,6 +435,7 @@ Partial Module PublicFunctions
         Dim iRowIndex As Integer, i As Integer, iYear As Short, iMonth As Short, iStationCount As Integer '-- row position counters
         Dim MonPpt() As Single, AnnualMeanPpt As Single, annualTotalPpt As Single
         Dim fO1 As New System.IO.StreamWriter(myFileName)
+        Try
         Dim bOutYearPpt As Boolean, stationAlreadyExists As Boolean
         Dim sTempString As String
         Dim myStations() As String
@@ -505,7 +512,9 @@ Partial Module PublicFunctions
             Next
         Next
 
-        fO1.Close()
+        Finally
+            fO1.Close()
+        End Try
 
     End Sub
 
