@@ -81,6 +81,7 @@ Partial Module PublicFunctions
         ' Opening the writer truncates an existing file, so any backup must be made before this
         ' call.
         Dim mysw As New System.IO.StreamWriter(myFileName)
+        Try
         'setup header data for later write out
         mysw.WriteLine("#HeaderRevision 0")
         mysw.WriteLine("#")
@@ -139,7 +140,9 @@ Partial Module PublicFunctions
 
         Next yr
 
-        mysw.Close()
+        Finally
+            mysw.Close()
+        End Try
 
     End Sub
 
@@ -210,6 +213,7 @@ Partial Module PublicFunctions
         Next myrow
 
         Dim mysw As New System.IO.StreamWriter(myFileName)
+        Try
 
         'setup header data for later write out
         mysw.WriteLine("#HeaderRevision 0")
@@ -285,13 +289,16 @@ Partial Module PublicFunctions
 
         Next yr
 
-        mysw.Close()
+        Finally
+            mysw.Close()
+        End Try
 
     End Sub
 
     Public Sub CreateIPYFileFromTargetDataset_Wizard(ByVal myFileName As String)
 
         Dim mysw As New System.IO.StreamWriter(myFileName)
+        Try
 
         'setup header data for later write out
         mysw.WriteLine("#HeaderRevision 0")
@@ -433,7 +440,9 @@ Partial Module PublicFunctions
                 Space(8 - acsw.ToString(format_string).Length) & acsw.ToString(format_string) & _
                 Space(8 - acgw.ToString(format_string).Length) & acgw.ToString(format_string))
         Next yr
-        mysw.Close()
+        Finally
+            mysw.Close()
+        End Try
     End Sub
 
     ''' <summary>
