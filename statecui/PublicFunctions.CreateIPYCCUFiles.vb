@@ -54,6 +54,7 @@ Partial Module PublicFunctions
         ' A StreamWriter opened on a path overwrites the file rather than appending, so the backup
         ' call must come before this line.
         myStreamWriter = New StreamWriter(myFileName)
+        Try
         myStreamWriter.WriteLine(myCommentRecord)
 
         ' Select returns an empty array when no notes were saved for a table, and then the loop
@@ -206,8 +207,10 @@ Partial Module PublicFunctions
             Next dr
         Next
 
+        Finally
         ' Close flushes buffered lines to disk, so the file is incomplete until this runs.
         myStreamWriter.Close()
+        End Try
 
     End Sub
     ''' <summary>
@@ -219,6 +222,7 @@ Partial Module PublicFunctions
         ' data for this file will come from the wizard_options_selected table
         Dim myStreamWriter As StreamWriter
         myStreamWriter = New StreamWriter(myFileName)
+        Try
         'For now write a couple of comments
         myStreamWriter.WriteLine("# Created by the StateCU Wizard on: " & System.DateTime.Now & " by user: " & My.User.Name)
         myStreamWriter.WriteLine("#------------------------------------------------")
@@ -289,7 +293,9 @@ Partial Module PublicFunctions
         End If
 
 
+        Finally
         myStreamWriter.Close()
+        End Try
 
     End Sub
     
