@@ -756,7 +756,7 @@ Partial Module PublicFunctions
 
                 ' wdid must still be not unique
                 Dim PrimaryKeyColumns(4) As DataColumn
-                PrimaryKeyColumns(0) = .Columns("id")
+                PrimaryKeyColumns(0) = .Columns("wdid")
                 PrimaryKeyColumns(1) = .Columns("year")
                 PrimaryKeyColumns(2) = .Columns("month")
                 PrimaryKeyColumns(3) = .Columns("day")
