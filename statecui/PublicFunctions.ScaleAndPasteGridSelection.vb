@@ -24,7 +24,7 @@ Partial Module PublicFunctions
 
         cell_count = 0
 
-        If DGVObject.SelectedCells Is Nothing Then
+        If DGVObject.SelectedCells Is Nothing OrElse DGVObject.SelectedCells.Count = 0 Then
             MyMsgBoxPrompt = "Warning:  No cell(s) selected.  Please select one or more cells to adjust."
             MyMsgBoxStyle = MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly
             MyMsgBoxTitle = "StateCU - Scale Data"
@@ -208,6 +208,10 @@ Partial Module PublicFunctions
 
         'parse the data object stream into an CSV array
         strCSVArray = strCSVContents.Split(strSplitter, System.StringSplitOptions.RemoveEmptyEntries)
+        If strCSVArray.Length = 0 Then
+            MsgBox("Warning: Could not paste data - invalid clipboard source object.", vbOKOnly)
+            GoTo CleanUpAndExit
+        End If
         ' For stream data the last split entry is not counted as a row. For string data every
         ' entry counts. maxRowIndex is a row count, not an index.
         If GoodPatternFlag Then
