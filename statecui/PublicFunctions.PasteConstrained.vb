@@ -16,12 +16,14 @@ Partial Module PublicFunctions
                     strCSVData = CType(CSVDataObject.GetData(DataFormats.CommaSeparatedValue), String)
                 Catch ex As Exception
                     ' is a file
-                    Dim fs As New IO.StreamReader(CType(CSVDataObject.GetData(DataFormats.CommaSeparatedValue), IO.Stream))
-                    strCSVData = fs.ReadToEnd()
+                    Using fs As New IO.StreamReader(CType(CSVDataObject.GetData(DataFormats.CommaSeparatedValue), IO.Stream))
+                        strCSVData = fs.ReadToEnd()
+                    End Using
                     bFromFile = True
                 End Try
                 'separate into lines
                 Dim strArray() As String = strCSVData.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+                If strArray.Length = 0 Then strArray = New String() {""}
                 Dim intNumberOfLines As Integer
                 If bFromFile Then
                     ' treat the file input differently
