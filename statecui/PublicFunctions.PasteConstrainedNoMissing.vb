@@ -52,6 +52,7 @@ Partial Module PublicFunctions
                     'this should work in those cases
                     text_stream_reader = New IO.StreamReader(CType(CSVDataObject.GetData(DataFormats.CommaSeparatedValue), IO.Stream))
                     split_value_string = text_stream_reader.ReadToEnd()
+                    text_stream_reader.Close()
                     ' Marks text read from the stream, whose last split entry is not counted as a
                     ' data row.
                     there_is_dead_space = True
