@@ -609,6 +609,7 @@ Partial Module PublicFunctions
         ' This constructor creates the file or overwrites an existing one, writing UTF-8 without a
         ' byte order mark.
         myStreamWriter = New System.IO.StreamWriter(myFileName)
+        Try
 
         ' Write the new comment records.
         For i = 0 To myNewCommentRecords.Length - 1
@@ -629,8 +630,10 @@ Partial Module PublicFunctions
             myStreamWriter.WriteLine(ConvertMonthlySingleStructureRowToString(MyRecords(i)))
         Next i
 
-        ' Close the file
-        myStreamWriter.Close()
+        Finally
+            ' Close the file
+            myStreamWriter.Close()
+        End Try
 
     End Sub
 
