@@ -17,6 +17,7 @@ Partial Module PublicFunctions
 
         Dim statement As System.IO.StreamWriter
         statement = New System.IO.StreamWriter(myFileName)
+        Try
 
         'first: write the comment records
 
@@ -84,7 +85,7 @@ Partial Module PublicFunctions
         ' to 31, or the array index fails. A later row for the same day overwrites an earlier one.
         For Each thisRow In StateCUTargetDataSet.Tables("stations_daily_pdy").Rows
 
-            numrow = 1
+            numrow = -1
             For i_station = 0 To numstations - 1
                 If station(i_station) = thisRow.Item(0).ToString() Then
                     numrow = i_station
@@ -94,7 +95,7 @@ Partial Module PublicFunctions
 
             rec_mo = thisRow.Item(2)
             rec_day = thisRow.Item(3)
-            pdydata(numrow, rec_stano - pdyminyr, rec_mo - 1, rec_day - 1) = thisRow.Item(4)
+            If numrow >= 0 Then pdydata(numrow, rec_stano - pdyminyr, rec_mo - 1, rec_day - 1) = thisRow.Item(4)
         Next
 
         Dim n_year, n_mo, icount As Short
@@ -203,7 +204,9 @@ End_average:
             Next i_mo
         Next n_year
 
-        statement.Close()
+        Finally
+            statement.Close()
+        End Try
 
     End Sub
 
@@ -217,6 +220,7 @@ End_average:
 
         Dim statement As System.IO.StreamWriter
         statement = New System.IO.StreamWriter(myFileName)
+        Try
 
         'first: write the comment records
 
@@ -273,7 +277,7 @@ End_average:
         Dim thisRow As DataRow
         For Each thisRow In StateCUTargetDataSet.Tables("stations_daily_wnd").Rows
 
-            numrow = 1
+            numrow = -1
             For i_station = 0 To numstations - 1
                 If station(i_station) = thisRow.Item(0).ToString() Then
                     numrow = i_station
@@ -283,7 +287,7 @@ End_average:
 
             rec_mo = thisRow.Item(2)
             rec_day = thisRow.Item(3)
-            wnddata(numrow, rec_stano - wndminyr, rec_mo - 1, rec_day - 1) = thisRow.Item(4)
+            If numrow >= 0 Then wnddata(numrow, rec_stano - wndminyr, rec_mo - 1, rec_day - 1) = thisRow.Item(4)
         Next
 
         Dim n_year, n_mo, icount As Short
@@ -382,7 +386,9 @@ End_average:
             Next i_mo
         Next n_year
 
-        statement.Close()
+        Finally
+            statement.Close()
+        End Try
 
     End Sub
 
@@ -396,6 +402,7 @@ End_average:
 
         Dim statement As System.IO.StreamWriter
         statement = New System.IO.StreamWriter(myFileName)
+        Try
 
         'first: write the comment records
 
@@ -452,7 +459,7 @@ End_average:
         Dim thisRow As DataRow
         For Each thisRow In StateCUTargetDataSet.Tables("stations_daily_vap").Rows
 
-            numrow = 1
+            numrow = -1
             For i_station = 0 To numstations - 1
                 If station(i_station) = thisRow.Item(0).ToString() Then
                     numrow = i_station
@@ -462,7 +469,7 @@ End_average:
 
             rec_mo = thisRow.Item(2)
             rec_day = thisRow.Item(3)
-            vapdata(numrow, rec_stano - vapminyr, rec_mo - 1, rec_day - 1) = thisRow.Item(4)
+            If numrow >= 0 Then vapdata(numrow, rec_stano - vapminyr, rec_mo - 1, rec_day - 1) = thisRow.Item(4)
         Next
 
         Dim n_year, n_mo, icount As Short
@@ -559,7 +566,9 @@ End_average:
             Next i_mo
         Next n_year
 
-        statement.Close()
+        Finally
+            statement.Close()
+        End Try
 
     End Sub
 
