@@ -19,7 +19,7 @@ Partial Module PublicFunctions
       Dim myWdid As String
 
       ' The StreamWriter replaces any existing file at this path.
-      Dim sw As New StreamWriter(myFileName)
+      Using sw As New StreamWriter(myFileName)
 
       ' Write out the initial comment header
       sw.WriteLine(myCommentRecord)
@@ -171,7 +171,7 @@ Partial Module PublicFunctions
                            crop_acre.ToString(myFormat))
          Next dr
       Next year_counter
-      sw.Close()
+      End Using
    End Sub
 
    Public Sub CreateCDSFileFromTargetDataset(ByVal myFileName As String, ByVal myCommentRecord As String)
@@ -183,7 +183,7 @@ Partial Module PublicFunctions
       Dim srrData() As DataRow
       Dim sCultAcres As String ' Crop units width in file (determined by max_the_acreage)
 
-      Dim sw As New StreamWriter(myFileName)
+      Using sw As New StreamWriter(myFileName)
 
       ' Write out the initial comment header
       sw.WriteLine(myCommentRecord)
@@ -326,7 +326,7 @@ Partial Module PublicFunctions
             End If
          Next j
       Next year_counter
-      sw.Close()  ' Close CDS file
+      End Using  ' Close CDS file
    End Sub
 #End Region
 #Region "----------- Output the StateCU diversion (DDH) file ------------"
@@ -341,7 +341,7 @@ Partial Module PublicFunctions
       Dim myRows() As DataRow
       Dim Decimals, ffwidth As String
 
-      Dim sw As New StreamWriter(myFileName)
+      Using sw As New StreamWriter(myFileName)
 
       ' Write out the initial comment header
       sw.WriteLine(myCommentRecord)
@@ -403,7 +403,7 @@ Partial Module PublicFunctions
       ' Copy the data from the dataset into the array.
       For Each data_row In StateCUTargetDataSet.Tables("structures_diversions").Rows
          ' Get the station counter
-         id_counter = 1
+         id_counter = -1
          ' The loop keeps the last matching index. The station IDs are distinct, so at most one
          ' index matches.
          For i = 0 To stationCounter - 1
@@ -416,7 +416,7 @@ Partial Module PublicFunctions
          year_counter = CShort(data_row(1) - Dimensions.ddhminyr)
          month_counter = CShort(data_row(2) - 1)
 
-         total_diversions(id_counter, year_counter, month_counter) = CSng(data_row(3))
+         If id_counter >= 0 Then total_diversions(id_counter, year_counter, month_counter) = CSng(data_row(3))
       Next data_row
 
       ' total_the_acreage contains the largest absolute diversion value
@@ -504,7 +504,7 @@ Partial Module PublicFunctions
          Next
       Next
 
-      sw.Close()  ' Close DDH file
+      End Using  ' Close DDH file
    End Sub
 
 #End Region
