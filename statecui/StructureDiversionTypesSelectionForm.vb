@@ -52,6 +52,7 @@ Public Class StructureDiversionTypesSelectionForm
 
         ' Display the records found
         If d Is Nothing Then
+            PublicFunctions.StateCUDataSet.Tables("wizard_structure_diversion_list").Clear()
             Me.Cursor = System.Windows.Forms.Cursors.Default
             GoTo EndOnErrorFound
         Else
@@ -211,6 +212,7 @@ EndOnErrorFound:  ' If error prior to display of forms
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' Open the Diversion data preview form
+        If Me.DataGridView1.SelectedRows.Count = 0 Then Exit Sub
         Dim diversion_preview_form As DiversionDataPreviewForm2
         diversion_preview_form = New DiversionDataPreviewForm2
         ' The preview uses the highlighted row, not the check boxes. MultiSelect is off and whole
@@ -221,5 +223,6 @@ EndOnErrorFound:  ' If error prior to display of forms
             diversion_preview_form.identifier = .Cells.Item("identifier").Value
             diversion_preview_form.ShowDialog()
         End With
+        diversion_preview_form.Dispose()
     End Sub
 End Class
