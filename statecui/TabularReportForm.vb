@@ -52,7 +52,10 @@ NextMonth:
             Next i
 		End With
 		FileClose(FileNum)
+		Exit Sub
 ErrorHandler: 
+		If FileNum <> 0 Then FileClose(FileNum)
+		MsgBox("Error exporting file: " & Err.Description, MsgBoxStyle.Exclamation)
 	End Sub
 	
 	Private Sub TabularReportForm_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
