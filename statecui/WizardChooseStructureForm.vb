@@ -67,7 +67,7 @@ Partial Public Class WizardChooseStructureForm
 
             ' A missing cell and the -999.0 marker both become 0.0. The same rule applies to
             ' latitude and longitude below.
-            If StructureListDataGridView.SelectedRows(0).Cells("elevation").Value = Nothing Then
+            If StructureListDataGridView.SelectedRows(0).Cells("elevation").Value Is Nothing OrElse IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("elevation").Value) Then
                 structureRow.Item("elevation") = 0.0
             ElseIf StructureListDataGridView.SelectedRows(0).Cells("elevation").Value = -999.0 Then
                 structureRow.Item("elevation") = 0.0
@@ -75,7 +75,7 @@ Partial Public Class WizardChooseStructureForm
                 structureRow.Item("elevation") = StructureListDataGridView.SelectedRows(0).Cells("elevation").Value
             End If
 
-            If StructureListDataGridView.SelectedRows(0).Cells("latitude").Value = Nothing Then
+            If StructureListDataGridView.SelectedRows(0).Cells("latitude").Value Is Nothing OrElse IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("latitude").Value) Then
                 structureRow.Item("latitude") = 0.0
             ElseIf StructureListDataGridView.SelectedRows(0).Cells("latitude").Value = -999.0 Then
                 structureRow.Item("latitude") = 0.0
@@ -83,7 +83,7 @@ Partial Public Class WizardChooseStructureForm
                 structureRow.Item("latitude") = StructureListDataGridView.SelectedRows(0).Cells("latitude").Value
             End If
 
-            If StructureListDataGridView.SelectedRows(0).Cells("longitude").Value = Nothing Then
+            If StructureListDataGridView.SelectedRows(0).Cells("longitude").Value Is Nothing OrElse IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("longitude").Value) Then
                 structureRow.Item("longitude") = 0.0
             ElseIf StructureListDataGridView.SelectedRows(0).Cells("longitude").Value = -999.0 Then
                 structureRow.Item("longitude") = 0.0
