@@ -31,6 +31,7 @@ Friend Class frmAWASOutputParametersDialog
                 Cancel = True
             Else
                 Cancel = False
+                DirtyFlag = False
             End If
         End If
         ' Reached whichever answer is given, so a refused close also leaves CreateAWASFile False.
@@ -60,11 +61,11 @@ Friend Class frmAWASOutputParametersDialog
     End Sub
 
     ''' <summary>
-    ''' Runs on every activation, so the years and grid are rebuilt from frmWBSum_New and earlier
-    ''' edits are replaced.
+    ''' Runs on every activation without unsaved edits, so the years and grid are rebuilt from
+    ''' frmWBSum_New; pending edits are kept.
     ''' </summary>
     Private Sub frmAWASOutputParametersDialog_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
-        InitializeAWASOptionsForm()
+        If Not DirtyFlag Then InitializeAWASOptionsForm()
     End Sub
 
     Private Sub GroundwaterOptionsFlexGrid_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GroundwaterOptionsFlexGrid.ClickEvent
