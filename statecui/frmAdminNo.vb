@@ -223,16 +223,18 @@ SaveAs_Error:
 
 
             ' admYrFlg is set here only when the first grid month is 1; otherwise it keeps its
-            ' earlier value. The loop below sets imon from J only when admYrFlg is 0.
+            ' earlier value. The loop below takes imon from each row's month column.
             If admmb = 1 Then
                 admYrFlg = 0 'we're doing calendar year
                 PrintLine(1, "    " & Format$(admmb, "##") & "/" & Format$(admyb, "####") & "  -     " & Format$(admme, "##") & "/" & Format$(admye, "####") & " " & "ACFT  CYR")
+            Else
+                PrintLine(1, X) 'keep the period header read from the input file
             End If
 
 
             For I = 1 To numyrs
                 For J = 1 To 12
-                    If admYrFlg = 0 Then imon = J
+                    imon = CShort(Val(dgv1(1, (I - 1) * 12 + J - 1).Value))
                     ' The year takes four characters and the month is right-aligned in four more,
                     ' as in "2005   4" or "2005  11". This gives an 8-character prefix before the
                     ' day fields.
