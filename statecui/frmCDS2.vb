@@ -383,7 +383,6 @@ Friend Class frmCDS2
             End If
         End If
         Call save_as()
-        dirty_flag = False
 
     End Sub
     Private Sub save_as()
@@ -420,6 +419,10 @@ Friend Class frmCDS2
         Dim columnindex As Integer
         Dim summy As Single
         Dim col As Integer
+
+        If dt Is Nothing Then
+            Exit Sub
+        End If
 
         ' Select returns an array, so deleting rows inside this loop does not disturb it. Every
         ' record of this structure is removed first so that the rows added below replace the old
@@ -490,7 +493,15 @@ Friend Class frmCDS2
                 ' Answering Yes while the grid holds a bad value cancels the close and leaves the
                 ' form open. Answering No closes without saving.
                 If check_the_grid_values() Then
-                    save()
+                    If mnuSave.Enabled Then
+                        save()
+                    Else
+                        save_as()
+                        If dirty_flag Then
+                            eventArgs.Cancel = True
+                            Exit Sub
+                        End If
+                    End If
                 Else
                     eventArgs.Cancel = True
                     Exit Sub
@@ -550,9 +561,6 @@ Friend Class frmCDS2
        Handles dgv_crop_acreages.DataError
 
         MessageBox.Show("Invalid cell entry.  Crop acreage must be a number >= 0.  Please enter a number or press 'Esc' to undo cell edits.")
-        If (e.Exception IsNot Nothing) AndAlso (e.Context = DataGridViewDataErrorContexts.Commit) Then
-            MessageBox.Show("Invalid cell entry.  Crop acreage must be a number >= 0.  Please enter a number or press 'Esc' to undo cell edits.")
-        End If
     End Sub
 
 #Region "Use CellValidating to validate and handle erroneous inputs"
@@ -681,8 +689,8 @@ skipout:
                     cellval = .Item(j, i)
 
                     Select Case cellval.ColumnIndex
-                        ' don't need to check year column or summation column
-                        Case 0, .Columns.Count - 1
+                        ' don't need to check the crop name column
+                        Case 0
                         Case Else
                             cellstring = Trim$(cellval.FormattedValue.ToString())
                             If cellstring = "" Then
@@ -752,8 +760,8 @@ skipout:
                     cellval = .Item(j, i)
 
                     Select Case cellval.ColumnIndex
-                        ' don't need to check year column or summation column
-                        Case 0, .Columns.Count - 1
+                        ' don't need to check the crop name column
+                        Case 0
                         Case Else
                             cellstring = Trim$(cellval.FormattedValue.ToString())
                             If cellstring = "" Then
