@@ -448,7 +448,7 @@ Friend Class frmClimControl
                 Exit Sub
             End If
         ElseIf Me.EffPrecOption4.Checked Then
-            If Val(EffPrecParam1TextBox.Text) > 0 Then
+            If Val(EffPrecParam1TextBox.Text) > 0 And Val(EffPrecParam1TextBox.Text) <= 1 Then
                 iprec = 4
             Else
                 MyMsgBoxPrompt = "Invalid daily precipitation fraction value."
@@ -616,7 +616,7 @@ ErrHandler:
                 Exit Sub
             End If
         ElseIf Me.EffPrecOption4.Checked Then
-            If Val(EffPrecParam1TextBox.Text) > 0 Then
+            If Val(EffPrecParam1TextBox.Text) > 0 And Val(EffPrecParam1TextBox.Text) <= 1 Then
                 iprec = 4
             Else
                 MyMsgBoxPrompt = "Invalid daily precipitation fraction value."
