@@ -1237,6 +1237,7 @@ SaveoneError:
 			ExitFlagCreateClimateStationFile = False
 			Exit Sub
 		ElseIf Err.Number > 0 Then 'unknown error
+			ExitFlagCreateClimateStationFile = False
 			MsgBox(Err.Description)
 			Exit Sub
 		End If
@@ -1313,6 +1314,9 @@ SaveoneError:
                 PrintLine(1, temps)
             Else
                 MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.", , )
+                FileClose(1)
+                FileClose(2)
+                ExitFlagCreateStructureFile = False
                 Exit Sub
             End If
 
@@ -1322,6 +1326,9 @@ SaveoneError:
                     PrintLine(1, temps)
                 Else
                     MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.", , )
+                    FileClose(1)
+                    FileClose(2)
+                    ExitFlagCreateStructureFile = False
                     Exit Sub
                 End If
             Next J
@@ -1335,6 +1342,7 @@ SeeError:
             ExitFlagCreateStructureFile = False
             Exit Sub
         ElseIf Err.Number > 0 Then 'unknown error
+            ExitFlagCreateStructureFile = False
             MsgBox(Err.Description)
             Exit Sub
         End If
@@ -1344,7 +1352,7 @@ SeeError:
 		'PURPOSE: moves the cursor to the beginning of the text
 		'SPECIAL REQUIREMENTS: None
         txtCounty.SelectionStart = 0
-		txtCounty.SelectionLength = 10
+		txtCounty.SelectionLength = 20
 	End Sub
 	
 	Private Sub txtHuc_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtHuc.Enter
