@@ -163,9 +163,9 @@ Partial Friend Class frmClimWts
 		
 		'Check that sum of wts assigned does not equal 1
 25:
-		' This is only a warning, and OK keeps the weights as entered. The sum is compared exactly
-		' to 1 using the unrounded Val values, not the two-decimal text stored later.
-		If Val(txtTmpWt1.Text) + Val(txtTmpWt2.Text) + Val(txtTmpWt3.Text) + Val(txtTmpWt4.Text) + Val(txtTmpWt5.Text) <> 1 Then
+		' This is only a warning, and OK keeps the weights as entered. The sum is rounded to two
+		' places, as the stored text is, before it is compared to 1.
+		If System.Math.Round(Val(txtTmpWt1.Text) + Val(txtTmpWt2.Text) + Val(txtTmpWt3.Text) + Val(txtTmpWt4.Text) + Val(txtTmpWt5.Text), 2) <> 1 Then
 			'Prompt user that wts do not sum to 1
             MyMsgBoxPrompt = "The temperature weight fractions do not sum to 1.0.  Select the OK button to continue or the Cancel button to change a value."
             MyMsgBoxStyle = MsgBoxStyle.OkCancel
@@ -178,7 +178,7 @@ Partial Friend Class frmClimWts
 		End If
 		
 30:
-		If Val(txtPptWt1.Text) + Val(txtPptWt2.Text) + Val(txtPptWt3.Text) + Val(txtPptWt4.Text) + Val(txtPptWt5.Text) <> 1 Then
+		If System.Math.Round(Val(txtPptWt1.Text) + Val(txtPptWt2.Text) + Val(txtPptWt3.Text) + Val(txtPptWt4.Text) + Val(txtPptWt5.Text), 2) <> 1 Then
 			'Prompt user that wts do not sum to 1
             MyMsgBoxPrompt = "The precipitation weight fractions do not sum to 1.0.  Select the OK button to continue or the Cancel button to change a value."
             MyMsgBoxStyle = MsgBoxStyle.OkCancel
