@@ -21,9 +21,11 @@ Partial Friend Class frmClimWts
                 Case Is < 0
                     MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
                     ' Focus goes back to this box after the message so the entry can be corrected.
+                    e.Cancel = True
                     txtPptWt4.Focus()
                 Case Is > 10
                     MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                    e.Cancel = True
                     txtPptWt4.Focus()
             End Select
         Else
@@ -65,9 +67,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < -10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj1.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj1.Focus()
             End Select
         Else
@@ -289,10 +293,12 @@ Partial Friend Class frmClimWts
                     txtLat.Focus()
                 Case Is > 90
                     MsgBox("Invalid latitude value. Enter a value between 0 and 90")
+                    e.Cancel = True
                     txtLat.Focus()
             End Select
         Else
             MsgBox("Invalid latitude value. Enter a value between 0 and 90")
+            e.Cancel = True
             txtLat.Focus()
         End If
     End Sub
@@ -319,10 +325,12 @@ Partial Friend Class frmClimWts
                     txtElev.Focus()
                 Case Is > 12000
                     MsgBox("Invalid elevation value. Enter a value between -200 and 12000")
+                    e.Cancel = True
                     txtElev.Focus()
             End Select
         Else
             MsgBox("Invalid elevation value. Enter a value between -200 and 12000")
+            e.Cancel = True
             txtElev.Focus()
         End If
     End Sub
