@@ -206,9 +206,9 @@ Partial Friend Class frmClimWts
 									txtElev.Text = ""
 									TempStrLoc1 = ""
 									TempStrLoc2 = ""
-									' With no matching structure, the first station is
-									' preselected.
-									Combo1.SelectedIndex = 1
+									' With no matching structure, the first station, if any,
+									' is preselected.
+									Combo1.SelectedIndex = IIf(NumSta > 0, 1, 0)
 									Combo1ListIndex = Combo1.SelectedIndex
 								End If
 								
@@ -226,17 +226,26 @@ Partial Friend Class frmClimWts
 								Next j
 								
 								' An unknown ID falls back to the first station rather than the
-								' blank entry, so location data is always filled in this branch.
+								' blank entry, so location data is filled whenever a station is loaded.
 								If q > 0 Then
 									StaIndex = q
-								Else
+								ElseIf NumSta > 0 Then
 									StaIndex = 1
+								Else
+									StaIndex = 0
 								End If
 								
-								txtLat.Text = Trim(StaLat(StaIndex))
-								txtElev.Text = Trim(StaElev(StaIndex))
-								TempStrLoc1 = Trim(StaLoc1(StaIndex))
-								TempStrLoc2 = Trim(StaLoc2(StaIndex))
+								If StaIndex > 0 Then
+									txtLat.Text = Trim(StaLat(StaIndex))
+									txtElev.Text = Trim(StaElev(StaIndex))
+									TempStrLoc1 = Trim(StaLoc1(StaIndex))
+									TempStrLoc2 = Trim(StaLoc2(StaIndex))
+								Else
+									txtLat.Text = ""
+									txtElev.Text = ""
+									TempStrLoc1 = ""
+									TempStrLoc2 = ""
+								End If
 								Combo1.SelectedIndex = StaIndex
 								Combo1ListIndex = Combo1.SelectedIndex
 								
@@ -254,8 +263,10 @@ Partial Friend Class frmClimWts
 								
 								If q > 0 Then
 									StaIndex = q
-								Else
+								ElseIf NumSta > 0 Then
 									StaIndex = 1
+								Else
+									StaIndex = 0
 								End If
 								
 								txtLat.Text = Trim(StaLat(StaIndex))
