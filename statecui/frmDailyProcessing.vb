@@ -50,7 +50,7 @@ Friend Class frmDailyProcessing
             End If
         ElseIf Option3.Checked Then
             TMPidaily = 3
-            If Double.TryParse(txtAdminNo.Text, d) Then
+            If Double.TryParse(txtAdminNo.Text, d) AndAlso d >= 0 AndAlso d <= 99999 Then
                 TMPiwrad = d.ToString("#####0.00000")
             Else
                 'assign a BAD admin no, which should stop operations
@@ -66,7 +66,7 @@ Friend Class frmDailyProcessing
             End If
         ElseIf Option5.Checked Then
             TMPidaily = 5
-            If Double.TryParse(txtAdminNo.Text, d) Then
+            If Double.TryParse(txtAdminNo.Text, d) AndAlso d >= 0 AndAlso d <= 99999 Then
                 TMPiwrad = d.ToString("#####0.00000")
             Else
                 'assign a BAD admin no, which should stop operations
