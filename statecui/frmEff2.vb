@@ -289,7 +289,6 @@ Friend Class frmEff2
 
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) _
          Handles dgv_data.DataError
-        MessageBox.Show("Invalid cell entry.  Efficiency must be a number >= 0.00 and <=100.0.  Please enter a number or press 'Esc' to undo cell edits.")
         If Not e.Exception Is Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit Then
             MessageBox.Show("Invalid cell entry.  Efficiency must be a number >= 0.00 and <=100.0.  Please enter a number or press 'Esc' to undo cell edits.")
         End If
