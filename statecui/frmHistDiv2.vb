@@ -454,7 +454,6 @@ Friend Class frmHistDiv2
 
         If Not check_the_grid_values() Then Exit Sub
         save_as()
-        dirty_flag = False
 
     End Sub
 
@@ -490,6 +489,7 @@ Friend Class frmHistDiv2
 	
 	        ' Save file.
 	        save()
+	        dirty_flag = False
 	
 	        ' The RCU data are reloaded and copied to the target dataset so the rewritten response
 	        ' file keeps its other entries.
@@ -821,7 +821,7 @@ Friend Class frmHistDiv2
         grid_check = offending_cell
     End Function
     ''' <summary>
-    ''' Accepts -999 and any value from -100000 to 100000 inclusive. grid_check, grid_color and
+    ''' Accepts -999 and any value from 0 to 100000 inclusive. grid_check, grid_color and
     ''' CheckDiversion all use it.
     ''' </summary>
     Private Function check_value(ByVal single_value As Single) As Boolean
@@ -830,7 +830,7 @@ Friend Class frmHistDiv2
             'Handle nodata value.
             Case -999
                 check_value = True
-            Case -100000 To 100000
+            Case 0 To 100000
                 check_value = True
             Case Else
                 check_value = False
