@@ -592,7 +592,6 @@ Partial Friend Class frmIPY2
             ' The screen could not be validated - no save.
         ElseIf check_the_grid_values() = True Then
             save_as()
-            dirty_flag = False
         Else
             ' The save was canceled - leave the dirty flag as is.
         End If
@@ -614,6 +613,7 @@ Partial Friend Class frmIPY2
             ' ipyfile must already hold the new name, because save() writes to ipyfile; the RCU
             ' file is then rewritten to name the new IPY file.
             save()
+            dirty_flag = False
 
             ' Update the corresponding RCU file, if it exists, by creating a new RCU file in the target dataset.
             PublicFunctions.LoadRCUDataIntoSourceDataSet()
