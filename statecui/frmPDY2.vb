@@ -248,7 +248,6 @@ Friend Class frmPDY2
     End Sub
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         save_as()
-        dirty_flag = False
     End Sub
     Private Sub save_as()
 
@@ -262,6 +261,7 @@ Friend Class frmPDY2
             pdyfile = SaveFileDialog1.FileName 'Change input pdy file
 
             save()
+            dirty_flag = False
 
             ' The rcu file is rebuilt after the new pdy file is written, so it names the new pdy
             ' file.
@@ -382,9 +382,18 @@ Friend Class frmPDY2
                 End If
             Next
             Select Case (.Item(1, row_index).Value)
-                ' February adds nothing beyond day 28, so its Day 29 column never enters the
-                ' total.
+                ' February adds its Day 29 column (column 30) only in a leap year.
                 Case 2
+                    If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                        y = Single.Parse(.Item(30, row_index).Value.ToString)
+                        If y = -999 Or total = -999 Then
+                            'No value
+                            total = -999
+                        Else
+                            total = total + y
+                            days = days + 1
+                        End If
+                    End If
                 ' Columns 30 and 31 are days 29 and 30. For example, a 30-day month of 0.10 every
                 ' day totals 3.00.
                 Case 4, 6, 9, 11 'These months have 30 days
