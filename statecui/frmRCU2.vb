@@ -199,8 +199,6 @@ Friend Class frmRCU2
 	
 	Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgv_data.DataError
 		
-		MessageBox.Show("Invalid cell entry.  Diversion must be a number >= 0 or -999.  Please enter a number or press 'Esc' to undo cell edits.")
-		
      If Not (e.Exception Is Nothing) AndAlso e.Context = DataGridViewDataErrorContexts.Commit Then
       MessageBox.Show("Invalid cell entry.  Diversion must be a number >= 0 or -999.  Please enter a number or press 'Esc' to undo cell edits.")
      End If
@@ -282,12 +280,12 @@ Friend Class frmRCU2
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
                 'Fix the path name for shapefile types
-                If LCase(file_extension) = "shp" Then
+                If LCase(file_extension) = "shp" AndAlso IO.Path.GetExtension(OpenFileDialog1.FileName).Length = 4 Then
                     'Strip out the last 4 characters to account for the .shp extension
                     dgv_data.Rows(e.RowIndex).Cells("file_name").Value = Mid(OpenFileDialog1.FileName, 1, Len(OpenFileDialog1.FileName) - 4)
                 Else 'Use the full path name as is
-                    ' For shp, the last four characters are cut whatever file was picked. For
-                    ' example, C:\CDSS\basin.shp is stored as C:\CDSS\basin.
+                    ' For shp, the last four characters are cut only when the picked file ends
+                    ' in an extension such as .shp. For example, C:\CDSS\basin.shp is stored as C:\CDSS\basin.
                     dgv_data.Rows(e.RowIndex).Cells("file_name").Value = OpenFileDialog1.FileName
                 End If
 
