@@ -7,12 +7,19 @@ Friend Class frmSMoptions
 	'Open and close the Soil Moisture Options menu form
 	'
 	Private Sub cmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSave.Click
+		Dim iprytsm As Integer
+		Dim ipresim As Integer
+		Dim ismsw As Integer
+		Dim s1 As Single = TMPis1
+		Dim s2 As Single = TMPis2
+		Dim s3 As Single = TMPis3
+		Dim smcar As Single
 		'Determine if the operating method has changed
 		If btnSMOpSeniority.Checked = True Then
-			TMPiprytsm = 1
+			iprytsm = 1
 		ElseIf btnSMOpSeniority.Checked = False Then 
 			' Any state other than Seniority checked, including both buttons disabled, stores 0.
-			TMPiprytsm = 0
+			iprytsm = 0
 		End If
 		
 		'Determine if the content method has changed
@@ -20,17 +27,17 @@ Friend Class frmSMoptions
 			' Presimulation pairs TMPipresim 1 with TMPismsw 2, and user input pairs 0 with 1. The
 			' fractions are checked only in the user-input branch, so presimulation leaves TMPis1
 			' to TMPis3 as they were.
-			TMPipresim = 1
-			TMPismsw = 2
+			ipresim = 1
+			ismsw = 2
 		ElseIf btnSMContentPresim.Checked = False Then 
-			TMPipresim = 0
-			TMPismsw = 1
-            ' TryParse writes straight into TMPis1, so an entry rejected below still replaces the
-            ' stored value, and text that fails to parse leaves it at 0.
-            If Single.TryParse(Text1.Text, TMPis1) Then
+			ipresim = 0
+			ismsw = 1
+            ' TryParse writes into a local, so the stored values change only after every
+            ' check below passes.
+            If Single.TryParse(Text1.Text, s1) Then
                 ' Both ends are allowed. A NaN entry fails every comparison, so it is rejected
                 ' here too.
-                If Not (TMPis1 >= 0.0 And TMPis1 <= 1.0) Then
+                If Not (s1 >= 0.0 And s1 <= 1.0) Then
                     MyMsgBoxPrompt = "The senior soil moisture fraction must be a value between 0.0 and 1.0."
                     MyMsgBoxStyle = MsgBoxStyle.OkOnly + MsgBoxStyle.Critical
                     MyMsgBoxTitle = "Check Data"
@@ -47,8 +54,8 @@ Friend Class frmSMoptions
                 Exit Sub
             End If
 
-            If Single.TryParse(Text2.Text, TMPis2) Then
-                If Not (TMPis2 >= 0.0 And TMPis2 <= 1.0) Then
+            If Single.TryParse(Text2.Text, s2) Then
+                If Not (s2 >= 0.0 And s2 <= 1.0) Then
                     MyMsgBoxPrompt = "The junior soil moisture fraction must be a value between 0.0 and 1.0."
                     MyMsgBoxStyle = MsgBoxStyle.OkOnly + MsgBoxStyle.Critical
                     MyMsgBoxTitle = "Check Data"
@@ -65,8 +72,8 @@ Friend Class frmSMoptions
                 Exit Sub
             End If
 
-            If Single.TryParse(Text3.Text, TMPis3) Then
-                If Not (TMPis3 >= 0.0 And TMPis3 <= 1.0) Then
+            If Single.TryParse(Text3.Text, s3) Then
+                If Not (s3 >= 0.0 And s3 <= 1.0) Then
                     MyMsgBoxPrompt = "The other soil moisture fraction must be a value between 0.0 and 1.0."
                     MyMsgBoxStyle = MsgBoxStyle.OkOnly + MsgBoxStyle.Critical
                     MyMsgBoxTitle = "Check Data"
@@ -85,8 +92,8 @@ Friend Class frmSMoptions
         End If
 
         'Verify the winter precipitation fraction is between 0.0 and 1.0
-        If Single.TryParse(Text4.Text, TMPismcar) Then
-            If Not (TMPismcar >= 0.0 And TMPismcar <= 1.0) Then
+        If Single.TryParse(Text4.Text, smcar) Then
+            If Not (smcar >= 0.0 And smcar <= 1.0) Then
                 MyMsgBoxPrompt = "The Fraction of Winter Precipition must be a value between 0.0 and 1.0."
                 MyMsgBoxStyle = MsgBoxStyle.OkOnly + MsgBoxStyle.Critical
                 MyMsgBoxTitle = "Check Data"
@@ -105,13 +112,20 @@ Friend Class frmSMoptions
 
         ' The form closes only after every check passes. Each failure exits early, leaving the
         ' form open with focus on the bad box.
+        TMPiprytsm = iprytsm
+        TMPipresim = ipresim
+        TMPismsw = ismsw
+        TMPis1 = s1
+        TMPis2 = s2
+        TMPis3 = s3
+        TMPismcar = smcar
         Me.Close()
 
     End Sub
 
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
 
-        ' Cancel writes no TMP values itself, but ones stored by an earlier failed Save remain.
+        ' Cancel writes no TMP values itself, and a failed Save stores none either.
         Me.Close()
 
     End Sub
