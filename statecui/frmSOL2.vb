@@ -228,7 +228,6 @@ Friend Class frmSOL2
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, _
                                              ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         save_as()
-        dirty_flag = False
     End Sub
 
     ''' <summary>
@@ -243,6 +242,7 @@ Friend Class frmSOL2
         If (SaveFileDialog1.ShowDialog() = DialogResult.OK) Then
             solfile = SaveFileDialog1.FileName
             save()
+            dirty_flag = False
             LoadRCUDataIntoSourceDataSet()
             CheckRCUDataInSourceDataSet()
             CopyRCUCopiedRecordsFromSourceToTargetDataset()
@@ -320,7 +320,6 @@ Friend Class frmSOL2
     Private Sub dataGridView1_DataError(ByVal sender As Object, _
         ByVal e As DataGridViewDataErrorEventArgs) _
         Handles dgv_daily_values.DataError
-        MessageBox.Show("Invalid cell entry.  Solar radiation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         If (e.Exception IsNot Nothing) AndAlso _
             e.Context = DataGridViewDataErrorContexts.Commit Then
             MessageBox.Show("Invalid cell entry.  Solar radiation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
