@@ -160,6 +160,7 @@ Partial Friend Class frmStrucControl
 							EffPrecOption0.Checked = True
 						End If
 				End Select
+				If Not EffPrecOption3.Checked Then Exit Sub
 			End If
 			' Method 3 enables only the first field, for a daily maximum in inches; fields 2 and 3
 			' are cleared and disabled.
@@ -195,6 +196,7 @@ Partial Friend Class frmStrucControl
 							EffPrecOption0.Checked = True
 						End If
 				End Select
+				If Not EffPrecOption4.Checked Then Exit Sub
 			End If
 			' Method 4 enables only the first field, for a fraction expected between 0.0 and 1.0.
 			EffPrecParamLabel.text = "Precip. fraction (0.0-1.0):"
@@ -229,6 +231,7 @@ Partial Friend Class frmStrucControl
 							EffPrecOption0.Checked = True
 						End If
 				End Select
+				If Not EffPrecOption5.Checked Then Exit Sub
 			End If
 			EffPrecParamLabel.text = "Curve numbers (I, II, III):"
 			EffPrecParamLabel.Enabled = True
