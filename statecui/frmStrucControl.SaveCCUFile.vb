@@ -56,6 +56,11 @@ Partial Friend Class frmStrucControl
 			Exit Sub
 		End If
 		
+		If Option3.Checked And FourWBCheck.CheckState = System.Windows.Forms.CheckState.Checked And FourWBCombo.SelectedIndex < 0 Then
+			MsgBox("A structure must be selected if the fourth water-balance report is selected.")
+			Exit Sub
+		End If
+		
 		If SubIrrCheckBox.Checked And Combo1.Text = "" And Combo2.Text = "" And Combo3.Text = "" And Combo4.Text = "" And Combo5.Text = "" Then
 			MsgBox("At least one crop type must be specified if crop subirrigation is selected.")
 			Exit Sub
@@ -110,6 +115,8 @@ ErrorHandler:
 			FileClose(2)
 			Exit Sub
 		ElseIf Err.Number > 0 Then 
+			FileClose(1)
+			FileClose(2)
 			MsgBox("Error - " & Err.Description)
 		End If
     End Sub
