@@ -266,6 +266,9 @@ PopulateFormAfterListClick2_Error:
             Me.ListView2.Items.Item(CurrentListViewIndex).Selected = True
             Me.ListView2.SelectedItems.Item(0).EnsureVisible()
         Catch exc As Exception
+            FileClose(1)
+            FileClose(2)
+            MsgBox("Error - " & exc.Message & "  Current STR file may be unusable.")
         End Try
     End Sub
 
@@ -402,6 +405,8 @@ mnuSaveAs_Click_Error:
                 PrintLine(1, tstr)
             Else
                 MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.")
+                FileClose(1)
+                FileClose(2)
                 Exit Sub
             End If
             ' NumWts holds text. Integer.Parse throws on a non-integer entry, and the caller's
@@ -411,6 +416,8 @@ mnuSaveAs_Click_Error:
                     PrintLine(1, tstr)
                 Else
                     MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.")
+                    FileClose(1)
+                    FileClose(2)
                     Exit Sub
                 End If
             Next isub
