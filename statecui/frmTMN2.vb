@@ -351,7 +351,6 @@ Friend Class frmTMN2
     End Sub
 
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgv_daily_values.DataError
-        MessageBox.Show("Invalid cell entry.  Temperature must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         If Not e.Exception Is Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit Then
             MessageBox.Show("Invalid cell entry.  Temperature must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         End If
@@ -380,8 +379,8 @@ Friend Class frmTMN2
     End Sub
     ''' <summary>
     ''' Sets the average in column 33 from day columns 2 onward, where column n+1 holds day n, and
-    ''' reads the month number from column 1. Once any counted day is MISSING, the sum stays MISSING
-    ''' and the average is MISSING. Otherwise it is a plain mean, so a 30-day month of all 40.0
+    ''' reads the month number from column 1. Once any counted day is MISSING, the average is
+    ''' MISSING. Otherwise it is a plain mean, so a 30-day month of all 40.0
     ''' gives 1200 / 30 = 40.0. February averages only days 1 to 28, so a leap-day value never
     ''' affects it.
     ''' </summary>
@@ -393,21 +392,22 @@ Friend Class frmTMN2
         Dim sum As Single
         Dim i As Short
         Dim j As Single
+        Dim is_missing As Boolean = False
 
         With dgv_daily_values
             sum = 0
             counter = 0
             For i = 2 To 29
                 j = Single.Parse(.Item(i, row_index).Value.ToString)
-                If j = MISSING Or sum = MISSING Then
-                    sum = MISSING
+                If j = MISSING Or is_missing Then
+                    is_missing = True
                 Else
                     sum += Single.Parse(.Item(i, row_index).Value.ToString)
                     counter += 1
                 End If
             Next
             ' Columns 2 to 29 (days 1 to 28) are always counted above, so counter is at least 28
-            ' here unless the sum is MISSING.
+            ' here unless a day is MISSING.
             Select Case .Item(1, row_index).Value
                 Case 2
                     ' february.  we're already done
@@ -415,8 +415,8 @@ Friend Class frmTMN2
                     'only 30 days
                     For i = 30 To 31
                         j = Single.Parse(.Item(i, row_index).Value.ToString)
-                        If j = MISSING Or sum = MISSING Then
-                            sum = MISSING
+                        If j = MISSING Or is_missing Then
+                            is_missing = True
                         Else
                             sum += Single.Parse(.Item(i, row_index).Value.ToString)
                             counter += 1
@@ -426,15 +426,15 @@ Friend Class frmTMN2
                     'all 31 days
                     For i = 30 To 32
                         j = Single.Parse(.Item(i, row_index).Value.ToString)
-                        If j = MISSING Or sum = MISSING Then
-                            sum = MISSING
+                        If j = MISSING Or is_missing Then
+                            is_missing = True
                         Else
                             sum += Single.Parse(.Item(i, row_index).Value.ToString)
                             counter += 1
                         End If
                     Next
             End Select
-            If sum = MISSING Then
+            If is_missing Then
                 .Item(33, row_index).Value = MISSING
             Else
                 .Item(33, row_index).Value = sum / counter
