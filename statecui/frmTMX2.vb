@@ -252,7 +252,6 @@ Friend Class frmTMX2
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         save_as()
-        dirty_flag = False
     End Sub
 
     Private Sub save_as()
@@ -266,6 +265,7 @@ Friend Class frmTMX2
                 ' tmxfile is changed before save so that save writes the new file.
                 tmxfile = .FileName
                 save()
+                dirty_flag = False
                 ' The response file is rebuilt after tmxfile changes so that it records the new
                 ' file name.
                 LoadRCUDataIntoSourceDataSet()
@@ -338,8 +338,6 @@ Friend Class frmTMX2
     End Sub
 
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgv_daily_values.DataError
-
-        MessageBox.Show("Invalid cell entry.  Temperature must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
 
         If e.Exception IsNot Nothing AndAlso _
              e.Context = DataGridViewDataErrorContexts.Commit Then
