@@ -245,7 +245,6 @@ Friend Class frmTemp2
         If check_the_grid_values() = False Then Exit Sub
 
         save_as()
-        dirty_flag = False
     End Sub
 
     Private Sub save_as()
@@ -343,10 +342,7 @@ Friend Class frmTemp2
 
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgv_monthly_values.DataError
 
-        MessageBox.Show("Invalid cell entry.  Temperature must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
-
         If (e.Exception IsNot Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit) Then
-
             MessageBox.Show("Invalid cell entry.  Temperature must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
 
         End If
@@ -401,7 +397,7 @@ Friend Class frmTemp2
             For i = 0 To .Rows.Count - 1
                 avg_total = 0
                 For k = 1 To .Columns.Count - 2
-                    value = Single.Parse(.Item(k, i).Value.ToString)
+                    If Not Single.TryParse(.Item(k, i).Value.ToString, value) Then value = -999
                     If value = -999 Or avg_total = -999 Then
                         avg_total = -999
                     Else
