@@ -283,7 +283,6 @@ Friend Class frmVAP2
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
 
         save_as()
-        dirty_flag = False
 
     End Sub
 
@@ -300,6 +299,7 @@ Friend Class frmVAP2
             ' then stays current for later saves and for the file-info dialog.
             vapfile = Me.SaveFileDialog1.FileName
             save()
+            dirty_flag = False
 
             'Modify rcu file with new name
             PublicFunctions.LoadRCUDataIntoSourceDataSet()
@@ -385,7 +385,6 @@ Friend Class frmVAP2
         ' of days in February, such a situation can occur.
 
         ' There are only two likely context - but trap all of them nonetheless
-        MessageBox.Show("Invalid cell entry.  Vapor pressure must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         If Not e.Exception Is Nothing AndAlso _
        e.Context = DataGridViewDataErrorContexts.Commit Then
             MessageBox.Show("Invalid cell entry.  Vapor pressure must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
