@@ -267,6 +267,8 @@ Partial Friend Class frmWBSum_New
                         MyMsgBoxStyle = MsgBoxStyle.Critical
                         MyMsgBoxTitle = "Check Binary Data File"
                         MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                        FileClose(iFile)
+                        ReadDataFileHeaderRecordProgressBar.Visible = False
                         Exit Sub
                 End Select
             Next
@@ -304,6 +306,8 @@ Partial Friend Class frmWBSum_New
                             MyMsgBoxStyle = MsgBoxStyle.Critical
                             MyMsgBoxTitle = "Check Binary Data File"
                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                            FileClose(iFile)
+                            ReadDataFileHeaderRecordProgressBar.Visible = False
                             Exit Sub
                     End Select
                 Next
