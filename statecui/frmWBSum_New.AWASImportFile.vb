@@ -173,7 +173,7 @@ Partial Friend Class frmWBSum_New
                             MyMsgBoxStyle = MsgBoxStyle.Critical + MsgBoxStyle.OkOnly
                             MyMsgBoxTitle = "Check Binary Data File"
                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                            Exit Sub
+                            GoTo CloseFileFormatError
                         End Try
                         varStructureData(iTemp, i) = iField
                     Case "R"
@@ -185,7 +185,7 @@ Partial Friend Class frmWBSum_New
                             MyMsgBoxStyle = MsgBoxStyle.Critical + MsgBoxStyle.OkOnly
                             MyMsgBoxTitle = "Check Binary Data File"
                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                            Exit Sub
+                            GoTo CloseFileFormatError
                         End Try
                         varStructureData(iTemp, i) = sngValue
                     Case "C"
@@ -199,7 +199,7 @@ Partial Friend Class frmWBSum_New
                                 MyMsgBoxStyle = MsgBoxStyle.Critical + MsgBoxStyle.OkOnly
                                 MyMsgBoxTitle = "Check Binary Data File"
                                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                Exit Sub
+                                GoTo CloseFileFormatError
                             End Try
                             cStrValue = cStrValue & Chr(byteValue)
                         Next iSVar
@@ -238,7 +238,7 @@ Partial Friend Class frmWBSum_New
                                 MyMsgBoxStyle = MsgBoxStyle.Critical + MsgBoxStyle.OkOnly
                                 MyMsgBoxTitle = "Check Binary Data File"
                                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                Exit Sub
+                                GoTo CloseFileFormatError
                             End Try
                             varTSData(iTemp, iYear, i) = iField
                         Case "R"
@@ -250,7 +250,7 @@ Partial Friend Class frmWBSum_New
                                 MyMsgBoxStyle = MsgBoxStyle.Critical + MsgBoxStyle.OkOnly
                                 MyMsgBoxTitle = "Check Binary Data File"
                                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                Exit Sub
+                                GoTo CloseFileFormatError
                             End Try
                             varTSData(iTemp, iYear, i) = sngValue
                         Case "C"
@@ -264,7 +264,7 @@ Partial Friend Class frmWBSum_New
                                     MyMsgBoxStyle = MsgBoxStyle.Critical + MsgBoxStyle.OkOnly
                                     MyMsgBoxTitle = "Check Binary Data File"
                                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
-                                    Exit Sub
+                                    GoTo CloseFileFormatError
                                 End Try
                                 cStrValue = cStrValue & Chr(byteValue)
                             Next iTSMonth
@@ -440,8 +440,12 @@ Partial Friend Class frmWBSum_New
 
         ReadDataFileHeaderRecordProgressBar.Visible = False
         Cursor.Current = System.Windows.Forms.Cursors.Default
+        Exit Sub
 
 CloseFileFormatError:
+        FileClose(iBinaryStrFile)
+        ReadDataFileHeaderRecordProgressBar.Visible = False
+        Cursor.Current = System.Windows.Forms.Cursors.Default
         Exit Sub
 
     End Sub
