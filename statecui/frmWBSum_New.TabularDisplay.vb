@@ -332,6 +332,7 @@ Partial Friend Class frmWBSum_New
             Dimensions.MyMsgBoxStyle = MsgBoxStyle.Critical
             Dimensions.MyMsgBoxTitle = "Check Data"
             Dimensions.MyMsgBoxResponse = MsgBox(Dimensions.MyMsgBoxPrompt, Dimensions.MyMsgBoxStyle, Dimensions.MyMsgBoxTitle)
+            DataViewOptionsFlexGrid.Enabled = True
             Exit Sub
         End If
 
@@ -347,6 +348,7 @@ Partial Friend Class frmWBSum_New
                 Dimensions.MyMsgBoxStyle = MsgBoxStyle.Critical
                 Dimensions.MyMsgBoxTitle = "Check Data"
                 Dimensions.MyMsgBoxResponse = MsgBox(Dimensions.MyMsgBoxPrompt, Dimensions.MyMsgBoxStyle, Dimensions.MyMsgBoxTitle)
+                DataViewOptionsFlexGrid.Enabled = True
                 Exit Sub
             End If
 
@@ -355,6 +357,7 @@ Partial Friend Class frmWBSum_New
             Dimensions.MyMsgBoxStyle = MsgBoxStyle.Critical
             Dimensions.MyMsgBoxTitle = "Check Data"
             Dimensions.MyMsgBoxResponse = MsgBox(Dimensions.MyMsgBoxPrompt, Dimensions.MyMsgBoxStyle, Dimensions.MyMsgBoxTitle)
+            DataViewOptionsFlexGrid.Enabled = True
             Exit Sub
         End If
 
@@ -403,6 +406,7 @@ Partial Friend Class frmWBSum_New
             Dimensions.MyMsgBoxStyle = MsgBoxStyle.Critical
             Dimensions.MyMsgBoxTitle = "Check Data"
             Dimensions.MyMsgBoxResponse = MsgBox(Dimensions.MyMsgBoxPrompt, Dimensions.MyMsgBoxStyle, Dimensions.MyMsgBoxTitle)
+            DataViewOptionsFlexGrid.Enabled = True
             Exit Sub
         End If
 
@@ -427,6 +431,7 @@ Partial Friend Class frmWBSum_New
 
         ReturnDialogResult = CommonDialog2Save.ShowDialog()
         If ReturnDialogResult = Windows.Forms.DialogResult.Cancel Then
+            DataViewOptionsFlexGrid.Enabled = True
             Exit Sub
         End If
 
