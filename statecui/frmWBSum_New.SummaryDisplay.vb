@@ -53,6 +53,7 @@ Partial Friend Class frmWBSum_New
 		'       Open file for current time series data display.
 		iFilenumSumTimeSeriesDisplayFile = FreeFile()
 		FileOpen(iFilenumSumTimeSeriesDisplayFile, SumTimeSeriesDisplayFileName, OpenMode.Output)
+		Try
 		'       Find the maximum value so we know how to format the numbers
 		ValueMAX = 0.0#
 		For i = LBound(varTSDataToDisplay, 1) To UBound(varTSDataToDisplay, 1)
@@ -154,7 +155,7 @@ Partial Friend Class frmWBSum_New
 					' summary rows below.
 					rAnnualStat = rCalculateAnnualStatistic(cAnnualStatMethod, TheArray, 12, False, rAnnualStatMissingValueToUse)
 					rAnnualStatDataArray(13, jyear) = rAnnualStat
-					PrintLine(iFilenumSumTimeSeriesDisplayFile, Space(9 - Len(VB6.Format(rAnnualStat, NumberDigitsFormatForTotalColumn))) & VB6.Format(rAnnualStat, NumberDigitsFormatForTotalColumn))
+					PrintLine(iFilenumSumTimeSeriesDisplayFile, VB6.Format(rAnnualStat, NumberDigitsFormatForTotalColumn).PadLeft(9))
 				Next
 				'         Print summary statistics
 				ReDim TheArray(jyearmax)
@@ -168,7 +169,7 @@ Partial Friend Class frmWBSum_New
 						TheArray(jyear) = rAnnualStatDataArray(jfld, jyear)
 					Next
 					cStatisticText = VB6.Format(rCalculateAnnualStatistic("minimum", TheArray, jyearmax, True, rAnnualStatMissingValueToUse), NumberDigitsFormat)
-					cStatisticText = Space(9 - Len(cStatisticText)) & cStatisticText & " "
+					cStatisticText = cStatisticText.PadLeft(9) & " "
 					TextToPrint = TextToPrint & cStatisticText
 				Next
 				PrintLine(iFilenumSumTimeSeriesDisplayFile, TextToPrint)
@@ -179,7 +180,7 @@ Partial Friend Class frmWBSum_New
 						TheArray(jyear) = rAnnualStatDataArray(jfld, jyear)
 					Next
 					cStatisticText = VB6.Format(rCalculateAnnualStatistic("maximum", TheArray, jyearmax, True, rAnnualStatMissingValueToUse), NumberDigitsFormat)
-					cStatisticText = Space(9 - Len(cStatisticText)) & cStatisticText & " "
+					cStatisticText = cStatisticText.PadLeft(9) & " "
 					TextToPrint = TextToPrint & cStatisticText
 				Next
 				PrintLine(iFilenumSumTimeSeriesDisplayFile, TextToPrint)
@@ -190,7 +191,7 @@ Partial Friend Class frmWBSum_New
 						TheArray(jyear) = rAnnualStatDataArray(jfld, jyear)
 					Next
 					cStatisticText = VB6.Format(rCalculateAnnualStatistic("mean", TheArray, jyearmax, True, rAnnualStatMissingValueToUse), NumberDigitsFormat)
-					cStatisticText = Space(9 - Len(cStatisticText)) & cStatisticText & " "
+					cStatisticText = cStatisticText.PadLeft(9) & " "
 					TextToPrint = TextToPrint & cStatisticText
 				Next
 				PrintLine(iFilenumSumTimeSeriesDisplayFile, TextToPrint)
@@ -203,8 +204,10 @@ Partial Friend Class frmWBSum_New
 				PrintLine(iFilenumSumTimeSeriesDisplayFile, TAB(3), "")
 			Next
 		Next
-		' The file is closed before the editor opens it, so all printed lines are written.
-		FileClose(iFilenumSumTimeSeriesDisplayFile)
+		Finally
+			' The file is closed before the editor opens it, so all printed lines are written.
+			FileClose(iFilenumSumTimeSeriesDisplayFile)
+		End Try
 		Call DisplayTextFileInEditor(SumTimeSeriesDisplayFileName)
 
 	End Sub
