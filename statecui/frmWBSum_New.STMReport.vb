@@ -379,8 +379,10 @@ Partial Friend Class frmWBSum_New
         misc.DisplayTextFileInEditor(CommonDialog2Open.FileName)
 
         Exit Sub
-' Any runtime error in the export ends the routine here without a message.
+' Any runtime error in the export ends the routine here with a message.
 ErrorHandler:
+        MsgBox("The StateMod time series output file could not be written: " & Err.Description, MsgBoxStyle.Exclamation)
+        If WBSumReportOutFileNumber > 0 Then FileClose(WBSumReportOutFileNumber)
         Exit Sub
     End Sub
 
