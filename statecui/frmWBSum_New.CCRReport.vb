@@ -372,6 +372,7 @@ Partial Friend Class frmWBSum_New
 
         Exit Sub
 ErrorHandler:
+        If iFileNum <> 0 Then FileClose(iFileNum)
         MsgBox("Error trying to write to file: " & CommonDialog2Open.FileName)
         Exit Sub
 
