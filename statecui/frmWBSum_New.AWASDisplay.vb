@@ -27,6 +27,7 @@ Partial Friend Class frmWBSum_New
 
         FldFileNumSelected = FreeFile()
         FileOpen(FldFileNumSelected, strFile, OpenMode.Output)
+        Try
 
         'Write header to file
         With frmAWASOutputParametersDialog
@@ -77,8 +78,10 @@ Partial Friend Class frmWBSum_New
             End With
         Next i
 
-        'Close the file
-        FileClose(FldFileNumSelected)
+        Finally
+            'Close the file
+            FileClose(FldFileNumSelected)
+        End Try
 
         'Display the file in Notepad
         Dim command As String
