@@ -127,9 +127,6 @@ Partial Friend Class frmWBSum_New
             End If
         End If
 
-        'Refresh the Grid menu to remove EndYearList and BeginYearList column and contents from the DataViewOptions grid
-        ResetDataViewOptions()
-
         CommonDialog2Open.CheckFileExists = True
         CommonDialog2Open.CheckPathExists = True
         CommonDialog2Open.Filter = "All Files (*.*)|*.*|StateCU Time Series Data View Template Files (*.dv1)|*.dv1"
@@ -139,6 +136,9 @@ Partial Friend Class frmWBSum_New
         Resp = CommonDialog2Open.ShowDialog
         If Resp = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
 
+        'Refresh the Grid menu to remove EndYearList and BeginYearList column and contents from the DataViewOptions grid
+        ResetDataViewOptions()
+
         FileNo = FreeFile()
 
         'Load the DataViewoptions, BeginYear, and EndYear values from the file
@@ -146,6 +146,7 @@ Partial Friend Class frmWBSum_New
 
         ' Each pass reads one whole block in Save_Click's order; a file written by Save_Click
         ' holds one block, so the loop runs once.
+        Try
         Do Until EOF(FileNo)
 
             'Add the DataView mshFlexGrid entries first
@@ -205,6 +206,15 @@ Partial Friend Class frmWBSum_New
             Input(FileNo, NumTSA)
 
         Loop
+        Catch ex As Exception
+            FileClose(FileNo)
+            ResetDataViewOptions()
+            MyMsgBoxPrompt = "Error: The selected file could not be read as a data view template file."
+            MyMsgBoxStyle = MsgBoxStyle.Critical
+            MyMsgBoxTitle = "StateCU Time Series Data Tool"
+            MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+            Exit Sub
+        End Try
 
         ' With zero records the grid is left as the reset made it.
         If NumDataViewRecords > 0 Then
