@@ -229,7 +229,6 @@ Friend Class frmWND2
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         save_as()
-        dirty_flag = False
     End Sub
 
     Private Sub save_as()
@@ -247,6 +246,7 @@ Friend Class frmWND2
                 ' is rebuilt afterwards so it names the new file.
                 wndfile = SaveFileDialog1.FileName
                 save()
+                dirty_flag = False
                 LoadRCUDataIntoSourceDataSet()
                 CheckRCUDataInSourceDataSet()
                 CopyRCUCopiedRecordsFromSourceToTargetDataset()
