@@ -44,9 +44,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < 0
                     MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                    e.Cancel = True
                     txtPptWt5.Focus()
                 Case Is > 10
                     MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                    e.Cancel = True
                     txtPptWt5.Focus()
             End Select
         Else
@@ -90,9 +92,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < -10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj2.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj2.Focus()
             End Select
         Else
@@ -111,9 +115,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < -10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj3.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj3.Focus()
             End Select
         Else
@@ -131,9 +137,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < -10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj4.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj4.Focus()
             End Select
         Else
@@ -152,9 +160,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < -10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj5.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic temperature adjustment value. Enter a valid value ( -10.0 to 10.0).")
+                    e.Cancel = True
                     txtOroTmpAdj5.Focus()
             End Select
         Else
@@ -174,9 +184,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < 0
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj1.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj1.Focus()
             End Select
         Else
@@ -195,9 +207,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < 0
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj2.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj2.Focus()
             End Select
         Else
@@ -216,9 +230,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < 0
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj3.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj3.Focus()
             End Select
         Else
@@ -237,9 +253,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < 0
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj4.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj4.Focus()
             End Select
         Else
@@ -258,9 +276,11 @@ Partial Friend Class frmClimWts
             Select Case tempstate
                 Case Is < 0
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj5.Focus()
                 Case Is > 10
                     MsgBox("Invalid orographic precipitation adjustment value. Enter a value (0.0 to 10.0)")
+                    e.Cancel = True
                     txtOroPptAdj5.Focus()
             End Select
         Else

@@ -473,8 +473,8 @@ Partial Friend Class frmClimWts
     ''' <summary>
     ''' Checks temperature weight 1 when focus leaves the box, but only while ok_to_validate is
     ''' True. When the flag is False no check is made. The accepted range is 0.0 to 10.0 inclusive:
-    ''' 0 and 10 pass, -0.01 and 10.01 are reported. The only response to a bad value is the message
-    ''' and the Focus call. e.Cancel stays False and the text is left as typed.
+    ''' 0 and 10 pass, -0.01 and 10.01 are reported. A value out of range is refused (e.Cancel) and
+    ''' focus stays in the box; text that is not a number gets the message and is left as typed.
     ''' </summary>
     Private Sub txtTmpWt1_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtTmpWt1.Validating
         If ok_to_validate = True Then
@@ -488,9 +488,11 @@ Partial Friend Class frmClimWts
                 Select Case tWt1
                     Case Is < 0.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt1.Focus()
                     Case Is > 10.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt1.Focus()
                 End Select
 
@@ -508,7 +510,7 @@ Partial Friend Class frmClimWts
     ''' <summary>
     ''' The Handles clause binds this to txtTmpWt2, and the lowercase name has no effect. The rules
     ''' are the same as for txtTmpWt1: the ok_to_validate guard, 0.0 to 10.0 inclusive, and a
-    ''' message plus Focus as the only response.
+    ''' message plus Focus, with a value out of range refused.
     ''' </summary>
     Private Sub txttmpwt2_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtTmpWt2.Validating
         If ok_to_validate = True Then
@@ -518,9 +520,11 @@ Partial Friend Class frmClimWts
                 Select Case tWt2
                     Case Is < 0.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt2.Focus()
                     Case Is > 10.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt2.Focus()
                 End Select
 
@@ -545,9 +549,11 @@ Partial Friend Class frmClimWts
                 Select Case tWt3
                     Case Is < 0.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt3.Focus()
                     Case Is > 10.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt3.Focus()
                 End Select
             Else
@@ -571,9 +577,11 @@ Partial Friend Class frmClimWts
                 Select Case tWt4
                     Case Is < 0.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt4.Focus()
                     Case Is > 10.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt4.Focus()
                 End Select
             Else
@@ -598,9 +606,11 @@ Partial Friend Class frmClimWts
                 Select Case tWt5
                     Case Is < 0.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt5.Focus()
                     Case Is > 10.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtTmpWt5.Focus()
                 End Select
 
@@ -628,9 +638,11 @@ Partial Friend Class frmClimWts
                 Select Case pWt1
                     Case Is < 0.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtPptWt1.Focus()
                     Case Is > 10.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtPptWt1.Focus()
                 End Select
 
@@ -655,9 +667,11 @@ Partial Friend Class frmClimWts
                 Select Case pWt2
                     Case Is < 0.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtPptWt2.Focus()
                     Case Is > 10.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtPptWt2.Focus()
                 End Select
 
@@ -682,9 +696,11 @@ Partial Friend Class frmClimWts
                 Select Case pWt3
                     Case Is < 0.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtPptWt3.Focus()
                     Case Is > 10.0
                         MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
+                        e.Cancel = True
                         txtPptWt3.Focus()
                 End Select
 
