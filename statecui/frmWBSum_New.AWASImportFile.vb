@@ -280,8 +280,8 @@ Partial Friend Class frmWBSum_New
                 Next i
             Next iYear
             ' Maps the structure index stored in each structure's first time step to that
-            ' structure's position in the file, so the export below can find it by that index.
-            ' Every stored index must fall in 1 to NumStr or this assignment fails.
+            ' structure's position in the file; the export below takes each structure by its
+            ' position. Every stored index must fall in 0 to NumStr or this assignment fails.
             iStrIndexPointer(varTSData(iTemp, 1, iStructureIndexField)) = iTemp
         Next iTemp
 
@@ -364,7 +364,7 @@ Partial Friend Class frmWBSum_New
                             sngValue = 0.0
                             ' TryParse leaves sngValue at 0 when the text does not parse, and -999
                             ' is also written as 0, so those entries reach the file as 0.0.
-                            If Single.TryParse(varTSData(iStrIndexPointer(iStrIndex), iTSFieldIndex, PumpingFieldIndex).ToString(), sngValue) Then
+                            If Single.TryParse(varTSData(iStrIndex, iTSFieldIndex, PumpingFieldIndex).ToString(), sngValue) Then
                                 If sngValue = -999.0 Then sngValue = 0.0
                             End If
 
@@ -396,7 +396,7 @@ Partial Friend Class frmWBSum_New
 
                         'New code to replace by data from the core data file
                         sngValue = 0.0
-                        If Single.TryParse(varTSData(iStrIndexPointer(iStrIndex), iTSFieldIndex, UnusedFieldIndex).ToString(), sngValue) Then
+                        If Single.TryParse(varTSData(iStrIndex, iTSFieldIndex, UnusedFieldIndex).ToString(), sngValue) Then
                             If sngValue = -999.0 Then sngValue = 0.0
                         End If
 
@@ -424,7 +424,7 @@ Partial Friend Class frmWBSum_New
 
                         'New code to replace by data from the core data file
                         sngValue = 0.0
-                        If Single.TryParse(varTSData(iStrIndexPointer(iStrIndex), iTSFieldIndex, UnusedFieldIndex).ToString(), sngValue) Then
+                        If Single.TryParse(varTSData(iStrIndex, iTSFieldIndex, UnusedFieldIndex).ToString(), sngValue) Then
                             If sngValue = -999.0 Then sngValue = 0.0
                         End If
 
