@@ -577,6 +577,11 @@ L1:
 			End If
 		End If
 		
+		If Option3.Checked And FourWBCheck.CheckState = System.Windows.Forms.CheckState.Checked And FourWBCombo.SelectedIndex < 0 Then
+			MsgBox("A structure must be selected if the fourth water-balance report is selected.")
+			Exit Sub
+		End If
+		
 		' Save writes to the CCU file. SaveCCUfile then writes the ISHIFT changes. The order is
 		' kept as is.
 		ExistingFile = ccufile
@@ -598,6 +603,8 @@ L0:
         If Err.Number = 32755 Then
             Exit Sub
         ElseIf Err.Number > 0 Then
+            FileClose(1)
+            FileClose(2)
             MsgBox("Error - " & Err.Description)
         End If
 
