@@ -115,6 +115,7 @@ Friend Class frmClimControl
                             Me.EffPrecOption0.Checked = True
                         End If
                 End Select
+                If Not Me.EffPrecOption3.Checked Then Exit Sub
             End If
             'Enable associated parameters
             Me.EffPrecParamLabel.Text = "Daily precip. max (in):"
@@ -153,6 +154,7 @@ Friend Class frmClimControl
                             Me.EffPrecOption0.Checked = True
                         End If
                 End Select
+                If Not Me.EffPrecOption4.Checked Then Exit Sub
             End If
             'Enable associated parameters
             Me.EffPrecParamLabel.Text = "Precip. fraction (0.0-1.0):"
@@ -188,6 +190,7 @@ Friend Class frmClimControl
                             Me.EffPrecOption0.Checked = True
                         End If
                 End Select
+                If Not Me.EffPrecOption5.Checked Then Exit Sub
             End If
             'Enable associated parameters
             Me.EffPrecParamLabel.Text = "Curve numbers (I, II, III):"
@@ -582,6 +585,8 @@ ErrHandler:
     ' Error 32755 ends the save without a message. Any other error is shown, and Resume clears it
     ' before leaving through ErhandlerDone.
     If Err.Number = 32755 Then Exit Sub
+    FileClose(1)
+    FileClose(2)
     If Err.Number > 0 Then MsgBox("Error - " & Err.Description)
     Resume ErhandlerDone
 
@@ -773,6 +778,8 @@ ErhandlerDone:
 
 ErrHandler:
     If Err.Number = 32755 Then Exit Sub  'user chose Cancel
+    FileClose(1)
+    FileClose(2)
     If Err.Number > 0 Then MsgBox("Error - " & Err.Description)
     Resume ErhandlerDone
 
