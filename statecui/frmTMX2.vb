@@ -374,6 +374,7 @@ Friend Class frmTMX2
         Dim row_sum As Single
 
         Dim current_day_value As Single
+        Dim is_missing As Boolean = False
 
         With dgv_daily_values
 
@@ -386,8 +387,8 @@ Friend Class frmTMX2
             ' Columns 2 to 29 are days 1 to 28, which every month has.
             For d = 2 To 29
                 current_day_value = Single.Parse(.Item(d, row_index).Value.ToString())
-                If current_day_value = -999 Or row_sum = -999 Then
-                    row_sum = -999
+                If current_day_value = -999 Or is_missing Then
+                    is_missing = True
                 Else
                     row_sum += Single.Parse(.Item(d, row_index).Value.ToString())
                     row_day_count += 1
@@ -404,8 +405,8 @@ Friend Class frmTMX2
                     ' Do not add day 31 for Apr, Jun, Sep, Nov
                     For d = 30 To 31
                         current_day_value = Single.Parse(.Item(d, row_index).Value.ToString())
-                        If current_day_value = -999 Or row_sum = -999 Then
-                            row_sum = -999
+                        If current_day_value = -999 Or is_missing Then
+                            is_missing = True
                         Else
                             row_sum += Single.Parse(.Item(d, row_index).Value.ToString())
                             row_day_count += 1
@@ -416,8 +417,8 @@ Friend Class frmTMX2
                     ' Add all days for Jan, Mar, May, Jul, Aug, Oct, Dec
                     For d = 30 To 32
                         current_day_value = Single.Parse(.Item(d, row_index).Value.ToString())
-                        If current_day_value = -999 Or row_sum = -999 Then
-                            row_sum = -999
+                        If current_day_value = -999 Or is_missing Then
+                            is_missing = True
                         Else
                             row_sum += Single.Parse(.Item(d, row_index).Value.ToString())
                             row_day_count += 1
@@ -425,7 +426,7 @@ Friend Class frmTMX2
                     Next d
             End Select
 
-            If (row_sum = -999) Then
+            If is_missing Then
                 .Item(33, row_index).Value = CDbl(-999)
             Else
                 ' The day count is at least 28 here, so the division never divides by zero. For
