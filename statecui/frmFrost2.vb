@@ -394,7 +394,6 @@ Friend Class frmFrost2
 
     'start handle data entry errors
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgv_monthly_values.DataError
-        MessageBox.Show("Invalid cell entry.  Precipitation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         If (e.Exception IsNot Nothing) _
                   AndAlso (e.Context = DataGridViewDataErrorContexts.Commit) Then
             MessageBox.Show("Invalid cell entry.  Precipitation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")

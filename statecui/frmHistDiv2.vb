@@ -630,9 +630,6 @@ Friend Class frmHistDiv2
     ''' </summary>
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) _
       Handles dgv_monthly_values.DataError
-        MessageBox.Show("Invalid cell entry.  Monthly value must be a number between 0 and 100,000 or -999." _
-            & "  Please enter a number or press 'Esc' to undo cell edits." _
-            )
         If e.Exception IsNot Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit Then
             MessageBox.Show("Invalid cell entry.  Monthly value must be a number between 0 and 100,000 or -999." _
                 & "  Please enter a number or press 'Esc' to undo cell edits." _

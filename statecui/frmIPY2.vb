@@ -744,12 +744,10 @@ Partial Friend Class frmIPY2
     End Sub
 
     ''' <summary>
-    ''' Handling DataError stops the grid's default error dialog. This message shows instead, and
-    ''' shows a second time when a commit threw.
+    ''' Handling DataError stops the grid's default error dialog. This message shows instead when a
+    ''' commit threw.
     ''' </summary>
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgv_data.DataError
-
-        MessageBox.Show("Invalid cell entry.  Please enter a number or press 'Esc' to undo cell edits.")
 
         If e.Exception IsNot Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit Then _
             MessageBox.Show("Invalid cell entry.  Please enter a number or press 'Esc' to undo cell edits.")

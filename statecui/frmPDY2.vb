@@ -335,9 +335,6 @@ Friend Class frmPDY2
 
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgv_daily_values.DataError
         MessageBox.Show("Invalid cell entry.  Precipitation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
-        If Not (e.Exception Is Nothing) AndAlso e.Context = DataGridViewDataErrorContexts.Commit Then
-            MessageBox.Show("Invalid cell entry.  Precipitaiton must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
-        End If
     End Sub
 
     Private Sub CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_daily_values.CellValidated

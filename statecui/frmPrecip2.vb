@@ -407,7 +407,6 @@ Friend Class frmPrecip2
 
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgv_monthly_values.DataError
 
-        MessageBox.Show("Invalid cell entry.  Precipitation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         If Not (e.Exception Is Nothing) Then
             If (e.Context = DataGridViewDataErrorContexts.Commit) Then
                 MessageBox.Show("Invalid cell entry.  Precipitation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")

@@ -309,7 +309,6 @@ Friend Class frmWND2
     End Sub
 
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgv_daily_values.DataError
-        MessageBox.Show("Invalid cell entry.  Wind speed must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         If (e.Exception Is Nothing) Then
         ElseIf (e.Context = DataGridViewDataErrorContexts.Commit) Then
             MessageBox.Show("Invalid cell entry.  Wind speed must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
