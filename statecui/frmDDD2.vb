@@ -260,7 +260,6 @@ Friend Class frmDDD2
     End Sub
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         save_as()
-        dirty_flag = False
     End Sub
     Private Sub save_as()
 

@@ -193,7 +193,6 @@ Friend Class frmEff2
         If Not dgv_data.EndEdit() Then Exit Sub
         If Not check_the_grid_values() Then Exit Sub
         Call save_as()
-        dirty_flag = False
     End Sub
     Private Sub save_as()
         With SaveFileDialog1

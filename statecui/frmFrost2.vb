@@ -247,7 +247,6 @@ Friend Class frmFrost2
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         If dgv_monthly_values.EndEdit() Then
             Call save_as()
-            dirty_flag = False
         End If
     End Sub
 
@@ -271,6 +270,7 @@ Friend Class frmFrost2
             ' control file is then reloaded and rewritten, which records the new frost date file
             ' name.
             Call save()
+            dirty_flag = False
             Call LoadRCUDataIntoSourceDataSet()
             Call CheckRCUDataInSourceDataSet()
             Call CopyRCUCopiedRecordsFromSourceToTargetDataset()

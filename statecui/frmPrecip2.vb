@@ -283,7 +283,6 @@ Friend Class frmPrecip2
         End If
 
         Call save_as()
-        dirty_flag = False
 
     End Sub
 

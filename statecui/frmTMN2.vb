@@ -265,7 +265,6 @@ Friend Class frmTMN2
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         If Not Me.dgv_daily_values.EndEdit() Then Exit Sub
         save_as()
-        dirty_flag = False
     End Sub
     Private Sub save_as()
         Me.SaveFileDialog1.Filter = "Historical daily minimum temperature (*.tmn)|*.tmn|All Files (*.*)|*.*"
