@@ -446,7 +446,7 @@ Friend Class frmPrecip2
                 row_total = 0
                 For col_counter = 1 To .Columns.Count - 2
                     'first get the current value.  If any current value is -999, then the total row value will be -999 also
-                    current_value = Single.Parse(.Item(col_counter, row_counter).Value.ToString)
+                    If Not Single.TryParse(.Item(col_counter, row_counter).Value.ToString, current_value) Then current_value = -999
                     ' A single -999 month makes the whole year's total -999. Once row_total is
                     ' -999 it stays that way for the rest of the row. For example, 1.20, 0.80 and
                     ' -999 give a total of -999, not -997.
