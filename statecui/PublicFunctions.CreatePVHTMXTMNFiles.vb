@@ -24,6 +24,7 @@ Partial Module PublicFunctions
 		Dim x As Integer
 		Dim PVHStreamWriter As System.IO.StreamWriter
 		PVHStreamWriter = New System.IO.StreamWriter(myFileName)
+		Try
 		PVHStreamWriter.WriteLine(myCommentRecord)
 		
 		'Write note strings from table_list
@@ -83,7 +84,7 @@ Partial Module PublicFunctions
 			Next z
 			
 			' Rows must lie within pvhMinYr..pvhMaxYr and have months 1 to 12. Any other row
-			' raises an index error and stops the write with the file still open.
+			' raises an index error and stops the write; the file is closed.
 			myYear = myDataRow.Item(1) - Dimensions.pvhMinYr
 			myMonth = myDataRow.Item(2) - 1
 			
@@ -128,7 +129,9 @@ Partial Module PublicFunctions
 			Next z
 		Next y
 		' Close flushes the buffered text. Without it the file may end short.
-		PVHStreamWriter.Close()
+		Finally
+			PVHStreamWriter.Close()
+		End Try
 	End Sub
 #End Region
 	
@@ -157,6 +160,7 @@ Partial Module PublicFunctions
 		Dim x As Integer
 		Dim TMXStreamWriter As System.IO.StreamWriter
 		TMXStreamWriter = New System.IO.StreamWriter(myFileName)
+		Try
 		TMXStreamWriter.WriteLine(myCommentRecord)
 		
 		'Write note strings from table_list
@@ -311,7 +315,9 @@ Partial Module PublicFunctions
 			Next a
 		Next y
 		
-		TMXStreamWriter.Close()
+		Finally
+			TMXStreamWriter.Close()
+		End Try
 	End Sub
 #End Region
 	
@@ -340,6 +346,7 @@ Partial Module PublicFunctions
 		Dim x As Integer
 		Dim TMNStreamWriter As System.IO.StreamWriter
 		TMNStreamWriter = New System.IO.StreamWriter(myFileName)
+		Try
 		TMNStreamWriter.WriteLine(myCommentRecord)
 		
 		'Write note strings from table_list
@@ -487,7 +494,9 @@ Partial Module PublicFunctions
 				Next z
 			Next a
 		Next y
-		TMNStreamWriter.Close()
+		Finally
+			TMNStreamWriter.Close()
+		End Try
 	End Sub
 #End Region
 End Module

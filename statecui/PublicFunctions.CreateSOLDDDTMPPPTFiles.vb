@@ -179,6 +179,7 @@ Partial Module PublicFunctions
 
         CompleteStateCUFileName(myFileName)
         Dim fO1 As New System.IO.StreamWriter(myFileName)
+        Try
 
         Dim myRows() As DataRow
         Dim iRowIndex As Integer
@@ -328,7 +329,9 @@ Partial Module PublicFunctions
             Loop Until wy > 11
 
         Next
-        fO1.Close()
+        Finally
+            fO1.Close()
+        End Try
 
     End Sub
 
