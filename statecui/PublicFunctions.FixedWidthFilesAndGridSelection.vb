@@ -404,7 +404,7 @@ Partial Module PublicFunctions
         Dim ShiftAmount As Single
         Dim ShiftString As String = ""
 
-        If DGVObject.SelectedCells Is Nothing Then
+        If DGVObject.SelectedCells Is Nothing OrElse DGVObject.SelectedCells.Count = 0 Then
             'No range is selected
             MyMsgBoxPrompt = "Warning:  No cell(s) selected.  Please select one or more cells to adjust."
             MyMsgBoxStyle = MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly
@@ -467,7 +467,7 @@ Partial Module PublicFunctions
         Dim ShiftString As String = ""
         Dim AddedFlag As Integer = 0
 
-        If DGVObject.SelectedCells Is Nothing Then
+        If DGVObject.SelectedCells Is Nothing OrElse DGVObject.SelectedCells.Count = 0 Then
             'No range is selected
             MyMsgBoxPrompt = "Warning:  No cell(s) selected.  Please select one or more cells to adjust."
             MyMsgBoxStyle = MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly
@@ -582,7 +582,7 @@ Partial Module PublicFunctions
         Dim ScaleAmount As Single
         Dim ScaleString As String = ""
 
-        If DGVObject.SelectedCells Is Nothing Then
+        If DGVObject.SelectedCells Is Nothing OrElse DGVObject.SelectedCells.Count = 0 Then
             'No range is selected
             MyMsgBoxPrompt = "Warning:  No cell(s) selected.  Please select one or more cells to adjust."
             MyMsgBoxStyle = MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly

@@ -60,6 +60,7 @@ Partial Module PublicFunctions
 
                 'contained rows
                 split_rows = split_value_string.Split(remove_empty_entries, StringSplitOptions.RemoveEmptyEntries)
+                If split_rows.Length = 0 Then split_rows = New String() {""}
 
                 If there_is_dead_space Then
                     ' Drops the last entry from the row count. For example, 3 entries read from a

@@ -102,6 +102,7 @@ Partial Module PublicFunctions
                 ' source is not a string, so read it as a stream.
                 used_filestream_text_reader = New System.IO.StreamReader(CType(CSVDataObject.GetData(System.Windows.Forms.DataFormats.CommaSeparatedValue), System.IO.Stream))
                 clipboard_data_as_string = used_filestream_text_reader.ReadToEnd()
+                used_filestream_text_reader.Close()
                 bool_haveReadCSVDataObjectToString = True
             End Try
 
@@ -109,6 +110,7 @@ Partial Module PublicFunctions
 
             ' read the rows of the csv string into an array of strings, split them at the vbCRLF.
             clipboard_data_rows = clipboard_data_as_string.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            If clipboard_data_rows.Length = 0 Then clipboard_data_rows = New String() {""}
 
             '   *** Remove the last row if the text was read from a stream, which ends with a terminator.
             If bool_haveReadCSVDataObjectToString Then

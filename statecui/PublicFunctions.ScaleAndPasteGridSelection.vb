@@ -203,6 +203,7 @@ Partial Module PublicFunctions
         Catch ee As Exception
             Dim objStream As StreamReader = New StreamReader(CType((CSVDataObject.GetData(DataFormats.CommaSeparatedValue)), Stream))
             strCSVContents = objStream.ReadToEnd()
+            objStream.Close()
             GoodPatternFlag = True
         End Try
 
