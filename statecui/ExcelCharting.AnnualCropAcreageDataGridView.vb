@@ -48,6 +48,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                excelapp1.Quit()
                 Exit Sub
             End If
         Else

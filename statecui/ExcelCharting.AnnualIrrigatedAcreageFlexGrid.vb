@@ -40,6 +40,7 @@ Partial Module ExcelCharting
                     MyMsgBoxStyle = vbCritical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    oApp.Quit()
                     Exit Sub
                 End If
 

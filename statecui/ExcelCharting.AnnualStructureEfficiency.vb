@@ -48,6 +48,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = VB.MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                ApExcel.Quit()
                 Exit Sub
             End If
         Else
@@ -160,6 +161,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = VB.MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                ApExcel.Quit()
                 Exit Sub
             End If
         Else

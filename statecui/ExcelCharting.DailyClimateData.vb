@@ -70,6 +70,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                ExistingExcelApp.Quit()
                 Exit Sub
             End If
         Else
@@ -226,6 +227,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                ExistingExcelApp.Quit()
                 Exit Sub
             End If
         Else

@@ -49,6 +49,7 @@ Module ExcelCharting
                     MyMsgBoxStyle = vbCritical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    ExcelApp.Quit()
                     Exit Sub
                 End If
             End If
@@ -168,6 +169,7 @@ Module ExcelCharting
                     MyMsgBoxStyle = vbCritical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    ExcelApp.Quit()
                     Exit Sub
                 End If
             End If
