@@ -114,8 +114,8 @@ Module ExcelCharting
             .Activate()
 
             'set the x axis and y axis data
-            .SeriesCollection(1).XValues = DataXLSheet.Range(DataXLSheet.Cells(3, 1), DataXLSheet.Cells(t + 2, 1)).Value
-            .SeriesCollection(1).Values = DataXLSheet.Range(DataXLSheet.Cells(3, 2), DataXLSheet.Cells(t + 2, 2)).Value
+            .SeriesCollection(1).XValues = DataXLSheet.Range(DataXLSheet.Cells(3, 1), DataXLSheet.Cells(t + 2, 1))
+            .SeriesCollection(1).Values = DataXLSheet.Range(DataXLSheet.Cells(3, 2), DataXLSheet.Cells(t + 2, 2))
 
             'set the chart title
             .ChartTitle.Text = strChartTitle
@@ -227,8 +227,8 @@ Module ExcelCharting
             .Activate()
 
             'set the x axis and y axis data
-            .SeriesCollection(1).XValues = DataXLSheet.Range(DataXLSheet.Cells(3, 1), DataXLSheet.Cells(t + 2, 1)).Value
-            .SeriesCollection(1).Values = DataXLSheet.Range(DataXLSheet.Cells(3, 2), DataXLSheet.Cells(t + 2, 2)).Value
+            .SeriesCollection(1).XValues = DataXLSheet.Range(DataXLSheet.Cells(3, 1), DataXLSheet.Cells(t + 2, 1))
+            .SeriesCollection(1).Values = DataXLSheet.Range(DataXLSheet.Cells(3, 2), DataXLSheet.Cells(t + 2, 2))
 
             'set the chart title
             .ChartTitle.Text = strChartTitle
