@@ -18,6 +18,7 @@ Public Class CropDataPreviewForm
     Private Sub CropDataPreviewForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         Dim my_row As DataRow
         Dim my_table As DataTable
@@ -153,9 +154,11 @@ Public Class CropDataPreviewForm
 
         Me.Text = "StateCU: Crop information."
 
-        ' The wait cursor was set before the lookup so that it covers the whole load. An exception
-        ' above leaves it showing.
+        ' The wait cursor was set before the lookup so that it covers the whole load, and is
+        ' restored even when an exception stops it.
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 

@@ -50,6 +50,7 @@ Public Class DiversionDataPreviewForm2
         Dim structure_array As StructureDiversionsTS()
 
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         'Login
         login = statecu.StateCuLogin(Dimensions.hbws_username, Dimensions.hbws_password)
@@ -101,6 +102,8 @@ Public Class DiversionDataPreviewForm2
             End With
         End If
 
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
     End Sub
 End Class

@@ -37,6 +37,7 @@ Public Class DiversionDataPreviewForm
         statecu.HbAuthenticationHeaderValue = newHeader
 
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         structure_array = statecu.GetStructureDiversions(wd_id)
 
@@ -45,6 +46,8 @@ Public Class DiversionDataPreviewForm
 
         Me.Text = "Preview structure " + wd_id + " diversion data."
 
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
     End Sub
 End Class

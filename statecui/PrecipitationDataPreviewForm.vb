@@ -43,6 +43,7 @@ Public Class PrecipitationDataPreviewForm
         dss.HbAuthenticationHeaderValue = ah
 
         Me.Cursor = Cursors.WaitCursor
+        Try
         With DataGridView1
             ' Clear out the existing table.
             .Enabled = True
@@ -98,7 +99,9 @@ Public Class PrecipitationDataPreviewForm
 
             End If
         End With
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 

@@ -36,6 +36,7 @@ Public Class StructureDataPreviewForm
 
         ' Each branch below restores the default cursor.
         Me.Cursor = Cursors.WaitCursor
+        Try
 
 
         Dim ws_diversion_structure_array() As [Structure]
@@ -149,6 +150,9 @@ Public Class StructureDataPreviewForm
             Me.Text = "Preview diversion structure information"
             Me.Cursor = Cursors.Default
         End If
+        Finally
+        Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
 End Class

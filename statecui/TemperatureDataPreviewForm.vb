@@ -39,6 +39,7 @@ Public Class TemperatureDataPreviewForm
         service.HbAuthenticationHeaderValue = hba
 
         Me.Cursor = Windows.Forms.Cursors.WaitCursor
+        Try
         Me.DataGridView1.Enabled = True
         Me.DataGridView1.DataSource = Nothing
         ' The station ID is used only in the title. Data is looked up by mean_temp_id.
@@ -82,6 +83,8 @@ Public Class TemperatureDataPreviewForm
             End If
         End With
 
+        Finally
         Me.Cursor = Windows.Forms.Cursors.Default
+        End Try
     End Sub
 End Class
