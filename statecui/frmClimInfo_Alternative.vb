@@ -1238,6 +1238,8 @@ SaveoneError:
 			Exit Sub
 		ElseIf Err.Number > 0 Then 'unknown error
 			ExitFlagCreateClimateStationFile = False
+			FileClose(1)
+			FileClose(2)
 			MsgBox(Err.Description)
 			Exit Sub
 		End If
@@ -1343,6 +1345,8 @@ SeeError:
             Exit Sub
         ElseIf Err.Number > 0 Then 'unknown error
             ExitFlagCreateStructureFile = False
+            FileClose(1)
+            FileClose(2)
             MsgBox(Err.Description)
             Exit Sub
         End If

@@ -250,6 +250,8 @@ ErrHandler:
         If Err.Number = 32755 Then Exit Sub 'user canceled file save dialog
         If Err.Number > 0 Then
             MsgBox("Error - " & Err.Description)
+            FileClose(1)
+            FileClose(2)
         End If
     End Sub
     ''' <summary>

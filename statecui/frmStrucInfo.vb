@@ -333,6 +333,8 @@ mnuSaveAs_Click_Error:
             Exit Sub
         End If
         If Err.Number > 0 Then
+            FileClose(1)
+            FileClose(2)
             MsgBox("Error - " & Err.Description)
         End If
     End Sub
