@@ -241,6 +241,7 @@ Partial Module ExcelCharting
                 Exit Sub
             End If
         End If
+        On Error GoTo 0
         ChartWSRd = ChartWorkbook.Worksheets("Raw Data")
         ChartWSd = ChartWorkbook.Worksheets("Processed Data")
         Dim ChartChrt As Excel.Chart
