@@ -20,7 +20,7 @@ Partial Friend Class frmClimWts
 				MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
 				If MyMsgBoxResponse = MsgBoxResult.Yes Then
 					If GetClimateWtsFormData = True Then
-						ExitFlagfrmClimWts = 1
+						ExitFlagfrmClimWts = IIf(mnuSave.Enabled, 1, 2) ' a reserved file is saved under a new name
 					Else
 						' If the data fails to save, the close is cancelled and the form stays
 						' open for correction.
@@ -45,7 +45,7 @@ Partial Friend Class frmClimWts
 				MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
 				If MyMsgBoxResponse = MsgBoxResult.Yes Then
 					If GetClimateWtsFormData = True Then
-						ExitFlagfrmClimWts = 1
+						ExitFlagfrmClimWts = IIf(mnuSave.Enabled, 1, 2) ' a reserved file is saved under a new name
 					Else
 						Cancel = True
 					End If
