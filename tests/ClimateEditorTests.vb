@@ -232,6 +232,17 @@ Public Class ClimateEditorTests
                                           End Sub)
 
         Assert.Equal(30.5F, Field(Record(tmp, "1990 3005 "), 18, 1))
+
+        ' A year without a record for the station opens with its months empty and its average missing.
+        File.WriteAllLines(tmp, File.ReadAllLines(tmp).Where(Function(line) Not line.StartsWith("1991 3005 ")))
+        Dim average1991 As Object = Nothing
+        Using New OnShown(Of statecui.frmTemp2)(Sub(editor)
+                                                    average1991 = editor.dgv_monthly_values.Item("average", 1).Value
+                                                    MenuItem(editor, "mnuExit").PerformClick()
+                                                End Sub)
+            OnStationForm("3005", Sub(stations) stations.ViewMonthlyTempButton.PerformClick())
+        End Using
+        Assert.Equal(-999.0F, CSng(average1991))
     End Sub
 
     <Fact>

@@ -10,9 +10,10 @@ Public Class ReportGeneratorTests
     ''' <summary>
     ''' Two structures, S1 FIRST DITCH and S2 SECOND DITCH, monthly 1990-1991. Per structure s, year
     ''' index y (0, 1) and month m: Potential Crop ET = m / 2 (ACFT), Irrigation Water Reqt = s * m + y
-    ''' (ACFT) and Total Irrigated Acreage = 100 * s (ACRE).
+    ''' (ACFT) and Total Irrigated Acreage = 100 * s (ACRE). Their Structure Index values count from
+    ''' firstIndex.
     ''' </summary>
-    Private Shared Function WriteBd1() As String
+    Private Shared Function WriteBd1(Optional firstIndex As Integer = 1) As String
         Dim name As String = Path.Combine(Path.GetTempPath(), "statecui-test-" & Guid.NewGuid().ToString("N") & ".bd1")
         Dim ascii As Func(Of String, Integer, Byte()) = Function(value, length) System.Text.Encoding.ASCII.GetBytes(value.PadRight(length).Substring(0, length))
         Dim tsVars = {Tuple.Create("I", "Year", ""), Tuple.Create("I", "Month Index", ""), Tuple.Create("I", "Structure Index", ""),
@@ -33,7 +34,7 @@ Public Class ReportGeneratorTests
             For s As Integer = 1 To 2
                 For y As Integer = 0 To 1
                     For m As Integer = 1 To 12
-                        w.Write(1990 + y) : w.Write(m) : w.Write(s)
+                        w.Write(1990 + y) : w.Write(m) : w.Write(s - 1 + firstIndex)
                         w.Write(CSng(m / 2)) : w.Write(CSng(s * m + y)) : w.Write(CSng(100 * s))
                     Next
                 Next
@@ -110,6 +111,13 @@ Public Class ReportGeneratorTests
             Dim area As String() = blocks(1).Split({vbCrLf, vbLf}, StringSplitOptions.None)
             Assert.Contains(area, Function(line) line.StartsWith("Year    Jan") AndAlso line.EndsWith("  Average"))
             Assert.Contains(area, Function(line) line.StartsWith("1991   200.000") AndAlso line.EndsWith("   200.000"))
+            CloseReport(report)
+
+            ' Structure Index values that count from 0 still give each structure its own series.
+            report = OpenReportGenerator(WriteBd1(0))
+            AddRow(report, "S2 (SECOND DITCH)", "Irrigation Water Reqt")
+            report.SummaryButton.PerformClick()
+            Assert.Contains("1990     2.000     4.000     6.000     8.000    10.000    12.000    14.000    16.000    18.000    20.000    22.000    24.000   156.000", File.ReadAllLines(SummaryFile()))
         Finally
             statecui.misc.ExternalTextEditor = editor
             CloseReport(report)

@@ -159,6 +159,18 @@ Public Class StructureEditorTests
         Dim record1990 As String = Record(Path.Combine(folder, "strsample.ipy"), "1990 0301011 ")
         Assert.Equal(0.7F, Single.Parse(Mid(record1990, 18, 6)))
         Assert.Equal(120.0F, Single.Parse(Mid(record1990, 68, 12)))
+
+        ' The control line is optional: without it the first record is read as a record.
+        Dim ipy As String = Path.Combine(folder, "strsample.ipy")
+        File.WriteAllLines(ipy, File.ReadAllLines(ipy).Where(Function(line) line.StartsWith("#") OrElse Not line.StartsWith(" ")))
+        Dim efficiencies As DataTable = Nothing
+        Using New OnShown(Of statecui.frmEff2)(Sub(editor)
+                                                   efficiencies = GridTable(editor, "dgv_data").Copy()
+                                                   MenuItem(editor, "mnuExit").PerformClick()
+                                               End Sub)
+            OnStructureForm("0300905", Sub(structures) structures.Command6.PerformClick())
+        End Using
+        Assert.Equal(0.8F, CSng(efficiencies.Select("year = 1990").Single()("canal_efficiency")))
     End Sub
 
     <Fact>
@@ -191,6 +203,18 @@ Public Class StructureEditorTests
         Assert.Equal({"3005", "0.40", "0.50"}, weights(0).Take(3))
         Assert.Equal({"3553", "0.35", "0.25"}, weights(1).Take(3))
         Assert.Equal({"5116", "0.25", "0.25"}, weights(2).Take(3))
+
+        ' Weights that sum to 1 to the two places they are stored in save without a warning.
+        Using New OnShown(Of statecui.frmClimWts)(Sub(dialog)
+                                                     dialog.txtTmpWt1.Text = "0.60"
+                                                     dialog.txtTmpWt2.Text = "0.30"
+                                                     dialog.txtTmpWt3.Text = "0.10"
+                                                     dialog.mnuSave.PerformClick()
+                                                     If dialog.Visible Then dialog.mnuExit.PerformClick()
+                                                 End Sub)
+            Assert.Empty(OnStructureForm("0305004", Sub(structures) structures.Command8.PerformClick()))
+        End Using
+        Assert.Equal({"5116", "0.10"}, WeightLines(Path.Combine(folder, "strsample.str"), "0305004")(2).Take(2))
     End Sub
 
     <Fact>
