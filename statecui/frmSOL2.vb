@@ -374,8 +374,17 @@ Friend Class frmSOL2
             End If
         Next
         Select Case dgv.Item(1, row_index).Value
-            ' February counts days 1 to 28 only, so columns 30 to 32 are not read.
+            ' February adds its day 29 (column 30) only in a leap year.
             Case 2
+                If Date.IsLeapYear(CInt(dgv.Item(0, row_index).Value)) Then
+                    singlevalue = Single.Parse(dgv.Item(30, row_index).Value.ToString)
+                    If (singlevalue = -999 Or cumulativesum = -999) Then
+                        cumulativesum = -999
+                    Else
+                        cumulativesum = cumulativesum + singlevalue
+                        dayssummed = dayssummed + 1
+                    End If
+                End If
             ' Thirty-day months add days 29 and 30 (columns 30 and 31); the day 31 cell is left
             ' out of the average.
             Case 4, 6, 9, 11

@@ -380,8 +380,7 @@ Friend Class frmTMN2
     ''' Sets the average in column 33 from day columns 2 onward, where column n+1 holds day n, and
     ''' reads the month number from column 1. Once any counted day is MISSING, the average is
     ''' MISSING. Otherwise it is a plain mean, so a 30-day month of all 40.0
-    ''' gives 1200 / 30 = 40.0. February averages only days 1 to 28, so a leap-day value never
-    ''' affects it.
+    ''' gives 1200 / 30 = 40.0. February averages days 1 to 28, and day 29 too in a leap year.
     ''' </summary>
     Private Sub update_totals(ByVal row_index As Short)
         'compute and set the total in the total column of a specific row.
@@ -409,7 +408,16 @@ Friend Class frmTMN2
             ' here unless a day is MISSING.
             Select Case .Item(1, row_index).Value
                 Case 2
-                    ' february.  we're already done
+                    ' february adds its day 29 (column 30) only in a leap year
+                    If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                        j = Single.Parse(.Item(30, row_index).Value.ToString)
+                        If j = MISSING Or is_missing Then
+                            is_missing = True
+                        Else
+                            sum += j
+                            counter += 1
+                        End If
+                    End If
                 Case 4, 6, 9, 11
                     'only 30 days
                     For i = 30 To 31

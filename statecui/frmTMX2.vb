@@ -395,12 +395,21 @@ Friend Class frmTMX2
                 End If
             Next d
 
-            ' February averages days 1 to 28 only, so a day 29 value is never counted. 30-day
+            ' February adds its day 29 (column 30) only in a leap year. 30-day
             ' months add columns 30 and 31 (days 29 and 30), and all other months add columns 30
             ' to 32 (days 29 to 31).
             Select Case .Item(1, row_index).Value
                 Case 2
-                    ' Do not add days 29 to 31 for Feb
+                    ' Add day 29 for Feb only in a leap year
+                    If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                        current_day_value = Single.Parse(.Item(30, row_index).Value.ToString())
+                        If current_day_value = -999 Or is_missing Then
+                            is_missing = True
+                        Else
+                            row_sum += current_day_value
+                            row_day_count += 1
+                        End If
+                    End If
                 Case 4, 6, 9, 11
                     ' Do not add day 31 for Apr, Jun, Sep, Nov
                     For d = 30 To 31

@@ -460,9 +460,17 @@ Friend Class frmVAP2
             '  for the months with 31 days all days are included in the sum
             Select Case .Item(1, row_index).Value
 
-                ' February counts only days 1 to 28, so n is 28 here.
+                ' February adds its day 29 (column 30) only in a leap year, so n is 28 or 29 here.
                 Case 2
-                    ' no more days in February
+                    If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                        extended_value = Single.Parse(.Item(30, row_index).Value.ToString)
+                        If extended_value = -999 Or Sum = -999 Then
+                            Sum = -999
+                        Else
+                            Sum = Sum + extended_value
+                            n = CShort(n + 1)
+                        End If
+                    End If
                 Case 4, 6, 9, 11
                     ' Columns 30 and 31 are days 29 and 30, giving n = 30 for these months.
                     For j = CShort(30) To CShort(31)
@@ -492,7 +500,7 @@ Friend Class frmVAP2
             If Sum = -999 Then
                 .Item(33, row_index).Value = -999.0
             Else
-                ' Only reached when nothing was missing, so n is 28, 30 or 31 and never zero. For
+                ' Only reached when nothing was missing, so n is 28 to 31 and never zero. For
                 ' example, 30 April values summing to 300 give 10.0.
                 .Item(33, row_index).Value = Sum / n
             End If

@@ -337,7 +337,7 @@ Friend Class frmWND2
 
     ''' <summary>
     ''' Recomputes the average in column 33 from only the days the month has. February uses days 1
-    ''' to 28, 30-day months use 1 to 30, and the rest use 1 to 31. A single -999 anywhere in those
+    ''' to 28 (29 in a leap year), 30-day months use 1 to 30, and the rest use 1 to 31. A single -999 anywhere in those
     ''' days makes the average -999. For example, a 30-day month with every value at 10 gives 300 /
     ''' 30 = 10.
     ''' </summary>
@@ -361,6 +361,16 @@ Friend Class frmWND2
             ' Check for month and do the right thing for day 30 and possibly 31
             Select Case .Item(1, row_index).Value
                 Case 2
+                    If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                        Dim datavalue As Single
+                        datavalue = Single.Parse(.Item(30, row_index).Value.ToString)
+                        If datavalue = -999 Or total = -999 Then
+                            total = -999
+                        Else
+                            total = total + datavalue
+                            numObs = numObs + 1
+                        End If
+                    End If
                 Case 4, 6, 9, 11
                     For i = 30 To 31
                         Dim datavalue As Single
