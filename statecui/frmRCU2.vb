@@ -284,8 +284,9 @@ Friend Class frmRCU2
                     'Strip out the last 4 characters to account for the .shp extension
                     dgv_data.Rows(e.RowIndex).Cells("file_name").Value = Mid(OpenFileDialog1.FileName, 1, Len(OpenFileDialog1.FileName) - 4)
                 Else 'Use the full path name as is
-                    ' For shp, the last four characters are cut only when the picked file ends
-                    ' in an extension such as .shp. For example, C:\CDSS\basin.shp is stored as C:\CDSS\basin.
+                    ' For shp, the last four characters are cut only when the picked file ends in
+                    ' an extension such as .shp. For example, C:\CDSS\basin.shp is stored as
+                    ' C:\CDSS\basin.
                     dgv_data.Rows(e.RowIndex).Cells("file_name").Value = OpenFileDialog1.FileName
                 End If
 

@@ -343,6 +343,7 @@ Friend Class frmTemp2
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgv_monthly_values.DataError
 
         If (e.Exception IsNot Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit) Then
+
             MessageBox.Show("Invalid cell entry.  Temperature must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
 
         End If

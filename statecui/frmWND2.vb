@@ -337,8 +337,8 @@ Friend Class frmWND2
 
     ''' <summary>
     ''' Recomputes the average in column 33 from only the days the month has. February uses days 1
-    ''' to 28 (29 in a leap year), 30-day months use 1 to 30, and the rest use 1 to 31. A single -999 anywhere in those
-    ''' days makes the average -999. For example, a 30-day month with every value at 10 gives 300 /
+    ''' to 28 (29 in a leap year), 30-day months use 1 to 30, and the rest use 1 to 31. A single
+    ''' -999 anywhere in those days makes the average -999. For example, a 30-day month with every value at 10 gives 300 /
     ''' 30 = 10.
     ''' </summary>
     Private Sub update_totals(ByVal row_index As Short)
