@@ -11,6 +11,9 @@ Public Class WizardChooseAnalysisTypeForm
     ' example, "  Yampa_1  " becomes "Yampa_1", which is 7 characters.
     pScenarioName = Trim(NewScenarioNameTextBox.Text)
     Cursor = Cursors.WaitCursor
+    ' The Continue button's own DialogResult has set OK; only an accepted Continue below sets it
+    ' again, so closing the window after a refusal still ends the wizard.
+    DialogResult = Windows.Forms.DialogResult.None
 
     'Check for blank, invalid characters, spaces, and names longer than max size
     If pScenarioName = "" Then

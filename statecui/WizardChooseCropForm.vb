@@ -14,6 +14,9 @@ Public Class WizardChooseCropForm
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Dim num_crops_selected As Int16 = 0
         Dim total_crop_percent As Single = 0.0
+        ' The Continue button's own DialogResult has set OK; only an accepted Continue below sets it
+        ' again, so closing the window after a refusal still ends the wizard.
+        Me.DialogResult = Windows.Forms.DialogResult.None
         ' Commits the grid's current row, whose pending ticks and acres the CDS writer's Select misses.
         Me.BindingContext(StateCUDataSet.Tables("wizard_crop_list")).EndCurrentEdit()
         For Each row As System.Data.DataRow In StateCUDataSet.Tables("wizard_crop_list").Rows

@@ -22,16 +22,19 @@ Public Class WizardChooseStationForm
         statecuws.HbAuthenticationHeaderValue = hbheader
 
         ' FormClosed reads this value. It has to be OK before Me.Close at the end, or closing
-        ' would run WizardExitEarly. The validation exits below do not close the form.
+        ' would run WizardExitEarly. The validation exits below do not close the form and set it
+        ' back to None, so a later close of the window still ends the wizard.
         DialogResult = Windows.Forms.DialogResult.OK
         'just to be sure some station is selected guard for a zero row selection
         If ClimateStationListDataGridView.SelectedRows.Count = 0 Then
             MsgBox("No stations selected.  Pick one or more climate stations.")
+            DialogResult = Windows.Forms.DialogResult.None
             Exit Sub
         Else 'try to get the selected station
             ' Five stations is the most this step accepts.
             If ClimateStationListDataGridView.SelectedRows.Count > 5 Then
                 MsgBox("Too many stations selected (>5).  Pick fewer climate stations.")
+                DialogResult = Windows.Forms.DialogResult.None
                 Exit Sub
             End If
             'create a climate_stations table row

@@ -11,6 +11,9 @@ Partial Public Class WizardChooseStructureForm
     ''' goes to crop selection, either directly or through the diversion-type dialog.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' The Continue button's own DialogResult has set OK; only an accepted Continue below sets it
+        ' again, so closing the window after a refusal still ends the wizard.
+        Me.DialogResult = Windows.Forms.DialogResult.None
 
         ' MultiSelect is False, so the count is 0 or 1 in practice. The second branch only applies
         ' if MultiSelect is turned on.

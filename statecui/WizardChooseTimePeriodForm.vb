@@ -3,6 +3,9 @@ Imports System.Windows.Forms
 Public Class WizardChooseTimePeriodForm
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' The Continue button's own DialogResult has set OK; only an accepted Continue below sets it
+        ' again, so closing the window after a refusal still ends the wizard.
+        Me.DialogResult = Windows.Forms.DialogResult.None
 
         'the user defined start year and end years set here are used to filter the query to select time series within this period
         If NumericUpDown1.Value > NumericUpDown2.Value Then

@@ -112,5 +112,23 @@ Public Class WizardTests
 
         Assert.Empty(Directory.GetFileSystemEntries(folder))
         Assert.True(main.Visible)
+
+        ' A step closed after it refused Continue ends the wizard too.
+        folder = NewWizardFolder()
+        Using service As New StandInService("cu-sample-1990"), answers As New MessageBoxAnswerer()
+            main.CreateNewToolStripMenuItem.PerformClick()
+            forms.WizardIntroForm.OK_Button.PerformClick()
+            forms.WizardChooseAnalysisTypeForm.NewScenarioNameTextBox.Text = "wiz2"
+            forms.WizardChooseAnalysisTypeForm.OK_Button.PerformClick()
+            statecui.PublicFunctions.StateCUDataSet.Tables("wizard_crop_list").Select("crop_name = 'ALFALFA.TR21'").Single()("select_crop") = True
+            statecui.PublicFunctions.StateCUDataSet.Tables("wizard_crop_list").Select("crop_name = 'ALFALFA.TR21'").Single()("crop_acres") = 100
+            forms.WizardChooseCropForm.OK_Button.PerformClick()
+            forms.WizardChooseStationForm.ClimateStationListDataGridView.ClearSelection()
+            forms.WizardChooseStationForm.OK_Button.PerformClick()
+            forms.WizardChooseStationForm.Close()
+            Assert.Equal({"No stations selected.  Pick one or more climate stations."}, answers.Texts)
+        End Using
+        Assert.Empty(Directory.GetFileSystemEntries(folder))
+        Assert.True(main.Visible)
     End Sub
 End Class
