@@ -36,10 +36,10 @@ Partial Module PublicFunctions
                 Case "Upper Gunnison High Alt Calib Coef"
                     Return (cropid + ".UGHA")
 
-                Case "Upper Gunnison High Alt Calib Coef"
+                Case "Upper Gunnison High Alt Calib Coef (HA)"
                     Return (cropid + ".HA")
 
-                Case "Denver Water High Alt Calib Coef"
+                Case "Denver Water High Alt Calib Coef (CCHA)"
                     Return (cropid + ".CCHA")
 
                 Case "Pochop Bluegrass Coef"
@@ -63,10 +63,9 @@ Partial Module PublicFunctions
     End Function
 
     ''' <summary>
-    ''' Matching is exact and case-sensitive, and an unknown or lower-case code gives "". Two pairs
-    ''' of codes share a long name: UGHA and HA, and DWHA and CCHA. Converting that long name back
-    ''' with ConvertCropNameBack takes the first matching Case there and yields ".UGHA" or ".DWHA".
-    ''' So "HA" and "CCHA" do not survive a round trip.
+    ''' Matching is exact and case-sensitive, and an unknown or lower-case code gives "". HA and
+    ''' CCHA carry their code after the long name of UGHA and DWHA, so ConvertCropNameBack gives
+    ''' each code back as it was.
     ''' </summary>
     Public Function GetLongCropNameExtension(ByRef strShortCropNameExtension As String) As String
 
@@ -93,10 +92,10 @@ Partial Module PublicFunctions
                 strLongName = "Upper Gunnison High Alt Calib Coef"
 
             Case "HA"
-                strLongName = "Upper Gunnison High Alt Calib Coef"
+                strLongName = "Upper Gunnison High Alt Calib Coef (HA)"
 
             Case "CCHA"
-                strLongName = "Denver Water High Alt Calib Coef"
+                strLongName = "Denver Water High Alt Calib Coef (CCHA)"
 
             Case "POCHOP"
                 strLongName = "Pochop Bluegrass Coef"
