@@ -251,6 +251,8 @@ PopulateFormAfterListClick2_Error:
 
     Public Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
         Dim CurrentListViewIndex As Short
+        ' A value its box refuses, such as an elevation too wide for its columns, is not saved.
+        If Not Me.ValidateChildren() Then Exit Sub
         Try
             ' The index is taken before the form is closed and shown again, so the same structure
             ' can be reselected.
@@ -277,6 +279,7 @@ PopulateFormAfterListClick2_Error:
         Dim locToFile As String
 
         CurrentListViewIndex = Me.ListView2.SelectedItems.Item(0).Index
+        If Not Me.ValidateChildren() Then Exit Sub
         On Error GoTo mnuSaveAs_Click_Error
 
 Retry:
@@ -563,7 +566,8 @@ SaveSTRfile_Close:
 
     ''' <summary>
     ''' Blank is accepted. An out-of-range or non-numeric value shows a message and refocuses the
-    ''' box, but e.Cancel is never set.
+    ''' box; a value too high or not a number also keeps the focus there (e.Cancel), while one
+    ''' below the range, such as the -999 marker, may be left.
     ''' </summary>
     Private Sub txtLatitude_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtLatitude.Validating
         If Trim(Me.txtLatitude.Text) = "" Then
@@ -578,11 +582,13 @@ SaveSTRfile_Close:
                     Me.txtLatitude.Focus()
                 Case Is > 90
                     MsgBox("Latitude must be a number between 0 and 90.", MsgBoxStyle.Critical)
+                    e.Cancel = True
                     Me.txtLatitude.Focus()
             End Select
             Exit Sub
         Else
             MsgBox("Latitude must be a number between 0 and 90.", MsgBoxStyle.Critical)
+            e.Cancel = True
             Me.txtLatitude.Focus()
             Exit Sub
         End If
@@ -601,11 +607,13 @@ SaveSTRfile_Close:
                     Me.txtElevation.Focus()
                 Case Is > 12000
                     MsgBox("Elevation must be a number between -100 and 12000.", MsgBoxStyle.Critical)
+                    e.Cancel = True
                     Me.txtElevation.Focus()
             End Select
             Exit Sub
         Else
             MsgBox("Elevation must be a number between -100 and 12000.", MsgBoxStyle.Critical)
+            e.Cancel = True
             Me.txtElevation.Focus()
             Exit Sub
         End If
@@ -624,11 +632,13 @@ SaveSTRfile_Close:
                     Me.txtSMCap.Focus()
                 Case Is > 1.0000
                     MsgBox("Soil moisture capacity (AWC) must be a number between 0 and 1.", MsgBoxStyle.Critical)
+                    e.Cancel = True
                     Me.txtSMCap.Focus()
             End Select
             Exit Sub
         Else
             MsgBox("Soil moisture capacity (AWC) must be a number between 0 and 1.", MsgBoxStyle.Critical)
+            e.Cancel = True
             Me.txtSMCap.Focus()
             Exit Sub
         End If

@@ -54,11 +54,17 @@ Public Class StructureEditorTests
         Dim folder As String = OpenCopyOfSample("structure")
         Dim str As String = Path.Combine(folder, "strsample.str")
         Dim header As String() = File.ReadAllLines(str).TakeWhile(Function(line) line.StartsWith("#")).ToArray()
+        Dim before As String = File.ReadAllText(str)
 
-        OnStructureForm("0301011", Sub(structures)
-                                       structures.txtElevation.Text = "4950"
-                                       structures.mnuSave.PerformClick()
-                                   End Sub)
+        Dim texts As List(Of String) = OnStructureForm("0301011", Sub(structures)
+                                                                     ' An elevation too wide for its 9 columns is refused and not saved.
+                                                                     structures.txtElevation.Text = "1234567"
+                                                                     structures.mnuSave.PerformClick()
+                                                                     Assert.Equal(before, File.ReadAllText(str))
+                                                                     structures.txtElevation.Text = "4950"
+                                                                     structures.mnuSave.PerformClick()
+                                                                 End Sub)
+        Assert.Equal({"Elevation must be a number between -100 and 12000."}, texts)
 
         Assert.Equal("4950.00", Mid(Record(str, "0301011"), 19, 9).Trim())
         Dim comments As String() = File.ReadAllLines(str).Where(Function(line) line.StartsWith("#")).ToArray()
@@ -137,7 +143,14 @@ Public Class StructureEditorTests
 
     <Fact>
     Public Sub ACropAcreageSavedIsReadBackFromTheCdsFile()
-        Dim folder As String = OpenCopyOfSample("structure")
+        Dim folder As String = CopyOfSample("structure")
+        ' A crop code whose long name is close to another's (HA, UGHA) is written back as it was.
+        For Each name As String In {"strsample.cch", "strsample.cds"}
+            File.WriteAllText(Path.Combine(folder, name), File.ReadAllText(Path.Combine(folder, name)).Replace("GRASS_PASTURE.ASCEPM", "GRASS_PASTURE.HA    "))
+        Next
+        Using New MessageBoxAnswerer()
+            MainForm().scenario_open(Path.Combine(folder, "strsample.rcu"))
+        End Using
 
         EditAndSave(Of statecui.frmCDS2)("0300905", Function(structures) structures.Command5,
                                          Sub(editor) GridTable(editor, "dgv_crop_acreages").Select("crop_name LIKE 'ALFALFA*'").Single()("1990") = 700.0F)
@@ -147,6 +160,7 @@ Public Class StructureEditorTests
         Assert.Equal(1498.0F, Single.Parse(Mid(cds(structureAt), 36, 10)))
         Dim alfalfa As String = cds.Skip(structureAt + 1).TakeWhile(Function(line) line.StartsWith(" ")).Single(Function(line) line.Contains("ALFALFA"))
         Assert.Equal(700.0F, Single.Parse(Mid(alfalfa, 46, 10)))
+        Assert.Contains(cds.Skip(structureAt + 1).TakeWhile(Function(line) line.StartsWith(" ")), Function(line) line.Trim().StartsWith("GRASS_PASTURE.HA "))
     End Sub
 
     <Fact>
