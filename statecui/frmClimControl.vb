@@ -347,13 +347,13 @@ Friend Class frmClimControl
                         End Select
                     Case 2 'Monthly Modified Blaney-Criddle ET Method - not valid
                         iRet = MsgBox("StateCUI Internal Code Error [frmClimControl.Load.ioption=2]")
-                        Stop
+                        If Debugger.IsAttached Then Stop
                     Case 3 'Monthly Pochop ET Method - not valid
                         iRet = MsgBox("StateCUI Internal Code Error [frmClimControl.Load.ioption=3]")
-                        Stop
+                        If Debugger.IsAttached Then Stop
                     Case 4 '??? - not valid
                         iRet = MsgBox("StateCUI Internal Code Error [frmClimControl.Load.ioption=4]")
-                        Stop
+                        If Debugger.IsAttached Then Stop
                     Case 5 'Daily ASCE Standardized Penman-Monteith ET Method
                         Me.EffPrecOption0.Enabled = True
                         Me.EffPrecOption1.Enabled = True
@@ -385,15 +385,15 @@ Friend Class frmClimControl
                                 Me.EffPrecOption5.Checked = True
                             Case Else
                                 iRet = MsgBox("StateCUI Internal Code Error [frmClimControl.Load.iprec=invalid]")
-                                Stop
+                                If Debugger.IsAttached Then Stop
                         End Select
                     Case Else
                         iRet = MsgBox("StateCUI Internal Code Error [frmClimControl.Load.ioption=invalid]")
-                        Stop
+                        If Debugger.IsAttached Then Stop
                 End Select
             Case Else
                 iRet = MsgBox("StateCUI Internal Code Error [frmClimControl.Load.iclim=invalid]")
-                Stop
+                If Debugger.IsAttached Then Stop
         End Select
 
         'Re-enable events triggered by setting of variables

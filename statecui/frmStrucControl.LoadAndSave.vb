@@ -193,18 +193,18 @@ Partial Friend Class frmStrucControl
 								MsgBox("Warning: The effective precipitation method (IPREC=" & iprec & ") is invalid. Please select a valid effective precipitation method.")
 						End Select
 					Case 2
-						' Combinations this form cannot edit are reported as internal errors, and
-						' execution stops.
+						' Combinations this form cannot edit are reported as internal errors; only an
+						' attached debugger stops there, else the form opens.
 						MsgBox("StateCUI Internal Code Error [frmStrucControl.Load.ioption=2]")
-                        Stop
+                        If Debugger.IsAttached Then Stop
 						'*** bug code #30 ***
 					Case 3
 						MsgBox("StateCUI Internal Code Error [frmStrucControl.Load.ioption=3]")
-                        Stop
+                        If Debugger.IsAttached Then Stop
                         '*** bug code #30 ***
 					Case 4
 						MsgBox("StateCUI Internal Code Error [frmStrucControl.Load.ioption=4]")
-                        Stop
+                        If Debugger.IsAttached Then Stop
 					Case 5
 						EffPrecOption0.Enabled = True
 						EffPrecOption1.Enabled = True
@@ -227,19 +227,19 @@ Partial Friend Class frmStrucControl
 								EffPrecOption5.Checked = True
 							Case Else
 								MsgBox("StateCUI Internal Code Error [frmStrucControl.Load.iprec=invalid]")
-                                Stop
+                                If Debugger.IsAttached Then Stop
 						End Select
 					Case Else
 						MsgBox("StateCUI Internal Code Error [frmStrucControl.Load.ioption=invalid]")
-                        Stop
+                        If Debugger.IsAttached Then Stop
 				End Select
 			Case 2
 				MsgBox("StateCUI Internal Code Error [frmStrucControl.Load.iclim=old style]")
-                Stop
+                If Debugger.IsAttached Then Stop
 				'*** bug code #30 ***
 			Case Else
 				MsgBox("StateCUI Internal Code Error [frmStrucControl.Load.iclim=invalid]")
-                Stop
+                If Debugger.IsAttached Then Stop
 		End Select
 		
 		'*** get structure/well balance ID numbers ***
