@@ -823,6 +823,7 @@ Friend Class initfm
             If cdsfile = "" Then
                 MsgBox("Crop distribution data must be supplied.")
                 frmCDS2.Show()
+                Exit Sub
             End If
         End If
 
