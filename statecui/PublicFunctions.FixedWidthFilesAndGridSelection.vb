@@ -7,11 +7,15 @@ Partial Module PublicFunctions
 
     Public Function intLoadDefaultParcelRecord() As Integer
         Dim ParcelRow As System.Data.DataRow
-        ' Only structures and climate_stations are cleared. The crop, link, efficiency and
-        ' irrigation tables are not, so each call adds one more row with structure_index 1 to each
-        ' of them. No return value is assigned, so the result is always 0.
+        ' The crop, link, efficiency and irrigation tables are cleared with structures and
+        ' climate_stations, so each call leaves one parcel row in each of them. No return value is
+        ' assigned, so the result is always 0.
         StateCUTargetDataSet.Tables("structures").Clear()
         StateCUTargetDataSet.Tables("climate_stations").Clear()
+        StateCUTargetDataSet.Tables("structures_to_crops").Clear()
+        StateCUTargetDataSet.Tables("structures_to_climate_stations").Clear()
+        StateCUTargetDataSet.Tables("structures_efficiency").Clear()
+        StateCUTargetDataSet.Tables("structures_irrigation_method").Clear()
         ParcelRow = StateCUTargetDataSet.Tables("structures").NewRow()
         With ParcelRow
             ' structure_index 1 is the key that ties this row to the crop, climate link,
@@ -19,7 +23,7 @@ Partial Module PublicFunctions
             .Item("structure_index") = 1
             .Item("wdid") = "Parcel_ID"
             ' Rows(61) is a zero-based position, so the climate station file must have loaded at
-            ' least 62 stations or this throws. The link row below refers to station_index 61.
+            ' least 62 stations or this throws. The link row below takes that row's station_index.
             .Item("latitude") = StateCUSourceDataSet.Tables("climate_stations").Rows(61).Item("latitude")
             .Item("elevation") = StateCUSourceDataSet.Tables("climate_stations").Rows(61).Item("elevation")
             .Item("region1") = "Parcel_County"
@@ -44,7 +48,7 @@ Partial Module PublicFunctions
         ParcelRow = StateCUTargetDataSet.Tables("structures_to_climate_stations").NewRow()
         With ParcelRow
             .Item("structure_index") = 1
-            .Item("station_index") = 61
+            .Item("station_index") = StateCUSourceDataSet.Tables("climate_stations").Rows(61).Item("station_index")
             .Item("temp_weight") = 1.0#
             .Item("precip_weight") = 1.0#
             .Item("temp_adj") = 0.0#
@@ -139,14 +143,18 @@ Partial Module PublicFunctions
                                     sdr.Item("climate_station_count") = Val(CurrentFields(8))
                                     sdr.Item("avail_water_content") = Val(CurrentFields(9))
                                     StateCUSourceDataSet.Tables("structures").Rows.Add(sdr)
-                                    With FileReader
-                                        ' A link line is split into ID, temperature weight,
-                                        ' precipitation weight, and a last field (-1) that takes
-                                        ' the rest of the line. These widths stay in force until
-                                        ' the structure's declared link count has been read.
-                                        FileReader.SetFieldWidths(New Integer() {12, 6, 9, -1})
-                                    End With
-                                    isStructLine = False
+                                    ' A structure with no links is followed by the next structure.
+                                    If sdr.Item("climate_station_count") > 0 Then
+                                        With FileReader
+                                            ' A link line is split into ID, temperature weight,
+                                            ' precipitation weight, and a last field (-1) that
+                                            ' takes the rest of the line. These widths stay in
+                                            ' force until the structure's declared link count has
+                                            ' been read.
+                                            FileReader.SetFieldWidths(New Integer() {12, 6, 9, -1})
+                                        End With
+                                        isStructLine = False
+                                    End If
                                     ClimateStationCount = 0
                                 Else
                                     ClimateStationCount = ClimateStationCount + 1

@@ -142,6 +142,7 @@ Partial Module PublicFunctions
             With MyListView
                 .Items.Clear()
                 For i = 1 To iSTRStructureCount
+                    .Items.Add(StateCUSourceDataSet.Tables("structures").Rows(i - 1).Item("wdid")).SubItems.Add(StateCUSourceDataSet.Tables("structures").Rows(i - 1).Item("name"))
                 Next i
                 .Items(0).Selected = True
             End With
@@ -182,6 +183,8 @@ Partial Module PublicFunctions
         Next i
 
         With MyComboBoxTarget
+            ' A combo box bound by an earlier call lets its items be cleared only once unbound.
+            .DataSource = Nothing
             .Items.Clear()
             .DataSource = dt
             .DisplayMember = "DisplayString"
