@@ -6,9 +6,10 @@ using System.Runtime.InteropServices;
 namespace MapObjectsLT
 {
     /// <summary>
-    /// Strings uses the same GUID as StringsClass, whereas _Strings has a different one.
+    /// Strings carries the GUID of its default interface _Strings, so a cast to it asks the
+    /// component for that interface; StringsClass has its own class id.
     /// </summary>
-    [Guid("DD0277BD-D0EF-11CF-989B-00805F7CED21"), CoClass(typeof (StringsClass)), TypeLibType(TypeLibTypeFlags.FCanCreate), DefaultMember("_Item")]
+    [Guid("DD0277BF-D0EF-11CF-989B-00805F7CED21"), CoClass(typeof (StringsClass)), TypeLibType(TypeLibTypeFlags.FCanCreate), DefaultMember("_Item")]
     public interface Strings : _Strings
     {
     }
