@@ -258,12 +258,10 @@ Partial Module PublicFunctions
                                 'analyze the line to get data
                                 sdr.Item("station_index") = LineCount
                                 sdr.Item("id") = CurrentFields(0)
-                                ' CSng throws InvalidCastException on blank or non-numeric text.
-                                ' The catch below only handles MalformedLineException, so such a
-                                ' line ends the read. The structure reader uses Val instead, which
-                                ' gives 0 for such text.
-                                sdr.Item("latitude") = CSng(CurrentFields(1))
-                                sdr.Item("elevation") = CSng(CurrentFields(2))
+                                ' As in the structure reader, Val gives 0 for blank or
+                                ' non-numeric text, so such a line does not end the read.
+                                sdr.Item("latitude") = Val(CurrentFields(1))
+                                sdr.Item("elevation") = Val(CurrentFields(2))
                                 sdr.Item("region1") = CurrentFields(4)
                                 sdr.Item("region2") = CurrentFields(5)
                                 sdr.Item("name") = CurrentFields(7)
@@ -449,14 +447,15 @@ Partial Module PublicFunctions
                     If .ReadOnly Then
                         'do nothing
                     Else
-                        ' Cells holding -999 are left unchanged. Any other cell text that Val
-                        ' can't read counts as 0, so the result is just the shift amount.
-                        If .Value = -999.0# Then
+                        ' Cells holding -999 are left unchanged. An empty cell, or any other
+                        ' cell text that Val can't read, counts as 0, so the result is just the
+                        ' shift amount.
+                        If Val(If(IsDBNull(.Value), "", .Value)) = -999.0# Then
                             'do nothing
                         Else
                             ' Assigning the sum to the cell hands the conversion to the column's
                             ' value type.
-                            .Value = Val(.Value) + ShiftAmount
+                            .Value = Val(If(IsDBNull(.Value), "", .Value)) + ShiftAmount
                         End If
                     End If
                 End With
@@ -519,7 +518,7 @@ Partial Module PublicFunctions
                         ' Cells whose text doesn't parse as a Single are skipped in both passes
                         ' and never block the shift. Single.TryParse uses the current culture's
                         ' number format.
-                        If Single.TryParse(.Value.ToString, CurrentValue) Then
+                        If .Value IsNot Nothing AndAlso Single.TryParse(.Value.ToString, CurrentValue) Then
                             Select Case CurrentValue
                                 Case -999
                                 ' Both range bounds are inclusive. -999 is matched first, so such
@@ -549,7 +548,7 @@ Partial Module PublicFunctions
                         If .ReadOnly Then
                             'do nothing
                         Else
-                            If Single.TryParse(.Value.ToString, CurrentValue) Then
+                            If .Value IsNot Nothing AndAlso Single.TryParse(.Value.ToString, CurrentValue) Then
                                 Select Case CurrentValue
                                     Case -999
                                     Case minimum_value To maximum_value
@@ -628,11 +627,12 @@ Partial Module PublicFunctions
                     If .ReadOnly Then
                         'do nothing
                     Else
-                        If .Value = -999.0# Then
+                        If Val(If(IsDBNull(.Value), "", .Value)) = -999.0# Then
                             'do nothing
                         Else
-                            ' As with the shift, text that Val can't read is scaled as 0.
-                            .Value = Val(.Value) * ScaleAmount
+                            ' As with the shift, an empty cell or text that Val can't read is
+                            ' scaled as 0.
+                            .Value = Val(If(IsDBNull(.Value), "", .Value)) * ScaleAmount
                         End If
                     End If
                 End With

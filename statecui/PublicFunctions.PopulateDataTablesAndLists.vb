@@ -191,7 +191,8 @@ Partial Module PublicFunctions
             ' StructureIndex is the item's position in the source ListView, so SelectedValue leads
             ' back to the source row.
             .ValueMember = "StructureIndex"
-            .SelectedIndex = 0
+            ' With no structure selected in the source the box is left empty.
+            If dt.Rows.Count > 0 Then .SelectedIndex = 0
         End With
         ' This returns the number of selected items, which equals the number of rows bound to the
         ' combo box.
